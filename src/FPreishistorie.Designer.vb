@@ -30,7 +30,7 @@ Partial Class FPreishistorie
         Me.FlowLayoutPanel1 = New System.Windows.Forms.FlowLayoutPanel()
         Me.cmdClose = New System.Windows.Forms.Button()
         Me.cmdSave = New System.Windows.Forms.Button()
-        Me.dgPreishistorie = New ISH.ISH_DataGridView()
+        Me.dgPreishistorie = New TORTERIO.TORTERIO_DataGridView()
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
         Me.dtpDatumVon = New System.Windows.Forms.DateTimePicker()
         Me.cmdAdd = New System.Windows.Forms.Button()
@@ -179,7 +179,7 @@ Partial Class FPreishistorie
         '
         Me.Panel1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Panel1.BackColor = ISH.ISH_Theming.Theming.CurrentTheme.AccentColor
+        Me.Panel1.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.AccentColor
         Me.TableLayoutPanel1.SetColumnSpan(Me.Panel1, 4)
         Me.Panel1.Location = New System.Drawing.Point(3, 35)
         Me.Panel1.Name = "Panel1"
@@ -250,7 +250,7 @@ Partial Class FPreishistorie
     Friend WithEvents cmdClose As System.Windows.Forms.Button
     Friend WithEvents cmdSave As System.Windows.Forms.Button
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents dgPreishistorie As ISH.ISH_DataGridView
+    Friend WithEvents dgPreishistorie As TORTERIO.TORTERIO_DataGridView
     Friend WithEvents dtpDatumVon As System.Windows.Forms.DateTimePicker
     Friend WithEvents cmdAdd As System.Windows.Forms.Button
     Friend WithEvents Panel1 As System.Windows.Forms.Panel

@@ -3,7 +3,7 @@ Imports ISH.BLL
 
 Public Class FPreishistorie
 
-    Private m_ds As ISHDataSource
+    Private m_ds As TORTERIO.XMLStructure.TORTERIODataSource
     Private m_dt As DataTable
     Private m_VertragID As Integer
     Private m_PreisTypID As Guid
@@ -13,7 +13,7 @@ Public Class FPreishistorie
     Private m_ReadOnly As Boolean
 
 
-    Public Sub New(ByVal ds As ISHDataSource, ByVal VertragID As Integer, ByVal PreisTypID As Guid, ByVal Button_Title_Text As String, ByVal Label_Column_Text As String, ByVal [ReadOnly] As Boolean)
+    Public Sub New(ByVal ds As TORTERIO.XMLStructure.TORTERIODataSource, ByVal VertragID As Integer, ByVal PreisTypID As Guid, ByVal Button_Title_Text As String, ByVal Label_Column_Text As String, ByVal [ReadOnly] As Boolean)
 
         ' This call is required by the designer.
         InitializeComponent()
@@ -42,7 +42,7 @@ Public Class FPreishistorie
             ' Read-only is applied last, after binding.
             LoadRights()
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(FPreishistorie), "Fehler beim Laden " & ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(FPreishistorie), "Fehler beim Laden " & ex.Message, ex)
         End Try
 
     End Sub
@@ -66,19 +66,19 @@ Public Class FPreishistorie
             dr("Wert") = "Betrag"
             dt.Rows.Add(dr)
 
-            FMCommon.AddTextboxColumnToDG(Me.dgPreishistorie, "colWert", m_Label_Column_Text, "Preis", 20, 80, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
-            FMCommon.AddDatumColumnToDG(Me.dgPreishistorie, "colVon", "gültig von", "preisvon", 120, DataGridViewAutoSizeColumnsMode.None, False, True, "", DataGridViewContentAlignment.MiddleLeft)
-            FMCommon.AddDatumColumnToDG(Me.dgPreishistorie, "colBis", "gültig bis", "preisbis", 120, DataGridViewAutoSizeColumnsMode.None, False, True, "", DataGridViewContentAlignment.MiddleLeft)
+            TORTERIO.BLL.FMCommon.AddTextboxColumnToDG(Me.dgPreishistorie, "colWert", m_Label_Column_Text, "Preis", 20, 80, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
+            TORTERIO.BLL.FMCommon.AddDatumColumnToDG(Me.dgPreishistorie, "colVon", "gültig von", "preisvon", 120, DataGridViewAutoSizeColumnsMode.None, False, True, "", DataGridViewContentAlignment.MiddleLeft)
+            TORTERIO.BLL.FMCommon.AddDatumColumnToDG(Me.dgPreishistorie, "colBis", "gültig bis", "preisbis", 120, DataGridViewAutoSizeColumnsMode.None, False, True, "", DataGridViewContentAlignment.MiddleLeft)
 
-            FMCommon.AddTextboxColumnToDG(Me.dgPreishistorie, "colAnmerkung", "Anmerkung", "Anmerkung", 2500, 10, DataGridViewAutoSizeColumnsMode.Fill, False, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
-            FMCommon.AddTextboxColumnToDG(Me.dgPreishistorie, "colTypWert", "Steigerung", "typwert", 20, 80, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
-            FMCommon.AddTextboxColumnToDG(Me.dgPreishistorie, "colTyp", "Typ", "typ", 20, 80, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
-            FMCommon.AddCmbBoxColumnToDG(Me.dgPreishistorie, "colDGTyp", "Typ", "typ", 100, dt, "wert", "ID", DataGridViewAutoSizeColumnsMode.None, False, True, "", DataGridViewContentAlignment.NotSet)
+            TORTERIO.BLL.FMCommon.AddTextboxColumnToDG(Me.dgPreishistorie, "colAnmerkung", "Anmerkung", "Anmerkung", 2500, 10, DataGridViewAutoSizeColumnsMode.Fill, False, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
+            TORTERIO.BLL.FMCommon.AddTextboxColumnToDG(Me.dgPreishistorie, "colTypWert", "Steigerung", "typwert", 20, 80, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
+            TORTERIO.BLL.FMCommon.AddTextboxColumnToDG(Me.dgPreishistorie, "colTyp", "Typ", "typ", 20, 80, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
+            TORTERIO.BLL.FMCommon.AddCmbBoxColumnToDG(Me.dgPreishistorie, "colDGTyp", "Typ", "typ", 100, dt, "wert", "ID", DataGridViewAutoSizeColumnsMode.None, False, True, "", DataGridViewContentAlignment.NotSet)
 
-            FMCommon.AddDeleteColumnToDG(Me.dgPreishistorie)
+            TORTERIO.BLL.FMCommon.AddDeleteColumnToDG(Me.dgPreishistorie)
 
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(FPreishistorie), "Fehler beim Laden der Struktur " & ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(FPreishistorie), "Fehler beim Laden der Struktur " & ex.Message, ex)
         End Try
     End Sub
 
@@ -89,7 +89,7 @@ Public Class FPreishistorie
             dgPreishistorie.DataSource = m_dt
 
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(FPreishistorie), "Fehler beim Laden der Daten " & ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(FPreishistorie), "Fehler beim Laden der Daten " & ex.Message, ex)
         End Try
     End Sub
 
@@ -102,7 +102,7 @@ Public Class FPreishistorie
                 cmdSave.Enabled = False
             End If
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(FPreishistorie), "Fehler beim Laden der Rechte" & ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(FPreishistorie), "Fehler beim Laden der Rechte" & ex.Message, ex)
         End Try
 
     End Sub
@@ -126,7 +126,7 @@ Public Class FPreishistorie
             End If
 
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(FPreishistorie), "Fehler" & ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(FPreishistorie), "Fehler" & ex.Message, ex)
         End Try
     End Sub
 
@@ -155,7 +155,7 @@ Public Class FPreishistorie
             cmdSave.Enabled = False
 
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(FPreishistorie), "Fehler beim Speichern " & ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(FPreishistorie), "Fehler beim Speichern " & ex.Message, ex)
         End Try
     End Sub
 
@@ -163,7 +163,7 @@ Public Class FPreishistorie
         Try
             Close()
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(FPreishistorie), "Fehler beim Schließen des Fenster " & vbNewLine & ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(FPreishistorie), "Fehler beim Schließen des Fenster " & vbNewLine & ex.Message, ex)
         End Try
 
     End Sub
@@ -186,7 +186,7 @@ Public Class FPreishistorie
             End If
 
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(FPreishistorie), " " & vbNewLine & ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(FPreishistorie), " " & vbNewLine & ex.Message, ex)
         End Try
     End Sub
 
@@ -234,7 +234,7 @@ Public Class FPreishistorie
             End If
 
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(FPreishistorie), "Fehler " & ex.Message, ex)
+            TORTERIO.LogHandler.ShowError(GetType(FPreishistorie), "Fehler " & ex.Message, ex)
         End Try
 
     End Sub

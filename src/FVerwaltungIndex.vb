@@ -74,11 +74,11 @@ Public Class FVerwaltungIndex
     ''' yyyyMMddHHmmss string that Speichern writes.
     ''' </summary>
     Private Function GetIndexRemindDate() As DateTime?
-        Dim eventId = PM.Runtime.ClientInterface.PMClient.GetEventId(m_ds, "ProzessDokumente", "IndexInputRemind", "")
+        Dim eventId = TORTERIO.PM.Runtime.ClientInterface.PMClient.GetEventId(m_ds, "ProzessDokumente", "IndexInputRemind", "")
         If Not IsSomething(eventId) Then
             Return Nothing
         End If
-        Dim dateString = PM.Runtime.ClientInterface.PMClient.GetEventParam(Of String)(m_ds, eventId)
+        Dim dateString = TORTERIO.PM.Runtime.ClientInterface.PMClient.GetEventParam(Of String)(m_ds, eventId)
         Return FromX14Date(dateString)
     End Function
     Private Sub LoadComboBasisJahreToIndexart()
@@ -189,9 +189,9 @@ Public Class FVerwaltungIndex
             ' unchecked, the event is aborted. Both use the same process and event names that
             ' GetIndexRemindDate reads.
             If chkIndexRemind.Checked Then
-                PM.Runtime.ClientInterface.PMClient.CreateEventAbortExsisting(m_ds, "ProzessDokumente", "IndexInputRemind", "", dtpIndexRemind.Value.ToString("yyyyMMddHHmmss"), DRARALIOSecurityProvider.CurrentUser.ID)
+                TORTERIO.PM.Runtime.ClientInterface.PMClient.CreateEventAbortExsisting(m_ds, "ProzessDokumente", "IndexInputRemind", "", dtpIndexRemind.Value.ToString("yyyyMMddHHmmss"), DRARALIOSecurityProvider.CurrentUser.ID)
             Else
-                PM.Runtime.ClientInterface.PMClient.AbortEvent(m_ds, "ProzessDokumente", "IndexInputRemind", "")
+                TORTERIO.PM.Runtime.ClientInterface.PMClient.AbortEvent(m_ds, "ProzessDokumente", "IndexInputRemind", "")
             End If
             ' Reached only if every update and event call succeeded. After any failure, Save stays
             ' enabled.

@@ -45,7 +45,7 @@ Imports CommonUIControls
 #End Region
 
 Partial Public Class VertragMain
-    Inherits AbstractPlugInUC
+    Inherits TORTERIO.PlugInLib.AbstractPlugInUC
 
 #Region "Klassenvariablen"
 
@@ -62,7 +62,7 @@ Partial Public Class VertragMain
         Try
 
             Dim texte As New Dictionary(Of String, String)
-            texte = ISH.BLL.FMCommon.GetIndividuelleModulText(m_datasource, "ProzessDokumente")
+            texte = TORTERIO.BLL.FMCommon.GetIndividuelleModulText(m_datasource, "ProzessDokumente")
 
 
             p_PlugInUeberschrift = texte("PlugInUeberschrift")
@@ -73,8 +73,8 @@ Partial Public Class VertragMain
 
             ' The tab is renamed only outside the WI mode, and only if the plug-in is
             ' registered under the full type name of VertragMain.
-            If Not m_FromWI AndAlso ISH.PlugInLib.PlugInManager.Instance.PlugIns.ContainsKey(GetType(VertragMain).FullName) Then
-                ISH.PlugInLib.PlugInManager.Instance.PlugIns(GetType(VertragMain).FullName).TabName = p_PlugInUeberschrift
+            If Not m_FromWI AndAlso TORTERIO.PlugInLib.PlugInManager.Instance.PlugIns.ContainsKey(GetType(VertragMain).FullName) Then
+                TORTERIO.PlugInLib.PlugInManager.Instance.PlugIns(GetType(VertragMain).FullName).TabName = p_PlugInUeberschrift
             End If
 
         Catch ex As Exception
@@ -151,7 +151,7 @@ Partial Public Class VertragMain
 
 
             Dim Typen As DataTable = Dblayer.GetVTypen(m_datasource)
-            ISH.BLL.FMCommon.InsertLeerzeileToDatatable(Typen, "typ", "typ", "Bitte wählen")
+            TORTERIO.BLL.FMCommon.InsertLeerzeileToDatatable(Typen, "typ", "typ", "Bitte wählen")
             ' ValueMember is set before DataSource so the binding uses "typ" as soon as the
             ' table is assigned.
             cbTyp.ValueMember = "typ"
@@ -420,7 +420,7 @@ where bearbeiter is not null and len(bearbeiter) > 0 order by ident"
 
             ' Group membership is read fresh from the data source on every call. It applies
             ' whether or not the user may write.
-            Dim lGroupIds As HashSet(Of Integer) = ISH.BLL.FMCommon.GetGroupIdsByUserID(m_datasource, LROOESecurityProvider.CurrentUser.ID)
+            Dim lGroupIds As HashSet(Of Integer) = TORTERIO.BLL.FMCommon.GetGroupIdsByUserID(m_datasource, DRARALIOSecurityProvider.CurrentUser.ID)
 
             ' Only members of group GroupID_RKVAdmin see the first filter entry "Alle
             ' Verträge". This relies on LoadComboCheck having added the entries first;

@@ -29,7 +29,7 @@ Partial Public Class VertragMain
                 Dim im As New TORTERIO.BLL.InsertUpateManager(ds, "T_liegenschaft")
                 ' Numbers the property ids from 1, left-padded to six digits: 1 gives "000001" and
                 ' 42 gives "000042". From 1000000 on, only the last six digits are kept.
-                Dim liegid = Right("0000000" & i, 6)
+                Dim liegid = Strings.Right("0000000" & i, 6)
                 im.AddDataParameter("liegid", liegid)
                 im.AddDataParameter("wirtschaftskoerper", row("Wirtschaftseinheit"))
                 im.AddDataParameter("PLZ", 4020)
@@ -45,7 +45,7 @@ Partial Public Class VertragMain
             i = 0
             For Each row As DataRow In dt.Rows
                 Dim im As New TORTERIO.BLL.InsertUpateManager(ds, "LDB_TBLBenuetzArt")
-                Dim art = Right("00" & i, 2)
+                Dim art = Strings.Right("00" & i, 2)
                 im.AddDataParameter("BENUETZARTNR", art)
                 im.AddDataParameter("BENUETZARTBEZ", row("art"))
                 im.AddDataParameter("BENUETZARTKURZBEZ", row("art"))
@@ -113,7 +113,7 @@ Partial Public Class VertragMain
                     Dim newnunr As String = CStr(TORTERIO.BLL.FMCommon.GetMaxAutoIDFromTable(ds, "LDB_TBLNutzung", "nunr"))
                     ' The next number is the current maximum plus one, kept to its last three
                     ' digits: a maximum of 41 gives "042". The maximum must convert to a number.
-                    newnunr = Right("00" & (CType(newnunr, Double) + 1), 3)
+                    newnunr = Strings.Right("00" & (CType(newnunr, Double) + 1), 3)
                     Dim s = "insert into LDB_TBLNutzung (nunr,nubez,status,anmerkung) values" & vbCrLf
                     s = s & "('" & Replace(newnunr, "'", "''") & "','" & Replace(Nutzung, "'", "''") & "','AKT','" & Replace(Nutzung, "'", "''") & "')"
                     ' The insert runs through RunQuery, so the new NUNR is read back by running

@@ -9,8 +9,8 @@ Partial Class VertragMain
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(VertragMain))
         Dim DataGridViewCellStyle2 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
-        Dim CheckBoxProperties8 As ISH.CheckBoxComboBox.CheckBoxProperties = New ISH.CheckBoxComboBox.CheckBoxProperties()
-        Dim CheckBoxProperties9 As ISH.CheckBoxComboBox.CheckBoxProperties = New ISH.CheckBoxComboBox.CheckBoxProperties()
+        Dim CheckBoxProperties8 As TORTERIO.CheckBoxComboBox.CheckBoxProperties = New TORTERIO.CheckBoxComboBox.CheckBoxProperties()
+        Dim CheckBoxProperties9 As TORTERIO.CheckBoxComboBox.CheckBoxProperties = New TORTERIO.CheckBoxComboBox.CheckBoxProperties()
         Dim DataGridViewCellStyle5 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Dim DataGridViewCellStyle6 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Me.panTop = New System.Windows.Forms.Panel()
@@ -20,8 +20,8 @@ Partial Class VertragMain
         Me.btUnloadFilter = New System.Windows.Forms.Button()
         Me.btLoadFilter = New System.Windows.Forms.Button()
         Me.FlowLayoutPanel2 = New System.Windows.Forms.FlowLayoutPanel()
-        Me.DataGridFilterBox1 = New ISH.DataGridFilterBox()
-        Me.dgVertrag = New ISH.ADGV.AdvancedDataGridView()
+        Me.DataGridFilterBox1 = New TORTERIO.DataGridFilterBox()
+        Me.dgVertrag = New TORTERIO.ADGV.AdvancedDataGridView()
         Me.cmnuSelect = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.HinfzufügenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HinfzufuegenAIToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -50,9 +50,9 @@ Partial Class VertragMain
         Me.cmdSaveEinstellungen = New System.Windows.Forms.Button()
         Me.FlowLayoutPanel1 = New System.Windows.Forms.FlowLayoutPanel()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
-        Me.cmbCheck = New ISH.CheckBoxComboBox.CheckBoxComboBox()
+        Me.cmbCheck = New TORTERIO.CheckBoxComboBox.CheckBoxComboBox()
         Me.cbTyp = New System.Windows.Forms.ComboBox()
-        Me.cmbCheckBearbeiter = New ISH.CheckBoxComboBox.CheckBoxComboBox()
+        Me.cmbCheckBearbeiter = New TORTERIO.CheckBoxComboBox.CheckBoxComboBox()
         Me.PictureBox2 = New System.Windows.Forms.PictureBox()
         Me.PictureBox3 = New System.Windows.Forms.PictureBox()
         Me.lbAuftragswert = New System.Windows.Forms.Label()
@@ -68,7 +68,7 @@ Partial Class VertragMain
         Me.DataGridViewTextBoxColumn5 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DataGridViewTextBoxColumn6 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DataGridViewTextBoxColumn7 = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.hlp = New ISH.BLL.ISHHelpProvider()
+        Me.hlp = New TORTERIO.BLL.TORTERIOHelpProvider()
         Me.panTop.SuspendLayout()
         Me.panMain.SuspendLayout()
         CType(Me.panVertrag, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -214,16 +214,16 @@ Partial Class VertragMain
         Me.dgVertrag.ColumnHeadersBorderStyle = System.Windows.Forms.DataGridViewHeaderBorderStyle.None
         Me.dgVertrag.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.dgVertrag.ContextMenuStrip = Me.cmnuSelect
-        Me.dgVertrag.DefaultCellBehavior = ISH.ADGV.ADGVColumnHeaderCellBehavior.DropDownMenu
+        Me.dgVertrag.DefaultCellBehavior = TORTERIO.ADGV.ADGVColumnHeaderCellBehavior.DropDownMenu
         DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle2.BackColor = System.Drawing.Color.White
         DataGridViewCellStyle2.Font = New System.Drawing.Font("Arial", 9.0!)
-        DataGridViewCellStyle2.ForeColor = ISH.ISH_Theming.Theming.CurrentTheme.TextColor
-        DataGridViewCellStyle2.SelectionBackColor = ISH.ISH_Theming.Theming.CurrentTheme.AccentColor
+        DataGridViewCellStyle2.ForeColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.TextColor
+        DataGridViewCellStyle2.SelectionBackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.AccentColor
         DataGridViewCellStyle2.SelectionForeColor = System.Drawing.Color.White
         DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
         Me.dgVertrag.DefaultCellStyle = DataGridViewCellStyle2
-        Me.dgVertrag.DefaultDateTimeGrouping = ISH.ADGV.ADGVFilterMenuDateTimeGrouping.Advanced
+        Me.dgVertrag.DefaultDateTimeGrouping = TORTERIO.ADGV.ADGVFilterMenuDateTimeGrouping.Advanced
         Me.dgVertrag.EnableHeadersVisualStyles = False
         Me.dgVertrag.Font = New System.Drawing.Font("Arial", 9.0!)
         Me.dgVertrag.GridColor = System.Drawing.Color.White

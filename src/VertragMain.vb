@@ -299,4 +299,22 @@ Partial Public Class VertragMain
     Friend WithEvents ToolStripSeparator6 As ToolStripSeparator
     Friend WithEvents cmnuMangeFilter As ToolStripMenuItem
 
+    ''' <summary>
+    ''' Fills the check-mark menu box like the detail's combo, with a blank first entry.
+    ''' </summary>
+    Private Sub LoadMenuPruefKZ()
+        Try
+            Dim dt As DataTable = Dblayer.LoadPruefkennzeichenData(m_datasource)
+            Dim dr As DataRow = dt.NewRow
+            dr("PruefKZ") = ""
+            dr("PruefKZName") = ""
+            dt.Rows.InsertAt(dr, 0)
+            cmnuVertrgspruefungkennzeichen.ComboBox.ValueMember = "PruefKZ"
+            cmnuVertrgspruefungkennzeichen.ComboBox.DisplayMember = "PruefKZName"
+            cmnuVertrgspruefungkennzeichen.ComboBox.DataSource = dt
+        Catch ex As Exception
+            LogHandler.ShowError(GetType(VertragMain), "Fehler beim Laden der Vertragsprüfungskennzeichen!", ex)
+        End Try
+    End Sub
+
 End Class

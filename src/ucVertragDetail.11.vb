@@ -301,7 +301,7 @@ Partial Public Class ucVertragDetail
             FAuswahl = New FAuswahl(m_ds, "Auswahl Liegenschaft", My.Resources.PlugInIcon, "Liegenschaftsauswahl", tb, dtSpalten, "liegid")
             FAuswahl.StartPosition = FormStartPosition.CenterParent
             FAuswahl.Mehrfachauswahl = True
-            FAuswahl.RueckgabeNumericOrString = BLL.EnumRueckgabeNumericOrString.RueckgabeString
+            FAuswahl.RueckgabeNumericOrString = BLL.EnumRueckgabeNumericOrString.[String]
             FAuswahl.ShowDialog()
 
             If FAuswahl.DialogResult = Windows.Forms.DialogResult.OK Then

@@ -6,7 +6,7 @@ Partial Public Class ucVertragDetail
     Inherits System.Windows.Forms.UserControl
 
     Private Sub tbKostenstelleZuweisen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim sp As New ISH.BLL.dtSpalten
+        Dim sp As New TORTERIO.BLL.dtSpalten
         Dim SqlString As String = "select ID, UGROUP, OGROUP, NAME, VERWANTWORTLICHE, BESCHREIBUNG from T_KOSTEN order by ID"
 
         sp.AddNeueSpalte("colName", "Name", "NAME", 80, DataGridViewAutoSizeColumnMode.None)
@@ -17,7 +17,7 @@ Partial Public Class ucVertragDetail
 
         ' "ID" is the key column the selection is read back from, so it must stay in the SELECT
         ' list above.
-        Dim f As New ISH.BLL.FAuswahl(m_ds, "Auswahl Kostenstelle", My.Resources.PlugInIcon, "Kostenstelle", SqlString, sp, "ID")
+        Dim f As New TORTERIO.BLL.FAuswahl(m_ds, "Auswahl Kostenstelle", My.Resources.PlugInIcon, "Kostenstelle", SqlString, sp, "ID")
         f.StartPosition = FormStartPosition.CenterParent
 
         If f.ShowDialog() = DialogResult.OK Then
@@ -40,11 +40,11 @@ Partial Public Class ucVertragDetail
         Try
             ' Both document handlers are identical except for this category argument (1352 here,
             ' 1351 below). Change shared settings in both.
-            Dim m_DocManager As New ISH.BLL.DRARALIO.FDoc(m_ds, Me.m_PluginManager, 1352, 1, CStr(m_VertragID), True)
-            m_DocManager.DocServerPath = ISH.PropertyService.Get(Of String)("RKVView.Documents.DocServerPath", "L:\RKVView_Dokumente")
-            m_DocManager.DocServerVerifyPath = ISH.PropertyService.Get(Of String)("RKVView.Documents.DocServerVerifyPath", "L:\RKVView_Dokumente\Verify")
-            m_DocManager.DocServerTimeOut = ISH.PropertyService.Get(Of Integer)("RKVView.Documents.Timeout", 120)
-            m_DocManager.DocServerUse = ISH.PropertyService.Get(Of Boolean)("RKVView.Documents.UseDocServer", True)
+            Dim m_DocManager As New TORTERIO.BLL.DRARALIO.FDoc(m_ds, Me.m_PluginManager, 1352, 1, CStr(m_VertragID), True)
+            m_DocManager.DocServerPath = TORTERIO.PropertyService.Get(Of String)("RKVView.Documents.DocServerPath", "L:\RKVView_Dokumente")
+            m_DocManager.DocServerVerifyPath = TORTERIO.PropertyService.Get(Of String)("RKVView.Documents.DocServerVerifyPath", "L:\RKVView_Dokumente\Verify")
+            m_DocManager.DocServerTimeOut = TORTERIO.PropertyService.Get(Of Integer)("RKVView.Documents.Timeout", 120)
+            m_DocManager.DocServerUse = TORTERIO.PropertyService.Get(Of Boolean)("RKVView.Documents.UseDocServer", True)
 
             m_DocManager.ShowAddLink = True
             m_DocManager.ShowEntfernenColumn = True
@@ -59,11 +59,11 @@ Partial Public Class ucVertragDetail
 
     Private Sub LinkLabel4_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
         Try
-            Dim m_DocManager As New ISH.BLL.DRARALIO.FDoc(m_ds, Me.m_PluginManager, 1351, 1, CStr(m_VertragID), True)
-            m_DocManager.DocServerPath = ISH.PropertyService.Get(Of String)("RKVView.Documents.DocServerPath", "L:\RKVView_Dokumente")
-            m_DocManager.DocServerVerifyPath = ISH.PropertyService.Get(Of String)("RKVView.Documents.DocServerVerifyPath", "L:\RKVView_Dokumente\Verify")
-            m_DocManager.DocServerTimeOut = ISH.PropertyService.Get(Of Integer)("RKVView.Documents.Timeout", 120)
-            m_DocManager.DocServerUse = ISH.PropertyService.Get(Of Boolean)("RKVView.Documents.UseDocServer", True)
+            Dim m_DocManager As New TORTERIO.BLL.DRARALIO.FDoc(m_ds, Me.m_PluginManager, 1351, 1, CStr(m_VertragID), True)
+            m_DocManager.DocServerPath = TORTERIO.PropertyService.Get(Of String)("RKVView.Documents.DocServerPath", "L:\RKVView_Dokumente")
+            m_DocManager.DocServerVerifyPath = TORTERIO.PropertyService.Get(Of String)("RKVView.Documents.DocServerVerifyPath", "L:\RKVView_Dokumente\Verify")
+            m_DocManager.DocServerTimeOut = TORTERIO.PropertyService.Get(Of Integer)("RKVView.Documents.Timeout", 120)
+            m_DocManager.DocServerUse = TORTERIO.PropertyService.Get(Of Boolean)("RKVView.Documents.UseDocServer", True)
 
             m_DocManager.ShowAddLink = True
             m_DocManager.ShowEntfernenColumn = True

@@ -18,7 +18,7 @@ Partial Public Class ucVertragDetail
     ''' </summary>
     Private Sub LoadLiefertermin()
         Try
-            Dim dtLiefertermin As DataTable = ISH.BLL.FMCommon.GetDistinctWerteAusEinerSpalte(m_ds, "liefertermintext", "T_PM_vertrag", "")
+            Dim dtLiefertermin As DataTable = TORTERIO.BLL.FMCommon.GetDistinctWerteAusEinerSpalte(m_ds, "liefertermintext", "T_PM_vertrag", "")
             cbLiefertermin.ValueMember = "Distinctwert"
             cbLiefertermin.DataSource = dtLiefertermin
 
@@ -29,7 +29,7 @@ Partial Public Class ucVertragDetail
 
     Private Sub LoadBezeichnung()
         Try
-            Dim dtBezeichnung As DataTable = ISH.BLL.FMCommon.GetDistinctWerteAusEinerSpalte(m_ds, "bezeichnung", "T_PM_doc", "")
+            Dim dtBezeichnung As DataTable = TORTERIO.BLL.FMCommon.GetDistinctWerteAusEinerSpalte(m_ds, "bezeichnung", "T_PM_doc", "")
             cbBezeichnung.ValueMember = "distinctwert"
             cbBezeichnung.DataSource = dtBezeichnung
 
@@ -44,7 +44,7 @@ Partial Public Class ucVertragDetail
 
     Private Sub LoadVertragsart()
         Try
-            Dim dtVertragsart As DataTable = ISH.BLL.FMCommon.GetDistinctWerteAusEinerSpalte(m_ds, "Vertragsart", "T_PM_vertrag", "")
+            Dim dtVertragsart As DataTable = TORTERIO.BLL.FMCommon.GetDistinctWerteAusEinerSpalte(m_ds, "Vertragsart", "T_PM_vertrag", "")
             cbVertragsart.ValueMember = "Distinctwert"
             cbVertragsart.DataSource = dtVertragsart
 
@@ -61,7 +61,7 @@ Partial Public Class ucVertragDetail
 
     Private Sub LoadVertragsbereich()
         Try
-            Dim dtVertragsbereich As DataTable = ISH.BLL.FMCommon.GetDistinctWerteAusEinerSpalte(m_ds, "Vertragsbereich", "T_PM_vertrag", "")
+            Dim dtVertragsbereich As DataTable = TORTERIO.BLL.FMCommon.GetDistinctWerteAusEinerSpalte(m_ds, "Vertragsbereich", "T_PM_vertrag", "")
             cbVertragsbereich.ValueMember = "Distinctwert"
             cbVertragsbereich.DataSource = dtVertragsbereich
 
@@ -73,7 +73,7 @@ Partial Public Class ucVertragDetail
 
     Private Sub LoadJahrsvolumen()
         Try
-            Dim dtVertragsvolumen As DataTable = ISH.BLL.FMCommon.GetDistinctWerteAusEinerSpalte(m_ds, "Jahresvolumen", "T_PM_vertrag", "")
+            Dim dtVertragsvolumen As DataTable = TORTERIO.BLL.FMCommon.GetDistinctWerteAusEinerSpalte(m_ds, "Jahresvolumen", "T_PM_vertrag", "")
             cbJahresvolumen.ValueMember = "Distinctwert"
             cbJahresvolumen.DataSource = dtVertragsvolumen
 
@@ -85,7 +85,7 @@ Partial Public Class ucVertragDetail
 
     Private Sub LoadWiederkehrende()
         Try
-            Dim dtWiederkehrendeZahlung As DataTable = ISH.BLL.FMCommon.GetDistinctWerteAusEinerSpalte(m_ds, "wiederkehrendeZahlung", "T_PM_vertrag", "")
+            Dim dtWiederkehrendeZahlung As DataTable = TORTERIO.BLL.FMCommon.GetDistinctWerteAusEinerSpalte(m_ds, "wiederkehrendeZahlung", "T_PM_vertrag", "")
             cbWiederkehrendeZahlung.ValueMember = "Distinctwert"
             cbWiederkehrendeZahlung.DataSource = dtWiederkehrendeZahlung
 
@@ -97,7 +97,7 @@ Partial Public Class ucVertragDetail
 
     Private Sub LoadZustaendigePerson()
         Try
-            Dim dtZustaendigePerson As DataTable = ISH.BLL.FMCommon.GetDistinctWerteAusEinerSpalte(m_ds, "zustaendigePerson", "T_PM_vertrag", "")
+            Dim dtZustaendigePerson As DataTable = TORTERIO.BLL.FMCommon.GetDistinctWerteAusEinerSpalte(m_ds, "zustaendigePerson", "T_PM_vertrag", "")
             cbZustaendigePerson.ValueMember = "Distinctwert"
             cbZustaendigePerson.DataSource = dtZustaendigePerson
 
@@ -109,7 +109,7 @@ Partial Public Class ucVertragDetail
 
     Private Sub LoadTypen()
         Try
-            Dim dtTypen As DataTable = ISH.BLL.FMCommon.GetDistinctWerteAusEinerSpalte(m_ds, "typ", "T_PM_doc", "")
+            Dim dtTypen As DataTable = TORTERIO.BLL.FMCommon.GetDistinctWerteAusEinerSpalte(m_ds, "typ", "T_PM_doc", "")
             cbTyp.ValueMember = "Distinctwert"
             cbTyp.DataSource = dtTypen
 
@@ -124,7 +124,7 @@ Partial Public Class ucVertragDetail
 
     Private Sub LoadBeendigungsgrund()
         Try
-            Dim dtBeendigung As DataTable = ISH.BLL.FMCommon.GetDistinctWerteAusEinerSpalte(m_ds, "beendigungsgrund", "T_PM_vertrag", "")
+            Dim dtBeendigung As DataTable = TORTERIO.BLL.FMCommon.GetDistinctWerteAusEinerSpalte(m_ds, "beendigungsgrund", "T_PM_vertrag", "")
             cbBeendigungsgrund.ValueMember = "Distinctwert"
             cbBeendigungsgrund.DataSource = dtBeendigung
 
@@ -168,7 +168,7 @@ Partial Public Class ucVertragDetail
     Private Sub cmdBearbeiter_Click(sender As Object, e As EventArgs)
         ' Tag holds the personnel numbers and is passed in as the preselection. Text shows the
         ' matching names. Both are set only when the dialog returns OK.
-        Dim selector As New PersonSelector(CStr(txtBearbeiter.Tag), 1, m_ds, , , , )
+        Dim selector As New TORTERIO.BLL.Persons.PersonSelector(CStr(txtBearbeiter.Tag), 1, m_ds, , , , )
         If selector.ShowSelector(Me) = DialogResult.OK Then
             txtBearbeiter.Tag = selector.PNRs
             txtBearbeiter.Text = selector.Names
@@ -176,7 +176,7 @@ Partial Public Class ucVertragDetail
     End Sub
 
     Private Sub cmdProjektleiter_Click(sender As Object, e As EventArgs)
-        Dim selector As New PersonSelector(CStr(tbProjektleiter.Tag), 5, m_ds, , , , )
+        Dim selector As New TORTERIO.BLL.Persons.PersonSelector(CStr(tbProjektleiter.Tag), 5, m_ds, , , , )
         If selector.ShowSelector(Me) = DialogResult.OK Then
             tbProjektleiter.Tag = selector.PNRs
             tbProjektleiter.Text = selector.Names
@@ -193,7 +193,7 @@ Partial Public Class ucVertragDetail
 
     Private Sub cmdAuswahl_Click(sender As Object, e As EventArgs)
         Try
-            Dim colAnzeigen As New dtSpalten
+            Dim colAnzeigen As New TORTERIO.BLL.dtSpalten
             colAnzeigen.AddNeueSpalte("colGewerk", "Gewerk", "gewerk", 80)
             colAnzeigen.AddNeueSpalte("colLiegenschaft", "Liegenschaft", "liegenschaft", 80)
             colAnzeigen.AddNeueSpalte("colFirma", "Firmenname", "firma", 120, DataGridViewAutoSizeColumnMode.Fill)
@@ -209,7 +209,7 @@ Partial Public Class ucVertragDetail
                               "  left Join [T_LIEGENSCHAFT] Lieg" & vbNewLine & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab &
                               "ON firma.LiegID = lieg.LIEGID where (geloescht is null or geloescht = 0) order by lieg.wirtschaftskoerper, firma.firma" & vbNewLine &
                               vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab
-            Dim auswahl As New FAuswahl(m_ds, "Auswahl Auftragnehemer", My.Resources.PlugInIcon, "Auftragnehmer", sSQL, colAnzeigen, "Autoid")
+            Dim auswahl As New TORTERIO.BLL.FAuswahl(m_ds, "Auswahl Auftragnehemer", My.Resources.PlugInIcon, "Auftragnehmer", sSQL, colAnzeigen, "Autoid")
             auswahl.StartPosition = FormStartPosition.CenterParent
             If auswahl.ShowDialog() = DialogResult.OK Then
                 ' An AuswahlID of 0 is passed to the combo as -1, so the selection is set to -1
@@ -292,7 +292,7 @@ Partial Public Class ucVertragDetail
         Try
             VertragMain.AddTextboxColumnToDG(dgOption, "colOptionVon", "Zeitraum Von", "optionvon", 10, 150, DataGridViewAutoSizeColumnsMode.None)
             VertragMain.AddTextboxColumnToDG(dgOption, "colOptionBis", "Zeitraum Bis", "optionbis", 10, 150, DataGridViewAutoSizeColumnsMode.None)
-            VertragMain.AddCheckboxColumn(dgOption, "colOption", "Option ziehen", "optiongezogen", 140)
+            VertragMain.AddCheckboxColumn(dgOption, "colOption", "Option ziehen", "optiongezogen", 140, False)
             VertragMain.AddDeleteColumn(dgOption)
             VertragMain.AddTextboxColumnToDG(dgOption, "colAutoid", "AUTOID", "autoid", 10, 10, DataGridViewAutoSizeColumnsMode.None, True, False)
         Catch ex As Exception

@@ -64,17 +64,17 @@ Partial Public Class ucVertragDetail
 
     Private Sub LoadDokumentStruktur()
         Try
-            AddLinkColumnToDG(dgDokumente, "colBezeichnung", "Bezeichnung", "bezeichnung", 250, DataGridViewAutoSizeColumnsMode.Fill, True, True, "", Nothing)
+            VertragMain.AddLinkColumnToDG(dgDokumente, "colBezeichnung", "Bezeichnung", "bezeichnung", 250, DataGridViewAutoSizeColumnsMode.Fill, True, True, "", Nothing)
             dgDokumente.Columns("colBezeichnung").SortMode = DataGridViewColumnSortMode.Automatic
 
-            AddTextboxColumnToDG(dgDokumente, "colAZ", "AZ", "az", 100, 100, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.NotSet, Nothing)
-            AddTextboxColumnToDG(dgDokumente, "colDatumVertrag", "Datum", "datum_vertrag", 80, 100, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.NotSet, Nothing)
+            VertragMain.AddTextboxColumnToDG(dgDokumente, "colAZ", "AZ", "az", 100, 100, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.NotSet, Nothing)
+            VertragMain.AddTextboxColumnToDG(dgDokumente, "colDatumVertrag", "Datum", "datum_vertrag", 80, 100, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.NotSet, Nothing)
 
-            AddTextboxColumnToDG(dgDokumente, "colSchlagwort", "Schlagwörter", "Schlagwoerter", 80, 180, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.NotSet, Nothing)
-            AddTextboxColumnToDG(dgDokumente, "colSchlagwort2", "Dokumentenart", "Schlagwoerter2", 80, 180, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.NotSet, Nothing)
-            AddTextboxColumnToDG(dgDokumente, "colDatumBeginn", "Datum Beginn", "datum_beginn", 80, 100, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.NotSet, Nothing)
-            AddTextboxColumnToDG(dgDokumente, "colDatumEnde", "Datum Ende", "datum_ende", 80, 100, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.NotSet, Nothing)
-            AddTextboxColumnToDG(dgDokumente, "colDatumErinnerung", "Datum Erinnerung", "datum_erinnerung", 80, 100, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.NotSet, Nothing)
+            VertragMain.AddTextboxColumnToDG(dgDokumente, "colSchlagwort", "Schlagwörter", "Schlagwoerter", 80, 180, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.NotSet, Nothing)
+            VertragMain.AddTextboxColumnToDG(dgDokumente, "colSchlagwort2", "Dokumentenart", "Schlagwoerter2", 80, 180, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.NotSet, Nothing)
+            VertragMain.AddTextboxColumnToDG(dgDokumente, "colDatumBeginn", "Datum Beginn", "datum_beginn", 80, 100, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.NotSet, Nothing)
+            VertragMain.AddTextboxColumnToDG(dgDokumente, "colDatumEnde", "Datum Ende", "datum_ende", 80, 100, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.NotSet, Nothing)
+            VertragMain.AddTextboxColumnToDG(dgDokumente, "colDatumErinnerung", "Datum Erinnerung", "datum_erinnerung", 80, 100, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.NotSet, Nothing)
 
             Dim imgcolskip As New DataGridViewImageColumn
             imgcolskip.Image = My.Resources.verschieben
@@ -86,11 +86,11 @@ Partial Public Class ucVertragDetail
 
             ' Hidden data columns. colDocID is read by the move handler, and colAutoId is bound to
             ' categoryid, not to an autoid field.
-            AddTextboxColumnToDG(dgDokumente, "colAutoId", "autoid", "categoryid", 100, 10, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.NotSet, Nothing)
-            AddTextboxColumnToDG(dgDokumente, "colPath", "Path", "Path", 100, 10, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.NotSet, Nothing)
-            AddTextboxColumnToDG(dgDokumente, "colExt", "ext", "ext", 100, 10, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.NotSet, Nothing)
-            AddTextboxColumnToDG(dgDokumente, "colName", "name", "name", 100, 10, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.NotSet, Nothing)
-            AddTextboxColumnToDG(dgDokumente, "colDocID", "DocID", "docid", 100, 10, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.NotSet, Nothing)
+            VertragMain.AddTextboxColumnToDG(dgDokumente, "colAutoId", "autoid", "categoryid", 100, 10, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.NotSet, Nothing)
+            VertragMain.AddTextboxColumnToDG(dgDokumente, "colPath", "Path", "Path", 100, 10, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.NotSet, Nothing)
+            VertragMain.AddTextboxColumnToDG(dgDokumente, "colExt", "ext", "ext", 100, 10, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.NotSet, Nothing)
+            VertragMain.AddTextboxColumnToDG(dgDokumente, "colName", "name", "name", 100, 10, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.NotSet, Nothing)
+            VertragMain.AddTextboxColumnToDG(dgDokumente, "colDocID", "DocID", "docid", 100, 10, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.NotSet, Nothing)
 
             Dim imgcol5 As New DataGridViewImageColumn
             imgcol5.Image = My.Resources.Download
@@ -111,9 +111,9 @@ Partial Public Class ucVertragDetail
     Private Sub cmdAddDokument_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' A contract without a property assignment (empty m_rkvid) cannot receive documents.
         If m_rkvid <> String.Empty Then
-            Dim sp As Secure.Interface.DRARALIOSecurityPolicy
+            Dim sp As DRARALIO.DRARALIOSecurityPolicy
 
-            Dim sakg As Secure.Interface.DRARALIOSecurityPolicy
+            Dim sakg As DRARALIO.DRARALIOSecurityPolicy
 
             ' Policies opened from WI use the "_DOX" variants. Write access is granted if either
             ' the project-dependent or the general policy allows it.

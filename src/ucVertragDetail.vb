@@ -33,7 +33,7 @@ Partial Public Class ucVertragDetail
     Friend WithEvents TabBemerkung As System.Windows.Forms.TabPage
     Friend WithEvents tbBemerkung As System.Windows.Forms.TextBox
     Friend WithEvents TabDokumente As System.Windows.Forms.TabPage
-    Friend WithEvents dgDokumente As ISH.ISH_DataGridView
+    Friend WithEvents dgDokumente As TORTERIO.TORTERIO_DataGridView
     Friend WithEvents TabAuftragnehmer As System.Windows.Forms.TabPage
     Friend WithEvents TabDaten As System.Windows.Forms.TabPage
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
@@ -60,7 +60,7 @@ Partial Public Class ucVertragDetail
     ''' VB identifiers are case-insensitive, so TaBControl1 and TabControl1 name the same member.
     ''' Another declaration that differs only in letter case would clash with this one.
     ''' </summary>
-    Friend WithEvents TaBControl1 As ISH.ISH_TabControl
+    Friend WithEvents TaBControl1 As TORTERIO.TORTERIO_TabControl
     Friend WithEvents TabOptionZiehen As System.Windows.Forms.TabPage
     Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents FlowLayoutPanel2 As System.Windows.Forms.FlowLayoutPanel
@@ -69,13 +69,13 @@ Partial Public Class ucVertragDetail
     Friend WithEvents dtpOptionVon As System.Windows.Forms.DateTimePicker
     Friend WithEvents dtpOptionBis As System.Windows.Forms.DateTimePicker
     Friend WithEvents cmdAddOption As System.Windows.Forms.Button
-    Friend WithEvents dgOption As ISH.ISH_DataGridView
+    Friend WithEvents dgOption As TORTERIO.TORTERIO_DataGridView
     Friend WithEvents dtpNeuausschreibung As System.Windows.Forms.DateTimePicker
     Friend WithEvents Label14 As System.Windows.Forms.Label
     Friend WithEvents chkSichtbarFuerAlle As System.Windows.Forms.CheckBox
     Friend WithEvents cbBearbeiter As System.Windows.Forms.ComboBox
     Friend WithEvents TabVertraege As System.Windows.Forms.TabPage
-    Friend WithEvents dgVertrag As ISH.ISH_DataGridView
+    Friend WithEvents dgVertrag As TORTERIO.TORTERIO_DataGridView
     Friend WithEvents cmdAddVertrag As System.Windows.Forms.Button
     Friend WithEvents TableLayoutPanel3 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents Label7 As System.Windows.Forms.Label
@@ -115,7 +115,7 @@ Partial Public Class ucVertragDetail
     Friend WithEvents Label23 As System.Windows.Forms.Label
     Friend WithEvents tbOrt As System.Windows.Forms.TextBox
     Friend WithEvents tbPLZ As System.Windows.Forms.TextBox
-    Friend WithEvents dgAnsprechpartner As ISH.ISH_DataGridView
+    Friend WithEvents dgAnsprechpartner As TORTERIO.TORTERIO_DataGridView
     Friend WithEvents cmdFirmaEdit As System.Windows.Forms.Button
     Friend WithEvents Panel3 As System.Windows.Forms.Panel
     Friend WithEvents txtBearbeiter As System.Windows.Forms.TextBox
@@ -173,10 +173,10 @@ Partial Public Class ucVertragDetail
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents SplitContainer2 As System.Windows.Forms.SplitContainer
     Friend WithEvents FlowLayoutPanel8 As System.Windows.Forms.FlowLayoutPanel
-    Friend WithEvents DataGridFilterBox1 As ISH.DataGridFilterBox
+    Friend WithEvents DataGridFilterBox1 As TORTERIO.DataGridFilterBox
     Friend WithEvents lbAnzahl As System.Windows.Forms.Label
     Friend WithEvents FlowLayoutPanel9 As System.Windows.Forms.FlowLayoutPanel
-    Friend WithEvents DataGridFilterBox2 As ISH.DataGridFilterBox
+    Friend WithEvents DataGridFilterBox2 As TORTERIO.DataGridFilterBox
     Friend WithEvents lbAnzahlVertrag As System.Windows.Forms.Label
     Friend WithEvents imgDataTree16 As System.Windows.Forms.ImageList
     Friend WithEvents cmdVertragstyp As System.Windows.Forms.Button
@@ -267,10 +267,10 @@ Partial Public Class ucVertragDetail
     Friend WithEvents tbVersicherungssumme As System.Windows.Forms.TextBox
     Friend WithEvents FlowLayoutPanel13 As System.Windows.Forms.FlowLayoutPanel
     Friend WithEvents Label73 As System.Windows.Forms.Label
-    Friend WithEvents cmbVertragsrisiko As ISH.BLL.ComboLookupValues
+    Friend WithEvents cmbVertragsrisiko As TORTERIO.BLL.ComboLookupValues
     Friend WithEvents picVersicherungsTyp As System.Windows.Forms.PictureBox
     Friend WithEvents cmdAddVersTyp As System.Windows.Forms.Button
-    Friend WithEvents dgVertragsrisiko As ISH.ISH_DataGridView
+    Friend WithEvents dgVertragsrisiko As TORTERIO.TORTERIO_DataGridView
     Friend WithEvents tbPraemie As System.Windows.Forms.TextBox
     Friend WithEvents tbPraemienzahler As System.Windows.Forms.TextBox
     Friend WithEvents tbVerwaltendeAbt As System.Windows.Forms.TextBox
@@ -340,17 +340,17 @@ Partial Public Class ucVertragDetail
     Friend WithEvents cmsAnlagen As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents cmsZoomAnlage As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Label78 As System.Windows.Forms.Label
-    Friend WithEvents dgAnlagenzuw As ISH.ISH_DataGridView
+    Friend WithEvents dgAnlagenzuw As TORTERIO.TORTERIO_DataGridView
     Friend WithEvents TabLiegzuw As System.Windows.Forms.TabPage
     Friend WithEvents TableLayoutPanel16 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents dgZusLiegenschaft As ISH.ISH_DataGridView
+    Friend WithEvents dgZusLiegenschaft As TORTERIO.TORTERIO_DataGridView
     Friend WithEvents FlowLayoutPanel19 As System.Windows.Forms.FlowLayoutPanel
     Friend WithEvents cmbZusaetzlicheLiegenschaft As System.Windows.Forms.ComboBox
     Friend WithEvents cmdAddLiegenschaft As System.Windows.Forms.Button
     Friend WithEvents cmdSearchLiegenschaft As System.Windows.Forms.Button
     Friend WithEvents TabAuftraggeber As System.Windows.Forms.TabPage
     Friend WithEvents TableLayoutPanel17 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents dgAnsprechpartnerGeber As ISH.ISH_DataGridView
+    Friend WithEvents dgAnsprechpartnerGeber As TORTERIO.TORTERIO_DataGridView
     Friend WithEvents Label79 As System.Windows.Forms.Label
     Friend WithEvents tbFirmaGeber As System.Windows.Forms.TextBox
     Friend WithEvents Label128 As System.Windows.Forms.Label
@@ -373,7 +373,7 @@ Partial Public Class ucVertragDetail
     Friend WithEvents cmdReloadAuftragnehmer As System.Windows.Forms.Button
     Friend WithEvents cmdReloadAuftraggeber As System.Windows.Forms.Button
     Friend WithEvents cbBezeichnungUebersicht As System.Windows.Forms.ComboBox
-    Friend WithEvents dgfilterZusLiegenschaft As ISH.DataGridFilterBox
+    Friend WithEvents dgfilterZusLiegenschaft As TORTERIO.DataGridFilterBox
     Friend WithEvents cmsZusLiegenschaft As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents mnuDeleteZuwZusLiegenschaft As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Label151 As System.Windows.Forms.Label
@@ -410,7 +410,7 @@ Partial Public Class ucVertragDetail
     Friend WithEvents tbVersicherungPolizze As System.Windows.Forms.TextBox
     Friend WithEvents tbVersicherungArt As System.Windows.Forms.TextBox
     Friend WithEvents LinkLabel3 As System.Windows.Forms.LinkLabel
-    Friend WithEvents dgAuftraege As ISH.ADGV.AdvancedDataGridView
+    Friend WithEvents dgAuftraege As TORTERIO.ADGV.AdvancedDataGridView
     Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
     Friend WithEvents LinkLabel4 As System.Windows.Forms.LinkLabel
     Friend WithEvents Label168 As System.Windows.Forms.Label
@@ -439,14 +439,14 @@ Partial Public Class ucVertragDetail
     Friend WithEvents dtpBankgarantieVon As System.Windows.Forms.DateTimePicker
     Friend WithEvents nudBankgarantieHoehe As System.Windows.Forms.NumericUpDown
     Friend WithEvents tbBankgarantieAnmerkung As System.Windows.Forms.TextBox
-    Friend WithEvents trv As ISH.ISH_TreeView
-    Friend WithEvents trvVertrag As ISH.ISH_TreeView
+    Friend WithEvents trv As TORTERIO.TORTERIO_TreeView
+    Friend WithEvents trvVertrag As TORTERIO.TORTERIO_TreeView
     Friend WithEvents lbAnteileGB As System.Windows.Forms.Label
     Friend WithEvents tbAnteileGB As System.Windows.Forms.TextBox
 
 #Region "Declarations"
-    Private m_PluginManager As ISH.PlugInLib.PlugInManager
-    Private m_ds As ISHDataSource
+    Private m_PluginManager As TORTERIO.PlugInLib.PlugInManager
+    Private m_ds As TORTERIO.XMLStructure.TORTERIODataSource
     ''' <summary>
     ''' These three public IDs can be set from outside the control. They are 0 until assigned, so
     ''' code reading them cannot tell an unset ID from a stored 0.
@@ -543,7 +543,7 @@ Partial Public Class ucVertragDetail
     ''' This public field is not declared WithEvents, so no Handles clause can bind to its events;
     ''' handlers must be attached with AddHandler. It is Nothing until something assigns it.
     ''' </summary>
-    Public ContentChangedProvider As ISH.ControlContentChangedProvider
+    Public ContentChangedProvider As TORTERIO.ControlContentChangedProvider
 
     ''' <summary>
     ''' This is Nothing until assigned. In VB the = operator treats Nothing and an empty string as
@@ -608,5 +608,47 @@ Partial Public Class ucVertragDetail
     Private m_errPro As System.Windows.Forms.ErrorProvider
 
 #End Region
+
+    Public Sub New(ds As TORTERIO.XMLStructure.TORTERIODataSource, pluginManager As TORTERIO.PlugInLib.PlugInManager, FromWI As Boolean)
+        InitializeComponent()
+        m_ds = ds
+        m_PluginManager = pluginManager
+        m_FromWI = FromWI
+    End Sub
+
+    ''' <summary>
+    ''' When set, the editor comes from the PNR in txtBearbeiter.Tag instead of cbBearbeiter.
+    ''' </summary>
+    Public Property AssignHID As String
+        Get
+            Return m_AssignHID
+        End Get
+        Set(value As String)
+            m_AssignHID = value
+        End Set
+    End Property
+
+    Public Sub RowSelection(row As DataRow, loadNew As Boolean)
+        Throw New NotImplementedException()
+    End Sub
+
+    ''' <summary>
+    ''' Returns True when the caller must not go on (the user cancelled).
+    ''' </summary>
+    Public Function AskSaveChanges(ask As Boolean) As Boolean
+        Throw New NotImplementedException()
+    End Function
+
+    Public Sub ClearAllNotifications()
+        Throw New NotImplementedException()
+    End Sub
+
+    Private Sub AddCustomPreishistorien()
+        Throw New NotImplementedException()
+    End Sub
+
+    Private Function IsLiegDeletionAllowed() As Boolean
+        Throw New NotImplementedException()
+    End Function
 
 End Class
