@@ -5,4 +5,4 @@ cd "$(dirname "$0")"
 export MONO_IOMAP=all
 bash stubs/db.sh "${GARLAREN_DBNAME:-garlaren}"
 dotnet build -nologo -v q stubs/Host/Host.vbproj
-exec mono stubs/Host/bin/Debug/GarlaRenHost.exe
+exec mono stubs/Host/bin/Debug/GarlaRenHost.exe "$@"

@@ -17,40 +17,154 @@ Public Class Dblayer
     End Property
 
     Public Shared Function GetVTypen(ds As TORTERIODataSource) As DataTable
-        Throw New NotImplementedException()
+        Return ds.RunQuery("select distinct typ from t_pm_doc where typ is not null and typ <> '' order by typ")
     End Function
+
+    ''' <summary>
+    ''' The contract list: t_pm_doc with t_pm_vertrag and the derived columns. statusneu is "A" once
+    ''' the last exercised option's end, else the term's end, is reached, otherwise the stored status.
+    ''' Without alleVertraege only the rows of the ticked states are returned (none if none is ticked);
+    ''' zusatzFilter keeps those whose reminder is due; in WI mode or with a HID only the contracts
+    ''' assigned to that HID or below it; the date filter keeps terms that overlap the period.
+    ''' </summary>
     Public Shared Function GetVertraege(ds As TORTERIODataSource, vertragstyp As String, gueltig As Boolean, abgelaufen As Boolean, bearbeitung As Boolean, neuausschreibung As Boolean, zusatzFilter As Boolean, fromWI As Boolean, assignHID As String, alleVertraege As Boolean, datumVon As Date, datumBis As Date, datumFilterAktiv As Boolean, preisVon As Double, preisBis As Double, preisFilterAktiv As Boolean, laufzeitendeNichtBestaetigt As Boolean, showVersicherung As Boolean) As DataTable
-        Throw New NotImplementedException()
+        Dim idents = "(select string_agg(coalesce(rtrim(p.ident), s.pnr), ';') from dbo.spSplitString({0}, ';') s left join t_fms_person p on p.pnr = s.pnr and p.dvernr = '1')"
+        Dim sql = "select * from (select d.*, v.*, u.name as username, fn.firma as auftragnehmer, fg.firma as auftraggeber, l.wirtschaftskoerper, k.name as kostenstellename, " &
+            String.Format(idents, "d.bearbeiter") & " as ident, " & String.Format(idents, "v.zustaendigeperson") & " as fachabteilungzustaendigeperson, " &
+            "(select string_agg(cast(z.liegid as varchar), ',' order by z.liegid) from t_pm_vertrag_liegenschaft z where z.vertragsid = d.autoid) as zusliegids, " &
+            "(select string_agg(zl.wirtschaftskoerper, ', ' order by z.liegid) from t_pm_vertrag_liegenschaft z join t_liegenschaft zl on zl.liegid = z.liegid where z.vertragsid = d.autoid) as zusliegnames, " &
+            "(select cast(count(*) as integer) from t_pm_vertrag_auftrag a where a.vertragsid = d.autoid) as auflagencount, " &
+            "exists (select 1 from t_pm_option o where o.vertragsid = d.autoid and o.optiongezogen <> 0) as optiongezogen, o.optionbis, " &
+            "(select cast(count(*) as integer) from t_pm_option o where o.vertragsid = d.autoid and o.optiongezogen = 0 and o.optionbis >= current_date) as cntfaerbung, " &
+            "(select cast(sum(betrag) as double precision) from t_pm_doc_versicherung_kategorie vk where vk.vertragsid = d.autoid) as versicherungswert, " &
+            "case when coalesce(d.status, 'G') not in ('G', 'A') then d.status when coalesce(o.optionbis, d.laufzeitbis) <= current_date then 'A' else 'G' end as statusneu, " &
+            "to_char(d.neuausschreibung, 'YYYYMMDD') as neuausschreibung_filter, d.auftragswertnetto as aktuellerwert, cast(null as varchar(4)) as vgekuendigt, " &
+            "coalesce(to_char(d.liefertermin, 'YYYY-MM-DD'), v.liefertermintext) as liefertermin1, " &
+            "case when v.laufzeitanzahl > 0 then v.laufzeitanzahl || ' ' || coalesce(v.laufzeittext, '') end as verlaengerung " &
+            "from t_pm_doc d join t_pm_vertrag v on v.vertragsid = d.autoid " &
+            "left join (select vertragsid, max(optionbis) as optionbis from t_pm_option where optiongezogen <> 0 group by vertragsid) o on o.vertragsid = d.autoid " &
+            "left join sec_user u on u.id = d.chuid left join t_firmenverwaltung fn on fn.autoid = v.auftragnehmerid left join t_firmenverwaltung fg on fg.autoid = v.auftraggeberid " &
+            "left join t_liegenschaft l on cast(l.liegid as varchar) = split_part(d.rkvid, '-', 1) left join t_kosten k on k.id = v.kostenstelle) q where 1=1"
+        Dim p As New Dictionary(Of String, Object)
+        If vertragstyp <> "" AndAlso vertragstyp <> "Bitte wählen" Then sql &= " and typ = @typ" : p("typ") = vertragstyp
+        If Not showVersicherung Then sql &= " and coalesce(typ, '') <> 'Versicherungsevidenz'"
+        If Not alleVertraege Then
+            Dim states As New List(Of String) From {"1=0"}
+            If gueltig Then states.Add("statusneu = 'G'")
+            If abgelaufen Then states.Add("statusneu = 'A'")
+            If bearbeitung Then states.Add("inbearbeitung = 1")
+            If neuausschreibung Then states.Add("(neuausschreibung <= current_date and statusneu = 'G')")
+            If laufzeitendeNichtBestaetigt Then states.Add("coalesce(laufzeitendebestaetigt, 0) = 0")
+            sql &= " and (" & String.Join(" or ", states) & ")"
+        End If
+        If zusatzFilter Then sql &= " and erinnerungsdatum <= current_date"
+        If fromWI OrElse assignHID <> "" Then
+            sql &= " and autoid in (select doc_id from t_pm_doc_assign where hid = @hid or hid like @hid || '.%')"
+            p("hid") = If(assignHID, "")
+        End If
+        If datumFilterAktiv Then
+            sql &= " and (laufzeitvon is null or laufzeitvon <= @bis) and (laufzeitbis is null or laufzeitbis >= @von)"
+            p("von") = datumVon.Date : p("bis") = datumBis.Date
+        End If
+        If preisFilterAktiv Then sql &= " and auftragswert between @pvon and @pbis" : p("pvon") = preisVon : p("pbis") = preisBis
+        Dim dt = ds.RunQuery(sql & " order by autoid", p)
+        ' The flags the list and the detail compare with True are Boolean here.
+        For Each name In {"inbearbeitung", "vertraggekuendigt", "vertragbefristet"}
+            Dim old = dt.Columns(name)
+            Dim col = dt.Columns.Add(name & "_b", GetType(Boolean))
+            For Each r As DataRow In dt.Rows
+                r(col) = Not IsDBNull(r(old)) AndAlso CInt(r(old)) <> 0
+            Next
+            dt.Columns.Remove(old)
+            col.ColumnName = name
+        Next
+        Return dt
     End Function
+    ''' <summary>The newest contract's id (0 without contracts).</summary>
     Public Shared Function GetVertragsID(ds As TORTERIODataSource) As Integer
-        Throw New NotImplementedException()
+        Dim v = ds.RunQuery("select max(autoid) from t_pm_doc").Rows(0)(0)
+        Return If(IsDBNull(v), 0, CInt(v))
     End Function
     Public Shared Function GetDokumente(ds As TORTERIODataSource, kategorieID As Integer, rkvid As String, wortID As Integer, vertragID As Integer) As DataTable
-        Throw New NotImplementedException()
+        ' Documents filed under the contract's own key ("Doc", any case as in SQL Server) and documents assigned to it ("Zuweisung").
+        Dim cols = "d.docid, d.categoryid, d.name, d.bezeichnung, d.ext, d.path, d.az, d.schlagwoerter, d.schlagwoerter2, " &
+            "to_char(d.datum_vertrag, 'DD.MM.YYYY') as datum_vertrag, to_char(d.datum_beginn, 'DD.MM.YYYY') as datum_beginn, " &
+            "to_char(d.datum_ende, 'DD.MM.YYYY') as datum_ende, to_char(d.datum_erinnerung, 'DD.MM.YYYY') as datum_erinnerung, " &
+            "d.datum_vertrag as DTVertragSort, d.datum_beginn as DTBeginnSort, d.datum_ende as DTEndeSort, d.datum_erinnerung as DTErinnerungSort"
+        Return ds.RunQuery("select " & cols & ", 'Doc' as unterscheidung from t_doc_ext d where d.categoryid = @cat and d.wid = @wid and upper(d.key_value) = upper(@key) " &
+            "union all select " & cols & ", 'Zuweisung' from t_pm_doc_zuw z join t_doc_ext d on d.docid = z.docid " &
+            "where z.vertragsid = @vid and z.categoryid = @cat and z.wid = @wid order by DTVertragSort desc nulls last, bezeichnung",
+            New Dictionary(Of String, Object) From {{"cat", kategorieID}, {"wid", wortID}, {"key", "PMDoc-" & vertragID}, {"vid", vertragID}})
     End Function
+    ''' <summary>The contract's tables besides t_pm_doc, by key column; True where rows have their own autoid.</summary>
+    Private Shared ReadOnly VertragTabellen As New List(Of Tuple(Of String, String, Boolean)) From {
+        Tuple.Create("t_pm_vertrag", "vertragsid", False), Tuple.Create("t_pm_doc_zusatz", "vertragsid", False),
+        Tuple.Create("t_pm_option", "vertragsid", True), Tuple.Create("t_pm_vertrag_auftrag", "vertragsid", True),
+        Tuple.Create("t_pm_doc_versicherung_kategorie", "vertragsid", True), Tuple.Create("t_pm_vertrag_liegenschaft", "vertragsid", True),
+        Tuple.Create("t_pm_ansprechpartner_zuw", "vertragsid", False), Tuple.Create("t_pm_doc_zuw", "vertragsid", True),
+        Tuple.Create("t_pm_doc_assign", "doc_id", True)}
+
+    ''' <summary>Deletes the contract with its data (not its HID assignments: DeletePMtoVertrag).</summary>
     Public Shared Sub DeleteVertrag(ds As TORTERIODataSource, vertragID As Integer, typ As String)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery(String.Concat(VertragTabellen.Where(Function(t) t.Item2 = "vertragsid").Select(Function(t) "delete from " & t.Item1 & " where vertragsid = @id; ")) &
+            "delete from t_pm_doc where autoid = @id", New Dictionary(Of String, Object) From {{"id", vertragID}})
     End Sub
     Public Shared Sub DeletePMtoVertrag(ds As TORTERIODataSource, vertragID As Integer)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("delete from t_pm_doc_assign where doc_id = @id", New Dictionary(Of String, Object) From {{"id", vertragID}})
     End Sub
+    ''' <summary>A new contract with the data and assignments of the given one (not its documents), created by the current user.</summary>
     Public Shared Sub CopyVertrag(ds As TORTERIODataSource, vertragID As Integer)
-        Throw New NotImplementedException()
+        Dim sql = "with n as (insert into t_pm_doc select (jsonb_populate_record(null::t_pm_doc, to_jsonb(d) || jsonb_build_object('autoid', " &
+            "nextval(pg_get_serial_sequence('t_pm_doc', 'autoid')), 'crdat', now(), 'cruid', @uid, 'chdat', null, 'chuid', null))).* from t_pm_doc d where autoid = @id returning autoid)"
+        For Each t In VertragTabellen
+            sql &= ", c_" & t.Item1 & " as (insert into " & t.Item1 & " select (jsonb_populate_record(null::" & t.Item1 & ", to_jsonb(x) || jsonb_build_object('" & t.Item2 &
+                "', n.autoid" & If(t.Item3, ", 'autoid', nextval(pg_get_serial_sequence('" & t.Item1 & "', 'autoid'))", "") & "))).* from " & t.Item1 & " x, n where x." & t.Item2 & " = @id)"
+        Next
+        ds.RunQuery(sql & " select autoid from n", New Dictionary(Of String, Object) From {{"id", vertragID}, {"uid", DRARALIOSecurityProvider.CurrentUser.ID}})
     End Sub
+    ''' <summary>Stores the list's column filter under its name for the user; a filter of that name is replaced.</summary>
     Public Shared Sub InsertFilterIntoSchema(ds As TORTERIODataSource, filterName As String, filter As String, userID As Integer)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("delete from t_pm_filterschema where userid = @u and name = @n; insert into t_pm_filterschema (name, filter, userid) values (@n, @f, @u)",
+                            New Dictionary(Of String, Object) From {{"n", filterName}, {"f", If(filter, "")}, {"u", userID}})
+    End Sub
+    Public Shared Function GetFilterSchemata(ds As TORTERIODataSource, userID As Integer) As DataTable
+        Return ds.RunQuery("select id, name, filter from t_pm_filterschema where userid = @u order by name", New Dictionary(Of String, Object) From {{"u", userID}})
+    End Function
+    Public Shared Sub DeleteFilterSchema(ds As TORTERIODataSource, id As Integer)
+        ds.ExcecuteNonQuery("delete from t_pm_filterschema where id = @id", New Dictionary(Of String, Object) From {{"id", id}})
     End Sub
     Public Shared Function GetDokumenteZuVertraegen(ds As TORTERIODataSource, vertragIDs As String) As DataTable
-        Throw New NotImplementedException()
+        ' The contracts' own documents (key PMDoc-<id>) and those assigned to them; vertragIDs as "'12','15'".
+        Dim ids = vertragIDs.Split(","c).Select(Function(s) CInt(s.Trim().Trim("'"c))).ToArray()
+        Return ds.RunQuery("select d.docid, v.id as vertragsid from t_doc_ext d join unnest(@ids) v(id) on lower(d.key_value) = 'pmdoc-' || v.id " &
+            "union select docid, vertragsid from t_pm_doc_zuw where vertragsid = any(@ids) order by vertragsid, docid",
+            New Dictionary(Of String, Object) From {{"ids", ids}})
     End Function
+    ''' <summary>The status codes (G valid, A expired) and any other status stored.</summary>
     Public Shared Function GetStatusAlle(ds As TORTERIODataSource) As DataTable
-        Throw New NotImplementedException()
+        Return ds.RunQuery("select status as Status from (values ('G'), ('A')) s(status) union select distinct status from t_pm_doc where status <> '' order by 1")
     End Function
+    ''' <summary>The properties, one row per object (rkvid "liegid-objid"; a property without objects once, rkvid its liegid).</summary>
     Public Shared Function GetLiegenschaften(ds As TORTERIODataSource) As DataTable
-        Throw New NotImplementedException()
+        Return ds.RunQuery("select l.liegid, o.objid, l.liegid || coalesce('-' || o.objid, '') as rkvid, l.wirtschaftskoerper || coalesce(', ' || o.objektbez, '') as anzeige, " &
+            "l.wirtschaftskoerper, trim(coalesce(o.strasse, l.strasse, '') || ' ' || coalesce(o.hausnr, l.hausnr, '')) as adresse, o.objektbez, o.objektbez as bez, " &
+            "o.objekttyp, coalesce(o.strasse, l.strasse) as objektstrasse, coalesce(o.hausnr, l.hausnr) as objekthausnr, 'Auswahl' as auswahl " &
+            "from t_liegenschaft l left join t_objekt o on o.liegid = l.liegid order by l.wirtschaftskoerper, o.objid")
     End Function
+    ''' <summary>
+    ''' Adds a contract by the current user: dates only when active, rkvid "-1" for none; from WI or with a HID it is
+    ''' assigned to that element (T_PM_DOC_ASSIGN), so that GetVertraege lists it there.
+    ''' </summary>
     Public Shared Function InsertVertrag(ds As TORTERIODataSource, status As String, bezeichnung As String, laufzeitVon As Date, laufzeitBis As Date, typ As String, laufzeitVonAktiv As Boolean, laufzeitBisAktiv As Boolean, assignHID As String, fromWI As Boolean, rkvid As String) As Boolean
-        Throw New NotImplementedException()
+        Dim p As New Dictionary(Of String, Object) From {{"status", status}, {"bez", bezeichnung}, {"typ", typ}, {"uid", DRARALIOSecurityProvider.CurrentUser.ID},
+            {"von", If(laufzeitVonAktiv, CObj(laufzeitVon.Date), DBNull.Value)}, {"bis", If(laufzeitBisAktiv, CObj(laufzeitBis.Date), DBNull.Value)},
+            {"rkvid", If(rkvid = "-1" OrElse rkvid = "", DBNull.Value, CObj(rkvid))}, {"hid", If(assignHID, "")}, {"assign", fromWI OrElse assignHID <> ""}}
+        Return ds.RunQuery("with d as (insert into t_pm_doc (status, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis, cruid) " &
+            "values (@status, @bez, @typ, @rkvid, cast(@von as date), cast(@bis as date), @uid) returning autoid), " &
+            "v as (insert into t_pm_vertrag (vertragsid) select autoid from d), " &
+            "z as (insert into t_pm_doc_zusatz (vertragsid) select autoid from d), " &
+            "a as (insert into t_pm_doc_assign (doc_id, hid, assign_uid) select autoid, @hid, (select uid from torterio_dox.pidx where hid = @hid limit 1) from d where @assign) " &
+            "select autoid from d", p).Rows.Count = 1
     End Function
     Public Shared Sub UpdateRKVID(ds As TORTERIODataSource, rkvid As String, vertragID As Integer)
         Throw New NotImplementedException()
@@ -62,7 +176,10 @@ Public Class Dblayer
         Throw New NotImplementedException()
     End Function
     Public Shared Function GetAnsprechpartner(ds As TORTERIODataSource, firmenID As Integer, vertragID As Integer) As DataTable
-        Throw New NotImplementedException()
+        Return ds.RunQuery("select z.vertragsid is not null as zuw, a.ansprechperson, a.funktion, a.email, a.telefon, a.mobil, a.anmerkung, " &
+            "a.firmenid, a.autoid as autoidAnsprechpartner from t_pm_ansprechpartner a " &
+            "left join t_pm_ansprechpartner_zuw z on z.ansprechpartnerid = a.autoid and z.vertragsid = @vid where a.firmenid = @fid order by a.ansprechperson",
+            New Dictionary(Of String, Object) From {{"fid", firmenID}, {"vid", vertragID}})
     End Function
     Public Shared Sub UpdateAnsprechpartner(ds As TORTERIODataSource, dr As DataRow, firmenID As Integer, vertragID As Integer)
         Throw New NotImplementedException()
@@ -71,7 +188,7 @@ Public Class Dblayer
         Throw New NotImplementedException()
     End Sub
     Public Shared Function GetAuftragnehmerGeber(ds As TORTERIODataSource) As DataTable
-        Throw New NotImplementedException()
+        Return ds.RunQuery("select autoid as firmenautoid, firma as Firmenname from T_FIRMENVERWALTUNG where geloescht is null or geloescht = 0 order by firma")
     End Function
     Public Shared Function GetAuftragnehmerByID(ds As TORTERIODataSource, firmenID As Integer) As DataTable
         Throw New NotImplementedException()
@@ -131,31 +248,57 @@ Public Class Dblayer
         Throw New NotImplementedException()
     End Function
     Public Shared Function GetIndexArt(ds As TORTERIODataSource) As DataTable
-        Throw New NotImplementedException()
+        Return ds.RunQuery("select index_uid, index_name_lang from T_PM_DOC_INDEX order by index_name_lang")
     End Function
     Public Shared Function GetJahreToIndexart(ds As TORTERIODataSource, indexUID As Guid) As DataTable
-        Throw New NotImplementedException()
+        Return ds.RunQuery("select distinct index_basisjahr from T_PM_DOC_INDEX_VALUES where index_uid=@uid order by index_basisjahr",
+                           New Dictionary(Of String, Object) From {{"uid", indexUID}})
     End Function
+    ''' <summary>The years of one index and base year as text, after a first "Bitte wählen" entry.</summary>
     Public Shared Function GetDistinctJahreToIndex(ds As TORTERIODataSource, indexUID As Guid, basisjahr As String) As DataTable
-        Throw New NotImplementedException()
+        Dim dt = ds.RunQuery("select distinct cast(index_jahr as varchar(10)) as disjahre from T_PM_DOC_INDEX_VALUES where index_uid=@uid and index_basisjahr=@basisjahr order by disjahre",
+                             New Dictionary(Of String, Object) From {{"uid", indexUID}, {"basisjahr", If(basisjahr, "")}})
+        Dim dr = dt.NewRow()
+        dr("disjahre") = "Bitte wählen"
+        dt.Rows.InsertAt(dr, 0)
+        Return dt
     End Function
     Public Shared Sub UpdateIndexValues(ds As TORTERIODataSource, dr As DataRow)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("update T_PM_DOC_INDEX_VALUES set index_value=@value where row_num=@id",
+                            New Dictionary(Of String, Object) From {{"value", dr("index_value")}, {"id", dr("row_num")}})
     End Sub
+    ''' <summary>Adds the twelve months of a year (for a new base year, of that year); False if the year is there already.</summary>
+    Public Shared Function InsertIndexJahr(ds As TORTERIODataSource, indexUID As Guid, basisjahr As String, jahr As Integer) As Boolean
+        Dim p As New Dictionary(Of String, Object) From {{"uid", indexUID}, {"basisjahr", basisjahr}, {"jahr", jahr}}
+        If ds.RunQuery("select 1 from T_PM_DOC_INDEX_VALUES where index_uid=@uid and index_basisjahr=@basisjahr and index_jahr=@jahr", p).Rows.Count > 0 Then Return False
+        For monat = 1 To 12
+            p("monat") = monat
+            ds.ExcecuteNonQuery("insert into T_PM_DOC_INDEX_VALUES (index_uid, index_basisjahr, index_jahr, index_monat) values (@uid, @basisjahr, @jahr, @monat)", p)
+        Next
+        Return True
+    End Function
     Public Shared Function GetIndexMitBasisJahren(ds As TORTERIODataSource, indexUID As Guid) As DataTable
-        Throw New NotImplementedException()
+        Return ds.RunQuery("select distinct v.index_basisjahr as Index_BasisJahr, coalesce(i.index_name_kurz || ' ', '') || v.index_basisjahr as IndexBasis " &
+            "from T_PM_DOC_INDEX_VALUES v left join t_pm_doc_index i on i.index_uid = v.index_uid where v.index_uid = @uid order by 1",
+            New Dictionary(Of String, Object) From {{"uid", indexUID}})
     End Function
     Public Shared Function GetIndexValues(ds As TORTERIODataSource, indexUID As String, basisjahr As String, jahr As Integer, monat As Integer) As DataTable
-        Throw New NotImplementedException()
+        Return ds.RunQuery("select * from T_PM_DOC_INDEX_VALUES where index_uid = @uid and index_basisjahr = @bj and index_jahr = @j and index_monat = @m",
+            New Dictionary(Of String, Object) From {{"uid", New Guid(indexUID)}, {"bj", basisjahr}, {"j", jahr}, {"m", monat}})
     End Function
     Public Shared Function GetLastIndexValues(ds As TORTERIODataSource, indexUID As String, basisjahr As String) As DataTable
-        Throw New NotImplementedException()
+        Return ds.RunQuery("select * from T_PM_DOC_INDEX_VALUES where index_uid = @uid and index_basisjahr = @bj and index_value is not null " &
+            "order by index_jahr desc, index_monat desc limit 1", New Dictionary(Of String, Object) From {{"uid", New Guid(indexUID)}, {"bj", basisjahr}})
     End Function
     Public Shared Function GetSchwellenwerte(ds As TORTERIODataSource, index As Integer, anpassungsjahr As Integer, anpassungsmonat As Integer, steigerung As Double) As DataTable
-        Throw New NotImplementedException()
+        ' The consumer price index at the adjustment month, raised and lowered by the agreed percentage.
+        Return ds.RunQuery("select round(index_value * (100 + @s) / 100, 2) as Plus, round(index_value * (100 - @s) / 100, 2) as Minus " &
+            "from T_PM_DOC_INDEX_VALUES where index_uid = @uid and index_basisjahr = @bj and index_jahr = @j and index_monat = @m",
+            New Dictionary(Of String, Object) From {{"s", CDec(steigerung)}, {"uid", VertragMain.VPI_UID}, {"bj", index.ToString()}, {"j", anpassungsjahr}, {"m", anpassungsmonat}})
     End Function
     Public Shared Function GetAuftraegeByVertragsId(ds As TORTERIODataSource, vertragID As Integer) As DataTable
-        Throw New NotImplementedException()
+        Return ds.RunQuery("select a.*, rtrim(p.ident) as ident from T_PM_VERTRAG_AUFTRAG a left join T_FMS_Person p on p.pnr = a.pnr and p.dvernr = '1' " &
+            "where a.vertragsid = @vid order by a.autoid", New Dictionary(Of String, Object) From {{"vid", vertragID}})
     End Function
     Public Shared Function InsertAuftrag(ds As TORTERIODataSource, vertragID As Integer, auftrag As String, auflagenTyp As Integer) As Integer
         Throw New NotImplementedException()
@@ -164,13 +307,15 @@ Public Class Dblayer
         Throw New NotImplementedException()
     End Function
     Public Shared Function LoadDGVersicherungsrisiko(ds As TORTERIODataSource, vertragID As Integer) As DataTable
-        Throw New NotImplementedException()
+        Return ds.RunQuery("select autoid, vertragsid, kategorie, betrag from T_PM_DOC_VERSICHERUNG_KATEGORIE where vertragsid = @vid order by kategorie",
+            New Dictionary(Of String, Object) From {{"vid", vertragID}})
     End Function
     Public Shared Function InsertVersicherungsrisiko(ds As TORTERIODataSource, vertragID As Integer, risiko As String) As Boolean
         Throw New NotImplementedException()
     End Function
     Public Shared Function GetZusaetzlicheLiegenschaftenByVertragsID(ds As TORTERIODataSource, vertragID As Integer) As DataTable
-        Throw New NotImplementedException()
+        Return ds.RunQuery("select z.autoid, z.liegid, l.wirtschaftskoerper from t_pm_vertrag_liegenschaft z left join T_LIEGENSCHAFT l on l.liegid = z.liegid " &
+            "where z.vertragsid = @vid order by l.wirtschaftskoerper", New Dictionary(Of String, Object) From {{"vid", vertragID}})
     End Function
     Public Shared Sub InsertZusaetzlicheLiegenschaften(ds As TORTERIODataSource, vertragID As Integer, liegID As String)
         Throw New NotImplementedException()
@@ -179,7 +324,7 @@ Public Class Dblayer
         Throw New NotImplementedException()
     End Function
     Public Shared Function GetBearbeiterAlle(ds As TORTERIODataSource) As DataTable
-        Throw New NotImplementedException()
+        Return ds.RunQuery("select kurzzeichen as bearbeiter from t_pm_bearbeiter order by kurzzeichen")
     End Function
     Public Shared Function GetCountDokumenteLiegenschaft(ds As TORTERIODataSource, kategorieID As Integer, rkvid As String, wortID As Integer, vertragID As Integer) As DataRow
         Throw New NotImplementedException()
@@ -188,7 +333,8 @@ Public Class Dblayer
         Throw New NotImplementedException()
     End Sub
     Public Shared Function GetOptionen(ds As TORTERIODataSource, vertragID As Integer) As DataTable
-        Throw New NotImplementedException()
+        Return ds.RunQuery("select autoid, vertragsid, optionvon, optionbis, optiongezogen = 1 as optiongezogen from t_pm_option where vertragsid = @vid order by optionvon",
+            New Dictionary(Of String, Object) From {{"vid", vertragID}})
     End Function
     Public Shared Sub DeleteOption(ds As TORTERIODataSource, autoid As Integer)
         Throw New NotImplementedException()
@@ -215,10 +361,16 @@ Public Class Dblayer
         Throw New NotImplementedException()
     End Function
     Public Shared Function LoadPruefkennzeichenData(ds As TORTERIODataSource) As DataTable
-        Throw New NotImplementedException()
+        Return ds.RunQuery("select pruefkz as PruefKZ, pruefkzname as PruefKZName from t_pm_pruefkz order by pruefkzname")
     End Function
+    Public Shared Sub UpdatePruefKZ(ds As TORTERIODataSource, pruefKZ As String, vertragID As Integer)
+        ds.ExcecuteNonQuery("update t_pm_vertrag set pruefkz = @kz where vertragsid = @id", New Dictionary(Of String, Object) From {{"kz", pruefKZ}, {"id", vertragID}})
+    End Sub
+    Public Shared Sub UpdateZustaendigePerson(ds As TORTERIODataSource, pnrs As String, vertragID As Integer)
+        ds.ExcecuteNonQuery("update t_pm_vertrag set zustaendigePerson = @p where vertragsid = @id", New Dictionary(Of String, Object) From {{"p", pnrs}, {"id", vertragID}})
+    End Sub
     Public Shared Function LoadKostenstelle(ds As TORTERIODataSource) As DataTable
-        Throw New NotImplementedException()
+        Return ds.RunQuery("select ID, NAME from T_KOSTEN order by NAME")
     End Function
     Public Shared Sub UpdateVertraege(ds As TORTERIODataSource, status As String, bezeichnung As String, laufzeitVon As Date,
             laufzeitBis As Date, vertragID As Integer, verfahrensart As String, auftragswert As Double,

@@ -22,7 +22,10 @@ Public Class FAddIndex
 
     Private Sub cmdSave_Click(sender As Object, e As EventArgs) Handles cmdSave.Click
         Try
-            Speichern()
+            If Not Speichern() Then
+                MsgBox("Das Jahr " & nudJahr.Value & " ist bereits vorhanden.", MsgBoxStyle.Exclamation)
+                Return
+            End If
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
             Me.Close()
         Catch ex As Exception
@@ -35,7 +38,9 @@ Public Class FAddIndex
         Me.Close()
     End Sub
 
-    Private Sub Speichern()
-        Throw New NotImplementedException()
-    End Sub
+    ''' <summary>A new base year starts with its own year; a year goes under the given base year.</summary>
+    Private Function Speichern() As Boolean
+        Dim jahr = CInt(nudJahr.Value)
+        Return Dblayer.InsertIndexJahr(m_ds, m_IndexUID, If(m_Art = EnumArt.Basisjahr, CStr(jahr), m_Basisjahr), jahr)
+    End Function
 End Class

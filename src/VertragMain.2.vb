@@ -285,7 +285,8 @@ where bearbeiter is not null and len(bearbeiter) > 0 order by ident"
             dgVertrag.Columns.Clear()
 
             AddCheckboxColumn(dgVertrag, "colReport", "", "rowChecked", 40, False)
-            dgVertrag.Columns("colReport").ReadOnly = False
+            ' Only the click handler toggles the tick; an editable cell would toggle it back (Mono raises CellClick first).
+            dgVertrag.Columns("colReport").ReadOnly = True
 
             AddTextboxColumnToDG(dgVertrag, "colStatus", "Statusneu", "statusneu", 50, 50, sortmode, True, True, "", DataGridViewContentAlignment.NotSet, Nothing)
             AddTextboxColumnToDG(dgVertrag, "colTyp", "Typ", "typ", 50, 150, sortmode, True, True, "", DataGridViewContentAlignment.NotSet, Nothing)
@@ -377,7 +378,7 @@ where bearbeiter is not null and len(bearbeiter) > 0 order by ident"
             cmnuIndexverwaltung.Enabled = False
 
             ' Items start disabled and are only switched on by the checks below.
-            ' cmnuImportExcelLAND is never enabled in this method.
+            ' Both Excel imports are enabled together, for writers with group level 100 or less.
             cmnuImportExcelLAND.Enabled = False
             cmnuImportExcelLIG.Enabled = False
             'Wenn alles gesperrt,keine eingabe machen
@@ -387,6 +388,7 @@ where bearbeiter is not null and len(bearbeiter) > 0 order by ident"
                 If m_SecPolicy.GroupLevel <= 100 Then 'Fall: RKV-Bearbeiter und Mitarbeiter können Indicies anlegen
                     cmnuIndexverwaltung.Enabled = True
                     cmnuImportExcelLIG.Enabled = True
+                    cmnuImportExcelLAND.Enabled = True
                 End If
 
                 ' The second policy can enable the index management on its own, without the
@@ -424,11 +426,11 @@ where bearbeiter is not null and len(bearbeiter) > 0 order by ident"
 
             ' Only members of group GroupID_RKVAdmin see the first filter entry "Alle
             ' Verträge". This relies on LoadComboCheck having added the entries first;
-            ' otherwise CheckBoxItems(0) throws and the catch below shows the message.
+            ' otherwise CheckBoxItems(1) throws and the catch below shows the message.
             If lGroupIds.Contains(GroupID_RKVAdmin) Then
-                cmbCheck.CheckBoxItems(0).Visible = True
+                cmbCheck.CheckBoxItems(1).Visible = True
             Else
-                cmbCheck.CheckBoxItems(0).Visible = False
+                cmbCheck.CheckBoxItems(1).Visible = False
             End If
 
         Catch ex As Exception

@@ -403,7 +403,7 @@ Partial Public Class VertragMain
                                                 ' but in other thread scnearios you have to access the apps main thread
                                                 'in windows forms you usually need a Action to for dispatcher invoke in wpf you only need a dispatcherpriority
 
-                                                refDispatcher.Invoke(Sub() ShowWait.Close())
+                                                refDispatcher.BeginInvoke(DispatcherPriority.Normal, New Action(Sub() ShowWait.Close()))
                                                 'wenn gecanceled wurde kein Fehler, als erfolgreicher Cancel werden! => also return vor dem Error weiterbearbeiten
 
                                             End Sub)

@@ -155,7 +155,7 @@ Partial Public Class VertragMain
                     Return
                 End If
                 If dgVertrag.Columns(e.ColumnIndex).Name = "colReport" Then
-                    Dim dr As DataRowView = CType(dgVertrag.SelectedRows(0).DataBoundItem, DataRowView)
+                    Dim dr As DataRowView = CType(dgVertrag.Rows(e.RowIndex).DataBoundItem, DataRowView)
                     If CType(dr("rowChecked"), Boolean) = True Then
                         ' rowChecked is toggled and written back as the text "True" or "False".
                         ' The check above reads it with a Boolean conversion.
@@ -185,7 +185,8 @@ Partial Public Class VertragMain
                                          Optional valueType As Type = Nothing)
         Dim col As New DataGridViewTextBoxColumn
         col.MaxInputLength = maxlenght
-        col.Width = Spaltenbreite
+        ' Below MinimumWidth .NET uses MinimumWidth, Mono throws.
+        col.Width = Math.Max(Spaltenbreite, col.MinimumWidth)
         col.Name = Spaltenname
         col.HeaderText = Headertext
         col.DataPropertyName = Datenfeldname
@@ -313,7 +314,7 @@ Partial Public Class VertragMain
     Private Sub cbBearbeiter_SelectedIndexChanged(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub cmbCheckBearbeiter_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub cmbCheckBearbeiter_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbCheckBearbeiter.SelectedIndexChanged
         FillList(DataGridFilterBox1.SetFiltertext)
 
     End Sub
@@ -358,8 +359,8 @@ Partial Public Class VertragMain
 
         Dim FilterOwner As String = ""
         For f As Integer = 0 To cmbCheckBearbeiter.Items.Count - 1
-            If cmbCheckBearbeiter.CheckBoxItems(f).Checked Then
-                If cmbCheckBearbeiter.CheckBoxItems(f).Text <> String.Empty Then
+            If cmbCheckBearbeiter.CheckBoxItems(f + 1).Checked Then
+                If cmbCheckBearbeiter.CheckBoxItems(f + 1).Text <> String.Empty Then
                     Dim ownerName As String = cmbCheckBearbeiter.Items(f).Bearbeiter
                     Dim ownerIdent As String = cmbCheckBearbeiter.Items(f).Ident
                     ' Single quotes are doubled so a name can sit inside a quoted RowFilter

@@ -350,6 +350,38 @@ Partial Public Class VertragMain
 
     End Sub
 
+    Private Sub btLoadFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btLoadFilter.Click
+        Try
+            Dim row As DataRow = FilterAuswahl("Filter laden")
+            If row IsNot Nothing Then dgVertrag.LoadFilter(row("filter").ToString)
+        Catch ex As Exception
+            TORTERIO.LogHandler.ShowError(GetType(VertragMain), "Fehler beim Laden des Filters " & vbNewLine & ex.Message, ex)
+        End Try
+    End Sub
+
+    Private Sub btUnloadFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btUnloadFilter.Click
+        Try
+            DataGridFilterBox1.SetFiltertext = My.Resources.strFilterBox
+            DataGridFilterBox1.ManualFilter = ""
+            dgVertrag.ClearFilter(True, Nothing)
+            LoadDG(True)
+        Catch ex As Exception
+            TORTERIO.LogHandler.ShowError(GetType(VertragMain), "Fehler beim Entfernen des Filters " & vbNewLine & ex.Message, ex)
+        End Try
+    End Sub
+
+    ''' <summary>The user picks one of his named filters (Dblayer.InsertFilterIntoSchema); Nothing if he cancels.</summary>
+    Private Function FilterAuswahl(ByVal titel As String) As DataRow
+        Dim dt As DataTable = Dblayer.GetFilterSchemata(m_datasource, DRARALIOSecurityProvider.CurrentUser.ID)
+        Dim sp As New TORTERIO.BLL.dtSpalten
+        sp.AddNeueSpalte("colName", "Name", "name", 150, DataGridViewAutoSizeColumnMode.None)
+        sp.AddNeueSpalte("colFilter", "Filter", "filter", 300, DataGridViewAutoSizeColumnMode.Fill)
+        Dim f As New TORTERIO.BLL.FAuswahl(m_datasource, titel, My.Resources.PlugInIcon, "Gespeicherte Filter", dt, sp, "id")
+        f.StartPosition = FormStartPosition.CenterParent
+        If f.ShowDialog() <> DialogResult.OK Then Return Nothing
+        Return dt.Select("id = " & f.AuswahlID).FirstOrDefault
+    End Function
+
     Private Sub cmbCheck_CheckBoxCheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbCheck.CheckBoxCheckedChanged
         ' While m_RejectEvents is set, checkbox changes don't reload the grid.
         If m_RejectEvents = False Then
@@ -424,6 +456,17 @@ Partial Public Class VertragMain
         frm.StartPosition = FormStartPosition.CenterParent
         frm.Icon = System.Drawing.Icon.FromHandle(My.Resources.PlugInIcon.GetHicon)
         frm.ShowDialog()
+    End Sub
+
+    Private Sub cmnuMangeFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnuMangeFilter.Click
+        Try
+            Dim row As DataRow = FilterAuswahl("Filter verwalten")
+            If row IsNot Nothing AndAlso MsgBox("Soll der Filter """ & row("name") & """ gelöscht werden?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
+                Dblayer.DeleteFilterSchema(m_datasource, row("id"))
+            End If
+        Catch ex As Exception
+            TORTERIO.LogHandler.ShowError(GetType(VertragMain), "Fehler beim Verwalten der Filter " & vbNewLine & ex.Message, ex)
+        End Try
     End Sub
 
 End Class

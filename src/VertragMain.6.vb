@@ -289,6 +289,147 @@ Partial Public Class VertragMain
         End Try
     End Function
 
+    ''' <summary>
+    ''' Properties from a workbook (columns wirtschaftskoerper, PLZ, Ort, strasse, Hausnr), numbered
+    ''' on from the highest liegid as the rebuild numbers them; existing names are skipped.
+    ''' </summary>
+    Private Sub cmnuImportExcelLIG_Click(sender As Object, e As EventArgs) Handles cmnuImportExcelLIG.Click
+        Try
+            Dim dt = ExcelTabelleWaehlen({"wirtschaftskoerper"})
+            If dt Is Nothing Then Return
+            Dim ds = m_datasource
+            Dim i = TORTERIO.BLL.FMCommon.GetMaxAutoIDFromTable(ds, "t_liegenschaft", "liegid") + 1
+            Dim neu = 0, vorhanden = 0
+            For Each row As DataRow In dt.Rows
+                Dim wk = row("wirtschaftskoerper").ToString().Trim()
+                If wk = "" Then Continue For
+                If LiegIDZu(wk) IsNot Nothing Then
+                    vorhanden += 1
+                    Continue For
+                End If
+                Dim im As New TORTERIO.BLL.InsertUpateManager(ds, "T_liegenschaft")
+                im.AddDataParameter("liegid", Strings.Right("0000000" & i, 6))
+                im.AddDataParameter("wirtschaftskoerper", wk)
+                For Each spalte In {"PLZ", "Ort", "strasse", "Hausnr"}
+                    If dt.Columns.Contains(spalte) Then im.AddDataParameter(spalte, row(spalte))
+                Next
+                im.PerformInsert()
+                i += 1
+                neu += 1
+            Next
+            MsgBox(neu & " Liegenschaften importiert, " & vorhanden & " bereits vorhanden.", MsgBoxStyle.Information)
+            If m_Detail IsNot Nothing Then ReloadDatenMitComboReload()
+        Catch ex As Exception
+            LogHandler.ShowError(GetType(VertragMain), "Fehler beim Import der Liegenschaften " & vbCrLf + ex.Message, ex)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Parcels from a workbook with the columns of _Grundstuecke01, filed as the rebuild files them
+    ''' (EZ 100, land register = KG) and linked to the property named in wirtschaftseinheit.
+    ''' Parcels of unknown properties and sections already there are skipped.
+    ''' </summary>
+    Private Sub cmnuImportExcelLAND_Click(sender As Object, e As EventArgs) Handles cmnuImportExcelLAND.Click
+        Try
+            Dim dt = ExcelTabelleWaehlen({"kgname", "kgnummer", "grstnr", "name2", "artNutzung", "Nutzung", "nutzflaeche", "wirtschaftseinheit", "Hauptwidmung", "Unterwidmung"})
+            If dt Is Nothing Then Return
+            Dim ds = m_datasource
+            Dim neu = 0, vorhanden = 0
+            Dim ohneLieg As New List(Of String)
+            For Each row As DataRow In dt.Rows
+                Dim KGNR = row("kgnummer").ToString().Trim()
+                Dim GSTNR = row("grstnr").ToString().Trim()
+                Dim EZNR = "100"
+                If KGNR = "" OrElse GSTNR = "" Then Continue For
+                Dim liegid = LiegIDZu(row("wirtschaftseinheit").ToString().Trim())
+                If liegid Is Nothing Then
+                    ohneLieg.Add(KGNR & "/" & GSTNR)
+                    Continue For
+                End If
+                If Not InsertGrundbuch(ds, KGNR, row("kgname").ToString(), KGNR) Then Return
+                SaveGRST(ds, KGNR, GSTNR, EZNR, "", row("name2").ToString(), KGNR)
+                Dim benArt = LandSchluessel("LDB_TBLBenuetzArt", "BENUETZARTNR", "BENUETZARTBEZ", "BENUETZARTKURZBEZ", row("artNutzung").ToString(), 2)
+                Dim nunr = LandSchluessel("LDB_TBLNutzung", "NUNR", "NUBEZ", "ANMERKUNG", row("Nutzung").ToString(), 3)
+                Dim p As New Dictionary(Of String, Object) From {{"kg", KGNR}, {"ez", EZNR}, {"gst", GSTNR}, {"nu", nunr}, {"art", benArt}, {"lieg", liegid}}
+                Dim abschn = ds.RunQuery("select nunr, benuetzartnr from LDB_TBLBenuetzAbschn where kgnr = @kg and eznr = @ez and gstnr = @gst", p)
+                If abschn.Select("nunr = '" & nunr.Replace("'", "''") & "' and benuetzartnr = '" & benArt.Replace("'", "''") & "'").Length > 0 Then
+                    vorhanden += 1
+                Else
+                    Dim fl = row("nutzflaeche")
+                    InsertGSTBenAbschn(ds, KGNR, GSTNR, EZNR, "0000" & (abschn.Rows.Count + 1), nunr, benArt, CInt(If(IsDBNull(fl), 0, fl)), "", "", KGNR, row("Hauptwidmung").ToString(), row("Unterwidmung").ToString())
+                    neu += 1
+                End If
+                If ds.RunQuery("select 1 from T_LIEG_ZUW_GRST where kgnr = @kg and eznr = @ez and gstnr = @gst and liegid = @lieg", p).Rows.Count = 0 Then
+                    Dim im As New TORTERIO.BLL.InsertUpateManager(ds, "T_LIEG_ZUW_GRST")
+                    im.AddDataParameter("kgnr", KGNR)
+                    im.AddDataParameter("eznr", EZNR)
+                    im.AddDataParameter("gstnr", GSTNR)
+                    im.AddDataParameter("liegid", liegid)
+                    im.PerformInsert()
+                End If
+            Next
+            MsgBox(neu & " Grundstücksabschnitte importiert, " & vorhanden & " bereits vorhanden." &
+                   If(ohneLieg.Count > 0, vbCrLf & "Ohne bekannte Liegenschaft übersprungen: " & String.Join(", ", ohneLieg), ""), MsgBoxStyle.Information)
+        Catch ex As Exception
+            LogHandler.ShowError(GetType(VertragMain), "Fehler beim Import der Grundstücke " & vbCrLf + ex.Message, ex)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Lets the user pick an .xlsx and returns its first sheet (row 1 names the columns, empty rows
+    ''' left out); Nothing if none is picked or a needed column is missing (with a message).
+    ''' </summary>
+    Private Function ExcelTabelleWaehlen(benoetigt As String()) As DataTable
+        Dim datei As String
+        Using fileDialog As New OpenFileDialog With {.Filter = "Excel-Arbeitsmappe (*.xlsx)|*.xlsx", .CheckFileExists = True}
+            If fileDialog.ShowDialog() <> DialogResult.OK Then Return Nothing
+            datei = fileDialog.FileName
+        End Using
+        Dim dt As New DataTable
+        Using pkg As New ExcelPackage(New IO.FileInfo(datei))
+            Dim ws = pkg.Workbook.Worksheets.First()
+            If ws.Dimension IsNot Nothing Then
+                For c = 1 To ws.Dimension.End.Column
+                    Dim name = ws.Cells(1, c).Text.Trim()
+                    dt.Columns.Add(If(name = "" OrElse dt.Columns.Contains(name), "Spalte" & c, name), GetType(Object))
+                Next
+                For r = 2 To ws.Dimension.End.Row
+                    Dim werte = Enumerable.Range(1, dt.Columns.Count).Select(Function(c) If(ws.Cells(r, c).Value, DBNull.Value)).ToArray()
+                    If werte.Any(Function(v) Not IsDBNull(v) AndAlso v.ToString().Trim() <> "") Then dt.Rows.Add(werte)
+                Next
+            End If
+        End Using
+        Dim fehlt = benoetigt.Where(Function(s) Not dt.Columns.Contains(s)).ToList()
+        If fehlt.Count > 0 Then
+            MsgBox("In der ersten Zeile der Tabelle fehlen die Spalten: " & String.Join(", ", fehlt), MsgBoxStyle.Exclamation)
+            Return Nothing
+        End If
+        Return dt
+    End Function
+
+    Private Function LiegIDZu(wirtschaftskoerper As String) As Object
+        Dim dt = m_datasource.RunQuery("select liegid from t_liegenschaft where wirtschaftskoerper = @wk", New Dictionary(Of String, Object) From {{"wk", wirtschaftskoerper}})
+        Return If(dt.Rows.Count = 0, Nothing, dt.Rows(0)(0))
+    End Function
+
+    ''' <summary>
+    ''' Number of a land-register code by its text; a missing one is added with the next number,
+    ''' stellen digits wide, as the rebuild adds them.
+    ''' </summary>
+    Private Function LandSchluessel(tabelle As String, nrSpalte As String, bezSpalte As String, zweiteSpalte As String, bez As String, stellen As Integer) As String
+        Dim ds = m_datasource
+        Dim dt = ds.RunQuery("select " & nrSpalte & " from " & tabelle & " where " & bezSpalte & " = @bez", New Dictionary(Of String, Object) From {{"bez", bez}})
+        If dt.Rows.Count > 0 Then Return dt.Rows(0)(0).ToString()
+        Dim nr = Strings.Right(New String("0"c, stellen) & (TORTERIO.BLL.FMCommon.GetMaxAutoIDFromTable(ds, tabelle, nrSpalte) + 1), stellen)
+        Dim im As New TORTERIO.BLL.InsertUpateManager(ds, tabelle)
+        im.AddDataParameter(nrSpalte, nr)
+        im.AddDataParameter(bezSpalte, bez)
+        im.AddDataParameter(zweiteSpalte, bez)
+        im.AddDataParameter("STATUS", "AKT")
+        im.PerformInsert()
+        Return nr
+    End Function
+
     Private Sub OnSessionValueChanged(ByVal sender As Object, ByVal e As TORTERIO.SessionValueChangedEventArgs)
         Select Case e.Key
             Case "ProzessDokumente_ShowVertrag"
@@ -394,6 +535,51 @@ Partial Public Class VertragMain
             LogHandler.ShowError(GetType(DocMain), "Fehler beim Erstellen der Dokumentenbackups " & vbCrLf + ex.Message, ex)
         End Try
     End Sub
+
+    ''' <summary>Writes the mark chosen in cmnuVertrgspruefungkennzeichen into every ticked contract.</summary>
+    Private Sub cmnuVertragKennzeichenUebernehmen_Click(sender As Object, e As EventArgs) Handles cmnuVertragKennzeichenUebernehmen.Click
+        Try
+            Dim ids = AngehakteVertraege()
+            If ids.Count = 0 Then
+                MsgBox("Es sind keine Verträge selektiert!", MsgBoxStyle.Information)
+                Return
+            End If
+            Dim kz = Convert.ToString(cmnuVertrgspruefungkennzeichen.ComboBox.SelectedValue)
+            For Each id In ids
+                Dblayer.UpdatePruefKZ(m_datasource, kz, id)
+            Next
+            ReloadDatenWithoutRowChangeSupress()
+        Catch ex As Exception
+            LogHandler.ShowError(GetType(VertragMain), "Fehler beim Übernehmen des Vertragsprüfungskennzeichens " & vbCrLf + ex.Message, ex)
+        End Try
+    End Sub
+
+    ''' <summary>The persons picked become the department person (';'-separated PNRs) of every ticked contract.</summary>
+    Private Sub cmnuPersonInFachabteilung_Click(sender As Object, e As EventArgs) Handles cmnuPersonInFachabteilung.Click
+        Try
+            Dim ids = AngehakteVertraege()
+            If ids.Count = 0 Then
+                MsgBox("Es sind keine Verträge selektiert!", MsgBoxStyle.Information)
+                Return
+            End If
+            Dim pSel As New TORTERIO.BLL.Persons.PersonSelector("", 1, m_datasource, TORTERIO.BLL.Persons.PersonSelector.FormContent.NoPersonGroup)
+            If pSel.ShowSelector(Me) <> DialogResult.OK Then Return
+            For Each id In ids
+                Dblayer.UpdateZustaendigePerson(m_datasource, pSel.PNRs, id)
+            Next
+            ReloadDatenWithoutRowChangeSupress()
+        Catch ex As Exception
+            LogHandler.ShowError(GetType(VertragMain), "Fehler bei der Personalauswahl " & vbCrLf + ex.Message, ex)
+        End Try
+    End Sub
+
+    Private Function AngehakteVertraege() As List(Of Integer)
+        Dim ids As New List(Of Integer)
+        For Each row As DataGridViewRow In dgVertrag.Rows
+            If Not IsDBNull(row.Cells("colReport").Value) AndAlso row.Cells("colReport").Value = True Then ids.Add(CInt(row.Cells("colAutoid").Value))
+        Next
+        Return ids
+    End Function
 
 
     Private Sub ToolTip1_Popup(sender As System.Object, e As System.Windows.Forms.PopupEventArgs) Handles ToolTip1.Popup

@@ -309,6 +309,8 @@ Partial Public Class VertragMain
             dr("PruefKZ") = ""
             dr("PruefKZName") = ""
             dt.Rows.InsertAt(dr, 0)
+            ' A combo hosted in a menu has no binding context of its own, without which it lists nothing.
+            cmnuVertrgspruefungkennzeichen.ComboBox.BindingContext = BindingContext
             cmnuVertrgspruefungkennzeichen.ComboBox.ValueMember = "PruefKZ"
             cmnuVertrgspruefungkennzeichen.ComboBox.DisplayMember = "PruefKZName"
             cmnuVertrgspruefungkennzeichen.ComboBox.DataSource = dt

@@ -179,7 +179,7 @@ Partial Public Class ucVertragDetail
                     ' Thresholds are computed only when year, increase and index are all present.
                     ' Otherwise the label keeps its previous text.
                     If dr.Item("steigerung").ToString <> String.Empty AndAlso dr.Item("index").ToString <> String.Empty Then
-                        SchwellenwertBerechnung(dr.Item("Steigerung"), dr.Item("index"), dr.Item("Anpassungsjahr"), dr.Item("Anpassungsmonat"))
+                        SchwellenwertBerechnung(dr.Item("Steigerung").ToString.Replace("%", ""), dr.Item("index"), dr.Item("Anpassungsjahr"), dr.Item("Anpassungsmonat"))
                     End If
                 Else
                     nUpDownJahr.Value = 1950

@@ -614,6 +614,74 @@ Partial Public Class ucVertragDetail
         m_ds = ds
         m_PluginManager = pluginManager
         m_FromWI = FromWI
+        Try
+            m_SecPolicy = DRARALIOSecurityProvider.GetInheritedSecPolicy(If(FromWI, "ProzessDokumente_DOX", "ProzessDokumente"))
+            m_SecPolicyAuflagenEinmalig = DRARALIOSecurityProvider.GetInheritedSecPolicy("ProzessDokumenteAuflagenEinmalig")
+            m_SecPolicyAuflagenWiederkehrend = DRARALIOSecurityProvider.GetInheritedSecPolicy("ProzessDokumenteAuflagenWiederkehrend")
+            m_SecPolicyAuflagenVorschrift = DRARALIOSecurityProvider.GetInheritedSecPolicy("ProzessDokumenteAuflagenVorschrift")
+            m_SecPolicyNettoBrutto = DRARALIOSecurityProvider.GetInheritedSecPolicy("ProzessDokumenteNettoBrutto")
+            m_SecPolicyTabVersicherung = DRARALIOSecurityProvider.GetInheritedSecPolicy("ProzessDokumenteTabVersicherung")
+            m_SecPolicyTabVersicherungsevidenz = DRARALIOSecurityProvider.GetInheritedSecPolicy("ProzessDokumenteTabVersicherungsevidenz")
+            m_SecPolicyTabBetriebskosten = DRARALIOSecurityProvider.GetInheritedSecPolicy("ProzessDokumenteTabBetriebskosten")
+            m_SecPolicyTabMiete = DRARALIOSecurityProvider.GetInheritedSecPolicy("ProzessDokumenteTabMiete")
+            m_SecPolicyTabVersicherungEditierbar = DRARALIOSecurityProvider.GetInheritedSecPolicy("ProzessDokumenteTabVersicherungEditierbar")
+            m_SecPolicyBKLinkLabelSwitch = DRARALIOSecurityProvider.GetInheritedSecPolicy("ProzessDokumenteBKLinkLabelSwitch")
+            m_UseDokumenteDB = TORTERIO.PropertyService.Get(Of Boolean)("RKVView.Documents.UseDatabase", False)
+            m_BearbeiterUeberPNR = TORTERIO.PropertyService.Get(Of Boolean)("RKVView.ProzessDokumente.BearbeiterUeberPNR", True)
+            ContentChangedProvider = New TORTERIO.ControlContentChangedProvider()
+            ' The tabs' marker for AI-filled fields (the designer gives the tab control no image list).
+            TaBControl1.ImageList = New ImageList()
+            TaBControl1.ImageList.Images.Add("AI_Content_Changed", New Bitmap(16, 16))
+
+            If Not m_SecPolicyTabVersicherung.AllowRead Then TaBControl1.TabPages.Remove(TabVersicherungen)
+            If Not m_SecPolicyTabVersicherungsevidenz.AllowRead Then TaBControl1.TabPages.Remove(TabVersicherung)
+            If Not m_SecPolicyTabBetriebskosten.AllowRead Then TaBControl1.TabPages.Remove(TabBetriebskosten)
+            LinkLabel1.Visible = Not m_SecPolicyBKLinkLabelSwitch.AllowRead
+            LinkLabel4.Visible = m_SecPolicyBKLinkLabelSwitch.AllowRead
+            cmdSaveVersicherung.Visible = Not m_SecPolicy.AllowWrite AndAlso m_SecPolicyTabVersicherungEditierbar.AllowWrite
+            txtBearbeiter.ReadOnly = True
+            For Each dg As DataGridView In {dgOption, dgDokumente, dgVertrag, dgAnsprechpartner, dgAnsprechpartnerGeber, dgVertragsrisiko}
+                dg.AutoGenerateColumns = False
+            Next
+
+            LoadOptionenStruktur()
+            LoadAuftragnehmerStruktur()
+            LoadAuftragGeberStruktur()
+            LoadDokumentStruktur()
+            LoadVertragStruktur()
+            LoadAuflageStruktur()
+            LoadDGVersicherungstypenSturktur()
+            LoadStrukturAnlagen()
+            LoadStrukturZusLiegzuweisung()
+            LoadComboStatus()
+            LoadAuflagenCombo()
+            LoadIndexCombo()
+            LoadVersicherungsevidenzGrundDaten()
+            LoadComboPruefungsKennzeichen()
+            LoadKostenstelle()
+            LoadCombos()
+        Catch ex As Exception
+            TORTERIO.LogHandler.ShowError(GetType(ucVertragDetail), "Fehler beim Laden der Vertragsdetails " & ex.Message, ex)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The lists filled from the stored contracts; reloaded on the next row selection when ComboReload is set.
+    ''' </summary>
+    Private Sub LoadCombos()
+        LoadBearbeiter()
+        LoadLeistungsempfaenger()
+        LoadKuendigung()
+        LoadLiefertermin()
+        LoadBezeichnung()
+        LoadVertragsart()
+        LoadVertragsbereich()
+        LoadJahrsvolumen()
+        LoadWiederkehrende()
+        LoadZustaendigePerson()
+        LoadTypen()
+        LoadBeendigungsgrund()
+        LoadComboAuftragGeberNehmer(m_ds)
     End Sub
 
     ''' <summary>
@@ -628,19 +696,113 @@ Partial Public Class ucVertragDetail
         End Set
     End Property
 
+    ''' <summary>
+    ''' Shows the contract row on every tab; Nothing empties and disables the panel. loadNew marks a
+    ''' contract just added, which opens on the data tab.
+    ''' </summary>
     Public Sub RowSelection(row As DataRow, loadNew As Boolean)
-        Throw New NotImplementedException()
+        Try
+            m_EnableEvents = False
+            m_dr = row
+            TaBControl1.Enabled = row IsNot Nothing
+            FlowLayoutPanel1.Enabled = row IsNot Nothing
+            If row Is Nothing Then
+                m_VertragID = 0
+                m_rkvid = ""
+                m_vertragsbezeichnung = ""
+                m_Neuausschreibung = Nothing
+                m_AuftragnehmerID = -1
+                m_AuftraggeberID = -1
+                ClearControls(TaBControl1)
+                Exit Sub
+            End If
+            If ComboReload Then
+                LoadCombos()
+                ComboReload = False
+            End If
+
+            m_VertragID = CInt(row("autoid"))
+            m_rkvid = row("rkvid").ToString
+            m_vertragsbezeichnung = row("bezeichnung").ToString
+            m_Neuausschreibung = If(IsDate(row("neuausschreibung")), CDate(row("neuausschreibung")), Nothing)
+            m_AuftragnehmerID = If(IsDBNull(row("auftragnehmerid")), -1, CInt(row("auftragnehmerid")))
+            m_AuftraggeberID = If(IsDBNull(row("auftraggeberid")), -1, CInt(row("auftraggeberid")))
+            m_SaveAuftragnehmer = False
+            m_SaveAuftraggeber = False
+
+            LoadTabDaten(row)
+            m_EnableEvents = False
+            Dim perPNR As Boolean = m_AssignHID <> String.Empty OrElse m_BearbeiterUeberPNR
+            txtBearbeiter.Visible = perPNR
+            cmdBearbeiter.Visible = perPNR
+            cbBearbeiter.Visible = Not perPNR
+            tbBemerkung.Text = row("bemerkung").ToString
+            cbVertragsPruefKennzeichen.SelectedValue = row("pruefkz").ToString
+            cbKostenstelle.SelectedValue = row("kostenstelle").ToString
+            If cbKostenstelle.SelectedIndex < 0 AndAlso cbKostenstelle.Items.Count > 0 Then cbKostenstelle.SelectedIndex = 0
+
+            cbAuftragnehmer.SelectedValue = m_AuftragnehmerID
+            cbAuftragnehmerUebersicht.SelectedValue = m_AuftragnehmerID
+            cbAuftraggeber.SelectedValue = m_AuftraggeberID
+            cbAuftraggeberUebersicht.SelectedValue = m_AuftraggeberID
+            dgAnsprechpartner.DataSource = Nothing
+            dgAnsprechpartnerGeber.DataSource = Nothing
+            LoadTabAuftraggeber()
+            LoadTabAuftragnehmer()
+            AuftraggeberTextboxenSperren(False)
+            AuftragnehmerTextboxenSperren(False)
+
+            LoadDatenTabMiete(row)
+            nUpDownJahr.Minimum = 1950
+            LoadMiete2()
+            LoadTabBetriebskosten(row)
+            LoadVersicherungsevidenzDaten(row)
+            LoadDatenAnlagen(row)
+            LoadDatenZusLiegenschaft(m_VertragID)
+            LoadAuflage()
+            LoadOptionenDaten()
+            LoadTabDokumenteAndVertrag()
+            TabMieteEinAusblenden()
+            If loadNew Then TaBControl1.SelectedTab = TabDaten
+        Catch ex As Exception
+            TORTERIO.LogHandler.ShowError(GetType(ucVertragDetail), "Fehler beim Anzeigen des Vertrags " & ex.Message, ex)
+        Finally
+            m_EnableEvents = True
+            ButtonsAktivSchalten(False)
+        End Try
+    End Sub
+
+    Private Sub ClearControls(parent As Control)
+        For Each c As Control In parent.Controls
+            If TypeOf c Is TextBox Then c.Text = ""
+            If TypeOf c Is DataGridView Then CType(c, DataGridView).DataSource = Nothing
+            ClearControls(c)
+        Next
     End Sub
 
     ''' <summary>
-    ''' Returns True when the caller must not go on (the user cancelled).
+    ''' Returns True when the caller must not go on (the user cancelled). With unsaved changes the user
+    ''' is asked to save them; ask allows cancelling.
     ''' </summary>
     Public Function AskSaveChanges(ask As Boolean) As Boolean
-        Throw New NotImplementedException()
+        If Not (cmdSave.Enabled OrElse cmdSaveVersicherung.Enabled) Then Return False
+        Select Case MsgBox("Die Änderungen am Vertrag sind nicht gespeichert." & vbNewLine & "Wollen Sie sie speichern?",
+                           If(ask, MsgBoxStyle.YesNoCancel, MsgBoxStyle.YesNo) Or MsgBoxStyle.Question)
+            Case MsgBoxResult.Cancel
+                Return True
+            Case MsgBoxResult.Yes
+                If cmdSave.Enabled Then SpeichernDaten() Else cmdSaveVersicherung_Click(cmdSaveVersicherung, EventArgs.Empty)
+            Case Else
+                ButtonsAktivSchalten(False)
+        End Select
+        Return False
     End Function
 
     Public Sub ClearAllNotifications()
-        Throw New NotImplementedException()
+        ContentChangedProvider.Clear()
+        For Each tp As TabPage In TaBControl1.TabPages
+            tp.ImageIndex = -1
+        Next
     End Sub
 
     Private Sub AddCustomPreishistorien()
@@ -648,7 +810,8 @@ Partial Public Class ucVertragDetail
     End Sub
 
     Private Function IsLiegDeletionAllowed() As Boolean
-        Throw New NotImplementedException()
+        Dim tp As TabPage = TaBControl1.SelectedTab
+        Return m_SecPolicy.AllowWrite AndAlso Not String.IsNullOrEmpty(m_rkvid) AndAlso (tp Is TabDaten OrElse tp Is tabUebersicht OrElse tp Is TabZusatz)
     End Function
 
 End Class

@@ -21,6 +21,7 @@ Public Class DesignerTests
             Dim pic = CType(main.Controls.Find("PictureBox2", True).Single(), PictureBox)
             Assert.NotNull(pic.BackgroundImage)
             Assert.NotNull(main.Controls.Find("dgVertrag", True).SingleOrDefault())
+            main.Dispose()
         End Using
     End Sub
 

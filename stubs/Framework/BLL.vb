@@ -15,36 +15,56 @@ Namespace TORTERIO.BLL
     End Enum
 
     Public Class FMCommon
+        ''' <summary>The module's texts (fm_modultext) by key.</summary>
         Public Shared Function GetIndividuelleModulText(ds As TORTERIODataSource, modul As String) As Dictionary(Of String, String)
-            Throw New NotImplementedException()
+            Return ds.RunQuery("select key, text from fm_modultext where modul=@m", New Dictionary(Of String, Object) From {{"m", modul}}).
+                Rows.Cast(Of DataRow)().ToDictionary(Function(r) r("key").ToString(), Function(r) r("text").ToString())
         End Function
 
+        ''' <summary>Puts a first row showing text; its value is -1 (the text where both are one column).</summary>
         Public Shared Sub InsertLeerzeileToDatatable(dt As DataTable, valueColumn As String, displayColumn As String, text As String)
-            Throw New NotImplementedException()
+            Dim dr = dt.NewRow()
+            dr(valueColumn) = -1
+            dr(displayColumn) = text
+            dt.Rows.InsertAt(dr, 0)
         End Sub
 
         Public Shared Function GetGroupIdsByUserID(ds As TORTERIODataSource, userId As Integer) As HashSet(Of Integer)
-            Throw New NotImplementedException()
+            Return New HashSet(Of Integer)(ds.RunQuery("select groupid from sec_membership where userid=@u", New Dictionary(Of String, Object) From {{"u", userId}}).
+                Rows.Cast(Of DataRow)().Select(Function(r) CInt(r(0))))
         End Function
 
+        ''' <summary>The user's saved settings (columns key, value) in fm_filtereinstellung.</summary>
         Public Shared Function GetFilterEinstellungen(ds As TORTERIODataSource, modul As String, bereich As String, userId As Integer) As DataTable
-            Throw New NotImplementedException()
+            Return ds.RunQuery("select key, value from fm_filtereinstellung where modul=@m and bereich=@b and userid=@u",
+                               New Dictionary(Of String, Object) From {{"m", modul}, {"b", bereich}, {"u", userId}})
         End Function
 
+        ''' <summary>Stores one setting. A key stored before, written while the last stored key is another one,
+        ''' begins a new set that replaces all earlier settings; a run of calls with one key stores a list.</summary>
         Public Shared Sub InsertFilterEinstellungen(ds As TORTERIODataSource, modul As String, bereich As String, key As String, value As Object, userId As Integer)
-            Throw New NotImplementedException()
+            Const Alle = " from fm_filtereinstellung where modul=@m and bereich=@b and userid=@u"
+            ds.ExcecuteNonQuery("delete" & Alle & " and exists (select 1" & Alle & " and key=@k) and @k <> (select key" & Alle & " order by id desc limit 1); " &
+                                "insert into fm_filtereinstellung (modul, bereich, userid, key, value) values (@m, @b, @u, @k, @v)",
+                                New Dictionary(Of String, Object) From {{"m", modul}, {"b", bereich}, {"u", userId}, {"k", key}, {"v", Convert.ToString(value, CultureInfo.InvariantCulture)}})
         End Sub
 
         Public Shared Function GetMaxAutoIDFromTable(ds As TORTERIODataSource, table As String, column As String) As Integer
-            Throw New NotImplementedException()
+            Dim v = ds.RunQuery("select max(" & column & ") from " & table).Rows(0)(0)
+            Return If(IsDBNull(v), 0, CInt(v))
         End Function
 
         Public Shared Function GetDistinctWerteAusEinerSpalte(ds As TORTERIODataSource, column As String, table As String, filter As String) As DataTable
-            Throw New NotImplementedException()
+            ' Column and table are names from the code, not values; the filter is an SQL condition.
+            If Not Text.RegularExpressions.Regex.IsMatch(column & " " & table, "^\w+ \w+$") Then Throw New ArgumentException("Spalte/Tabelle: " & column & " " & table)
+            Return ds.RunQuery("select distinct cast(" & column & " as varchar) as distinctwert from " & table & " where " & column & " is not null and cast(" & column &
+                " as varchar) <> ''" & If(String.IsNullOrEmpty(filter), "", " and (" & filter & ")") & " order by 1")
         End Function
 
         Public Shared Function CheckZustaendigePersonIsPNR(ds As TORTERIODataSource, pnrList As String) As DataTable
-            Throw New NotImplementedException()
+            ' pnrList is a quoted SQL list ('a','b'); the persons among them with their main ident.
+            Dim pnrs = pnrList.Split(","c).Select(Function(s) s.Trim().Trim("'"c).Replace("''", "'")).ToArray()
+            Return ds.RunQuery("select pnr, ident from T_FMS_Person where dvernr = '1' and pnr = any(@p)", New Dictionary(Of String, Object) From {{"p", pnrs}})
         End Function
 
         Public Shared Function GetEmailFromPNR(ds As TORTERIODataSource, pnrs As String, all As Boolean, separator As String) As String
@@ -52,29 +72,39 @@ Namespace TORTERIO.BLL
         End Function
 
         Public Shared Function ToX14Date(value As Date) As String
-            Throw New NotImplementedException()
+            Return value.ToString("yyyyMMddHHmmss", CultureInfo.InvariantCulture)
         End Function
 
         Public Shared Function FromX14Date(value As String) As Date?
-            Throw New NotImplementedException()
+            If String.IsNullOrWhiteSpace(value) Then Return Nothing
+            Return Date.ParseExact(value.Trim(), "yyyyMMddHHmmss", CultureInfo.InvariantCulture)
         End Function
 
         Public Shared Function IsSomething(value As Object) As Boolean
-            Throw New NotImplementedException()
+            Return value IsNot Nothing AndAlso Not IsDBNull(value) AndAlso Not (TypeOf value Is String AndAlso CStr(value) = "")
         End Function
 
         Public Shared Sub AddTextboxColumnToDG(dg As DataGridView, name As String, header As String, field As String, maxLength As Integer, width As Integer,
                                                Optional mode As DataGridViewAutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None, Optional [readOnly] As Boolean = False,
                                                Optional visible As Boolean = True, Optional format As String = "",
                                                Optional alignment As DataGridViewContentAlignment = DataGridViewContentAlignment.NotSet, Optional valueType As Type = Nothing)
-            Throw New NotImplementedException()
+            Dim col As New DataGridViewTextBoxColumn With {.Name = name, .HeaderText = header, .DataPropertyName = field, .MaxInputLength = maxLength,
+                .Width = width, .AutoSizeMode = CType(mode, DataGridViewAutoSizeColumnMode), .ReadOnly = [readOnly], .Visible = visible}
+            If valueType IsNot Nothing Then col.ValueType = valueType
+            If format <> "" Then col.DefaultCellStyle.Format = format
+            If alignment <> DataGridViewContentAlignment.NotSet Then col.DefaultCellStyle.Alignment = alignment
+            dg.Columns.Add(col)
         End Sub
 
         Public Shared Sub AddDatumColumnToDG(dg As DataGridView, name As String, header As String, field As String, width As Integer,
                                              Optional mode As DataGridViewAutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None, Optional [readOnly] As Boolean = False,
                                              Optional visible As Boolean = True, Optional format As String = "",
                                              Optional alignment As DataGridViewContentAlignment = DataGridViewContentAlignment.NotSet)
-            Throw New NotImplementedException()
+            Dim col As New DataGridViewTextBoxColumn With {.Name = name, .HeaderText = header, .DataPropertyName = field, .Width = width, .ValueType = GetType(Date),
+                .AutoSizeMode = CType(mode, DataGridViewAutoSizeColumnMode), .ReadOnly = [readOnly], .Visible = visible}
+            If format <> "" Then col.DefaultCellStyle.Format = format
+            If alignment <> DataGridViewContentAlignment.NotSet Then col.DefaultCellStyle.Alignment = alignment
+            dg.Columns.Add(col)
         End Sub
 
         Public Shared Sub AddCmbBoxColumnToDG(dg As DataGridView, name As String, header As String, field As String, width As Integer,
@@ -82,36 +112,71 @@ Namespace TORTERIO.BLL
                                               Optional mode As DataGridViewAutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None, Optional [readOnly] As Boolean = False,
                                               Optional visible As Boolean = True, Optional format As String = "",
                                               Optional alignment As DataGridViewContentAlignment = DataGridViewContentAlignment.NotSet)
-            Throw New NotImplementedException()
+            Dim col As New DataGridViewComboBoxColumn With {.Name = name, .HeaderText = header, .DataPropertyName = field, .Width = width, .DataSource = dataSource,
+                .DisplayMember = displayMember, .ValueMember = valueMember, .AutoSizeMode = CType(mode, DataGridViewAutoSizeColumnMode), .ReadOnly = [readOnly], .Visible = visible}
+            If format <> "" Then col.DefaultCellStyle.Format = format
+            If alignment <> DataGridViewContentAlignment.NotSet Then col.DefaultCellStyle.Alignment = alignment
+            dg.Columns.Add(col)
+            ' Mono paints a combo cell's stored value; show its display text as .NET does.
+            AddHandler dg.CellFormatting,
+                Sub(s, e)
+                    If e.ColumnIndex <> col.Index OrElse Not TypeOf dataSource Is DataTable Then Return
+                    Dim hit = CType(dataSource, DataTable).Rows.Cast(Of DataRow)().FirstOrDefault(Function(r) Object.Equals(r(valueMember), e.Value))
+                    If hit IsNot Nothing Then e.Value = hit(displayMember).ToString() : e.FormattingApplied = True
+                End Sub
         End Sub
 
         Public Shared Sub AddCheckboxColumnToDG(dg As DataGridView, name As String, header As String, field As String, width As Integer,
                                                 mode As DataGridViewAutoSizeColumnsMode, [readOnly] As Boolean, visible As Boolean, threeState As Boolean)
-            Throw New NotImplementedException()
+            dg.Columns.Add(New DataGridViewCheckBoxColumn With {.Name = name, .HeaderText = header, .DataPropertyName = field, .Width = width,
+                .AutoSizeMode = CType(mode, DataGridViewAutoSizeColumnMode), .ReadOnly = [readOnly], .Visible = visible, .ThreeState = threeState})
         End Sub
 
         Public Shared Sub AddDeleteColumnToDG(dg As DataGridView)
-            Throw New NotImplementedException()
+            dg.Columns.Add(New DataGridViewImageColumn With {.Name = "colDelete", .HeaderText = "", .Width = 25, .Image = SystemIcons.Error.ToBitmap(),
+                .ImageLayout = DataGridViewImageCellLayout.Zoom, .ToolTipText = "Löschen"})
         End Sub
 
         Public Shared Sub AddImageColumnToDG(dg As DataGridView, name As String, image As Image, width As Integer, toolTip As String)
-            Throw New NotImplementedException()
+            dg.Columns.Add(New DataGridViewImageColumn With {.Name = name, .HeaderText = "", .Image = image, .Width = width, .ToolTipText = toolTip})
         End Sub
     End Class
 
     Public Class FMWPFLayer
+        ''' <summary>Applies the user's saved Width and Index per column (fm_listenansicht) to the grid.</summary>
         Public Shared Sub ApplyListenansicht(ds As TORTERIODataSource, modul As String, ansicht As String, userId As Integer, grid As DataGridView)
-            Throw New NotImplementedException()
+            Dim dt = ds.RunQuery("select spalte, eigenschaft, wert from fm_listenansicht where modul=@m and ansicht=@a and userid=@u order by eigenschaft, cast(wert as integer)",
+                                 New Dictionary(Of String, Object) From {{"m", modul}, {"a", ansicht}, {"u", userId}})
+            For Each r As DataRow In dt.Rows
+                Dim col = grid.Columns(r("spalte").ToString())
+                If col Is Nothing Then Continue For
+                If r("eigenschaft").ToString() = "Width" Then col.Width = CInt(r("wert"))
+                If r("eigenschaft").ToString() = "Index" Then AnsEnde(col)
+            Next
         End Sub
 
+        ''' <summary>Moves the column last; in saved order this restores the order (Mono takes an index past the end and
+        ''' orders equal indexes at random, .NET shifts the others and refuses an index past the end).</summary>
+        Private Shared Sub AnsEnde(col As DataGridViewColumn)
+            Try
+                col.DisplayIndex = col.DataGridView.Columns.Count
+            Catch ex As ArgumentOutOfRangeException
+                col.DisplayIndex = col.DataGridView.Columns.Count - 1
+            End Try
+        End Sub
+
+        ''' <summary>Stores one property (Width, Index) of a column for the user, replacing its earlier value.</summary>
         Public Shared Sub SaveListenansicht(ds As TORTERIODataSource, modul As String, ansicht As String, userId As Integer, column As String, [property] As String, value As Object)
-            Throw New NotImplementedException()
+            ds.ExcecuteNonQuery("delete from fm_listenansicht where modul=@m and ansicht=@a and userid=@u and spalte=@s and eigenschaft=@e; " &
+                                "insert into fm_listenansicht (modul, ansicht, userid, spalte, eigenschaft, wert) values (@m, @a, @u, @s, @e, @w)",
+                                New Dictionary(Of String, Object) From {{"m", modul}, {"a", ansicht}, {"u", userId}, {"s", column}, {"e", [property]}, {"w", Convert.ToString(value, CultureInfo.InvariantCulture)}})
         End Sub
     End Class
 
     Public Class FMDocuments
+        ''' <summary>The defined keywords of a kind (Schlagwort, Schlagwort2) in t_doc_schlagwortdef.</summary>
         Public Shared Function GetAlleSchlagwortdefinitionen(ds As TORTERIODataSource, art As String) As DataTable
-            Throw New NotImplementedException()
+            Return ds.RunQuery("select schlagwort from t_doc_schlagwortdef where art = @a order by schlagwort", New Dictionary(Of String, Object) From {{"a", art}})
         End Function
 
         Public Shared Function SelectDocument(ds As TORTERIODataSource, docId As Integer) As Document
@@ -124,20 +189,38 @@ Namespace TORTERIO.BLL
     End Class
 
     Public Class FMProzessDokumente
+        ''' <summary>The contracts of the id list ("'5','7'") with their additional properties, options and obligations, one table each.</summary>
         Public Shared Function GetVertragUniverse(ds As TORTERIODataSource, ids As String) As DataSet
-            Throw New NotImplementedException()
+            Dim p As New Dictionary(Of String, Object) From {{"ids", ids.Split(","c).Select(Function(s) CInt(s.Trim().Trim("'"c))).ToArray()}}
+            Dim uni As New DataSet("Vertragsuniversum")
+            For Each t In {("Vertraege", "select d.*, v.*, l.wirtschaftskoerper, fn.firma as auftragnehmer, fg.firma as auftraggeber from t_pm_doc d " &
+                                "join t_pm_vertrag v on v.vertragsid = d.autoid left join t_liegenschaft l on cast(l.liegid as varchar) = split_part(d.rkvid, '-', 1) " &
+                                "left join t_firmenverwaltung fn on fn.autoid = v.auftragnehmerid left join t_firmenverwaltung fg on fg.autoid = v.auftraggeberid " &
+                                "where d.autoid = any(@ids) order by d.autoid"),
+                           ("Liegenschaften", "select z.vertragsid, l.* from t_pm_vertrag_liegenschaft z join t_liegenschaft l on l.liegid = z.liegid where z.vertragsid = any(@ids) order by z.vertragsid, l.liegid"),
+                           ("Optionen", "select * from t_pm_option where vertragsid = any(@ids) order by vertragsid, optionvon"),
+                           ("Auflagen", "select * from t_pm_vertrag_auftrag where vertragsid = any(@ids) order by vertragsid, autoid")}
+                Dim dt = ds.RunQuery(t.Item2, p)
+                dt.TableName = t.Item1
+                uni.Tables.Add(dt)
+            Next
+            Return uni
         End Function
     End Class
 
     Public Class FMFirmen
         Public Shared Function SelectFirma(ds As TORTERIODataSource, firmenId As Integer) As DataRow
-            Throw New NotImplementedException()
+            Dim dt = ds.RunQuery("select * from T_FIRMENVERWALTUNG where autoid = @id", New Dictionary(Of String, Object) From {{"id", firmenId}})
+            Return If(dt.Rows.Count > 0, dt.Rows(0), Nothing)
         End Function
     End Class
 
     Public Class FMPerson
         Public Shared Function PNRs2Names(ds As TORTERIODataSource, pnrs As String, separator As String) As String
-            Throw New NotImplementedException()
+            ' Each name followed by the separator, in the order of the list; an unknown PNR stays as it is.
+            Dim list = If(pnrs, "").Split(separator.ToCharArray(), StringSplitOptions.RemoveEmptyEntries).Select(Function(p) p.Trim()).ToArray()
+            Dim dt = ds.RunQuery("select pnr, coalesce(name, ident, pnr) as name from T_FMS_Person where dvernr = '1' and pnr = any(@p)", New Dictionary(Of String, Object) From {{"p", list}})
+            Return String.Concat(list.Select(Function(p) If(dt.Select("pnr = '" & p.Replace("'", "''") & "'").Select(Function(r) r("name").ToString()).FirstOrDefault(), p) & separator))
         End Function
 
         Public Shared Function GetPersonByPNR(ds As TORTERIODataSource, pnr As String) As DataTable
@@ -151,19 +234,25 @@ Namespace TORTERIO.BLL
         End Sub
 
         Public Shared Function SelectKontoByBereichSubbereichElementnameUnterscheidung(ds As TORTERIODataSource, bereich As String, subBereich As String, elementName As String, unterscheidung As Integer, formatted As Boolean) As String
-            Throw New NotImplementedException()
+            Dim dt = ds.RunQuery("select wert from T_KONTO where bereich = @b and subbereich = @s and elementname = @e and unterscheidung = @u order by autoid desc limit 1",
+                New Dictionary(Of String, Object) From {{"b", bereich}, {"s", subBereich}, {"e", elementName}, {"u", unterscheidung}})
+            If dt.Rows.Count = 0 OrElse IsDBNull(dt.Rows(0)(0)) Then Return ""
+            Return If(formatted, FormatNumber(dt.Rows(0)(0), 2), dt.Rows(0)(0).ToString())
         End Function
     End Class
 
     Public Class FMObjektLayer
         Public Shared Function GetObjektVerantwortlicheByKategorie(ds As TORTERIODataSource, kategorie As String, rkvid As String) As DataTable
-            Throw New NotImplementedException()
+            ' Responsibles of the object or of the property it belongs to (rkvid "liegid-objid").
+            Return ds.RunQuery("select * from T_OBJEKT_VERANTWORTLICHE where kategorie = @k and (rkvid = @r or @r like rkvid || '-%') order by length(rkvid) desc, autoid",
+                New Dictionary(Of String, Object) From {{"k", kategorie}, {"r", If(rkvid, "")}})
         End Function
     End Class
 
     Public Class FMLiegenschaftsLayer
         Public Shared Function GetAlleLiegenschaften(ds As TORTERIODataSource, orderBy As String) As DataTable
-            Throw New NotImplementedException()
+            If Not Text.RegularExpressions.Regex.IsMatch(orderBy, "^\w+$") Then Throw New ArgumentException("Sortierung: " & orderBy)
+            Return ds.RunQuery("select * from T_LIEGENSCHAFT order by " & orderBy)
         End Function
     End Class
 
@@ -193,39 +282,122 @@ Namespace TORTERIO.BLL
         End Sub
 
         Public Function PerformInsert() As Integer
-            Throw New NotImplementedException()
+            Dim names = DataParameters.Keys.ToList()
+            Return Run("insert into " & Table & " (" & String.Join(",", names) & ") values (@" & String.Join(",@", names) & ")")
         End Function
 
         Public Function PerformUpdate() As Integer
-            Throw New NotImplementedException()
+            Return Run("update " & Table & " set " & String.Join(",", DataParameters.Keys.Select(Function(n) n & "=@" & n)) &
+                       If(WhereParameters.Count = 0, "", " where " & String.Join(" and ", WhereParameters.Keys.Select(Function(n) n & "=@w_" & n))))
+        End Function
+
+        ' Values go as untyped text (as SQL Server converts implicitly), so the column's type decides.
+        Private Function Run(sql As String) As Integer
+            Using con = CType(DataSource.Connection, Npgsql.NpgsqlConnection), cmd As New Npgsql.NpgsqlCommand(sql, con)
+                For Each p In DataParameters.Concat(WhereParameters.Select(Function(x) New KeyValuePair(Of String, Object)("w_" & x.Key, x.Value)))
+                    Dim v = p.Value
+                    If v Is Nothing OrElse IsDBNull(v) OrElse TypeOf v Is Byte() Then
+                        cmd.Parameters.AddWithValue(p.Key, If(v, DBNull.Value))
+                    Else
+                        If TypeOf v Is Boolean Then v = If(CBool(v), 1, 0)
+                        If TypeOf v Is Date Then v = CDate(v).ToString("yyyy-MM-dd HH:mm:ss.fff", CultureInfo.InvariantCulture)
+                        cmd.Parameters.Add(New Npgsql.NpgsqlParameter(p.Key, NpgsqlTypes.NpgsqlDbType.Unknown) With {.Value = Convert.ToString(v, CultureInfo.InvariantCulture)})
+                    End If
+                Next
+                con.Open()
+                Return cmd.ExecuteNonQuery()
+            End Using
         End Function
     End Class
 
     Public Class UIDNameConverter
+        ''' <summary>A user id (sec_user) as the user's name; an unknown id stays as it is.</summary>
+        Private ReadOnly m_Names As New Dictionary(Of Integer, String)
+
         Public Function Convert(value As Object, targetType As Type, parameter As Object, culture As CultureInfo) As Object
-            Throw New NotImplementedException()
+            Dim id As Integer
+            If value Is Nothing OrElse Not Integer.TryParse(value.ToString(), id) Then Return If(value, "")
+            If Not m_Names.ContainsKey(id) Then
+                Dim dt = XMLProject.ActiveProject.DefaultDataSource.RunQuery("select name from sec_user where id=@id", New Dictionary(Of String, Object) From {{"id", id}})
+                m_Names(id) = If(dt.Rows.Count > 0, dt.Rows(0)(0).ToString(), value.ToString())
+            End If
+            Return m_Names(id)
         End Function
     End Class
 
+    ''' <summary>The columns a pick list shows: one row per column (Name, Header, Feld, Breite, Modus).</summary>
     Public Class dtSpalten
+        Inherits DataTable
+        Public Sub New()
+            Columns.Add("Name") : Columns.Add("Header") : Columns.Add("Feld")
+            Columns.Add("Breite", GetType(Integer)) : Columns.Add("Modus", GetType(DataGridViewAutoSizeColumnMode))
+        End Sub
+
         Public Sub AddNeueSpalte(name As String, header As String, field As String, width As Integer, Optional mode As DataGridViewAutoSizeColumnMode = DataGridViewAutoSizeColumnMode.None)
-            Throw New NotImplementedException()
+            Rows.Add(name, header, field, width, mode)
         End Sub
     End Class
 
+    ''' <summary>Pick list over a table or an SQL string. OK: Numeric sets AuswahlID; String sets AuswahlString
+    ''' to the key value, or with Mehrfachauswahl to the quoted keys joined by commas.</summary>
     Public Class FAuswahl
         Inherits Form
         Public Property Mehrfachauswahl As Boolean
         Public Property RueckgabeNumericOrString As EnumRueckgabeNumericOrString
         Public Property AuswahlID As Integer
         Public Property AuswahlString As String = ""
+        Public ReadOnly Liste As New DataGridView With {.Dock = DockStyle.Fill, .AutoGenerateColumns = False, .ReadOnly = True, .AllowUserToAddRows = False,
+            .SelectionMode = DataGridViewSelectionMode.FullRowSelect, .RowHeadersVisible = False}
+        Public ReadOnly Suche As New TextBox With {.Dock = DockStyle.Top}
+        Private ReadOnly m_Key As String
+        Private ReadOnly m_View As DataView
 
         Public Sub New(ds As TORTERIODataSource, title As String, icon As Bitmap, caption As String, sql As String, spalten As dtSpalten, keyColumn As String)
-            Throw New NotImplementedException()
+            Me.New(ds, title, icon, caption, ds.RunQuery(sql), spalten, keyColumn)
         End Sub
 
         Public Sub New(ds As TORTERIODataSource, title As String, icon As Bitmap, caption As String, data As DataTable, spalten As dtSpalten, keyColumn As String)
-            Throw New NotImplementedException()
+            Text = title
+            Size = New Size(700, 450)
+            m_Key = keyColumn
+            m_View = New DataView(data)
+            For Each s As DataRow In spalten.Rows
+                Dim feld = If(data.Columns(CStr(s("Feld")).Trim())?.ColumnName, CStr(s("Feld")))
+                Liste.Columns.Add(New DataGridViewTextBoxColumn With {.Name = s("Name"), .HeaderText = s("Header"), .DataPropertyName = feld, .Width = s("Breite"), .AutoSizeMode = s("Modus")})
+            Next
+            Liste.DataSource = m_View
+            Dim ok As New Button With {.Text = "OK", .DialogResult = DialogResult.OK, .Dock = DockStyle.Right}
+            Dim abbrechen As New Button With {.Text = "Abbrechen", .DialogResult = DialogResult.Cancel, .Dock = DockStyle.Right}
+            Dim leiste As New Panel With {.Dock = DockStyle.Bottom, .Height = 28}
+            leiste.Controls.AddRange({ok, abbrechen})
+            Controls.AddRange({Liste, Suche, New Label With {.Text = caption, .Dock = DockStyle.Top}, leiste})
+            AcceptButton = ok
+            CancelButton = abbrechen
+            AddHandler Liste.CellDoubleClick, Sub(o, e) If e.RowIndex >= 0 Then DialogResult = DialogResult.OK
+            AddHandler Suche.TextChanged, Sub() m_View.RowFilter = If(Suche.Text = "", "", String.Join(" OR ",
+                Liste.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) data.Columns.Contains(c.DataPropertyName)).
+                Select(Function(c) "Convert([" & c.DataPropertyName & "], 'System.String') LIKE '%" & System.Text.RegularExpressions.Regex.Replace(Suche.Text.Replace("'", "''"), "[\[\]*%]", "[$0]") & "%'")))
+        End Sub
+
+        Protected Overrides Sub OnLoad(e As EventArgs)
+            Liste.MultiSelect = Mehrfachauswahl
+            MyBase.OnLoad(e)
+        End Sub
+
+        Protected Overrides Sub OnFormClosing(e As FormClosingEventArgs)
+            If DialogResult = DialogResult.OK Then
+                Dim werte = Liste.SelectedRows.Cast(Of DataGridViewRow)().OrderBy(Function(r) r.Index).Select(Function(r) CType(r.DataBoundItem, DataRowView)(m_Key).ToString()).ToList()
+                If werte.Count = 0 Then
+                    DialogResult = DialogResult.Cancel
+                ElseIf RueckgabeNumericOrString = EnumRueckgabeNumericOrString.Numeric Then
+                    AuswahlID = CInt(werte(0))
+                ElseIf Mehrfachauswahl Then
+                    AuswahlString = String.Join(",", werte.Select(Function(w) "'" & w & "'"))
+                Else
+                    AuswahlString = werte(0)
+                End If
+            End If
+            MyBase.OnFormClosing(e)
         End Sub
     End Class
 
@@ -251,8 +423,19 @@ Namespace TORTERIO.BLL
         Public Property DisplayName As String
         Public Property SelValue As String
 
+        Protected Overrides Sub OnSelectedValueChanged(e As EventArgs)
+            MyBase.OnSelectedValueChanged(e)
+            SelValue = If(SelectedValue Is Nothing, "-1", SelectedValue.ToString())
+        End Sub
+
         Public Sub LoadDaten(ds As TORTERIODataSource, withEmpty As Boolean)
-            Throw New NotImplementedException()
+            ' The lookup values (T_LOOKUP_VALUES) of Bereich/SubBereich; the empty entry has the value "-1".
+            Dim dt = ds.RunQuery("select value_str as wert, value_str as anzeige from T_LOOKUP_VALUES where bereich = @b and subbereich = @s order by value_str",
+                New Dictionary(Of String, Object) From {{"b", Bereich}, {"s", SubBereich}})
+            If withEmpty Then dt.Rows.InsertAt(dt.Rows.Add("-1", ""), 0)
+            DisplayMember = "anzeige"
+            ValueMember = "wert"
+            DataSource = dt
         End Sub
     End Class
 
@@ -318,15 +501,35 @@ Namespace TORTERIO.BLL.Persons
 
         Public Property PNRs As String
         Public Property Names As String
+        Private ReadOnly m_ds As TORTERIODataSource
 
         Public Sub New(pnrs As String, partnerFunction As RKVPartnerFunction, ds As TORTERIODataSource, Optional content As FormContent = FormContent.Standard,
                        Optional initialState As FormInitialState = FormInitialState.Normal, Optional actions As ExternalActions = ExternalActions.Standard,
                        Optional owner As Object = Nothing)
-            Throw New NotImplementedException()
+            Me.PNRs = If(pnrs, "")
+            m_ds = ds
         End Sub
 
+        ' A list of the persons (T_FMS_Person) to tick; OK sets PNRs and Names, each entry followed by ";".
         Public Function ShowSelector(owner As IWin32Window) As DialogResult
-            Throw New NotImplementedException()
+            Dim dt = m_ds.RunQuery("select PNR, coalesce(NAME, IDENT, PNR) as NAME from T_FMS_Person where DVERNR = '1' order by 2")
+            Dim vorher = PNRs.Split(";"c).Select(Function(x) x.Trim()).ToList()
+            Using frm As New Form With {.Text = "Personenauswahl", .Width = 400, .Height = 450, .StartPosition = FormStartPosition.CenterParent},
+                  lst As New CheckedListBox With {.Name = "lstPersonen", .Dock = DockStyle.Fill, .CheckOnClick = True},
+                  ok As New Button With {.Text = "OK", .DialogResult = DialogResult.OK, .Dock = DockStyle.Bottom}
+                For Each r As DataRow In dt.Rows
+                    lst.Items.Add(r("NAME").ToString(), vorher.Contains(r("PNR").ToString()))
+                Next
+                frm.Controls.AddRange({lst, ok})
+                frm.AcceptButton = ok
+                Dim res = frm.ShowDialog(owner)
+                If res = DialogResult.OK Then
+                    Dim idx = lst.CheckedIndices.Cast(Of Integer)().ToList()
+                    PNRs = String.Concat(idx.Select(Function(i) dt.Rows(i)("PNR").ToString() & ";"))
+                    Names = String.Concat(idx.Select(Function(i) dt.Rows(i)("NAME").ToString() & ";"))
+                End If
+                Return res
+            End Using
         End Function
     End Class
 

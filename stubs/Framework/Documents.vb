@@ -36,20 +36,54 @@ Namespace TORTERIO.BLL.Documents
 
         Public Shared Property CreateSubFolders As Boolean
 
+        ''' <summary>Stores the document with its data in t_doc_ext; returns its docid.</summary>
         Public Shared Function AddDocument(doc As Document, ds As TORTERIODataSource, pm As PlugInManager, userId As Integer) As Integer
-            Throw New NotImplementedException()
+            Return CInt(ds.RunQuery("insert into t_doc_ext (name, bezeichnung, ext, key_type, key_value, categoryid, wid, schlagwoerter, schlagwoerter2, data) " &
+                "values (@n, @b, @e, @kt, @k, @c, @w, @s, @s2, @d) returning docid", New Dictionary(Of String, Object) From {
+                {"n", doc.Name}, {"b", If(doc.Bezeichnung, doc.Name)}, {"e", doc.Ext}, {"kt", doc.KeyType.ToString()}, {"k", doc.Key}, {"c", doc.Category},
+                {"w", doc.Word}, {"s", doc.Schlagwoerter}, {"s2", doc.Schlagwoerter2}, {"d", doc.Data}}).Rows(0)(0))
         End Function
 
         Public Shared Sub RemoveDocument(ds As TORTERIODataSource, docId As Integer, pm As PlugInManager)
-            Throw New NotImplementedException()
+            ds.ExcecuteNonQuery("delete from t_doc_ext where docid = @id", New Dictionary(Of String, Object) From {{"id", docId}})
         End Sub
 
         Public Shared Sub OpenDocument(docId As Integer, ds As TORTERIODataSource)
             Throw New NotImplementedException()
         End Sub
 
+        ''' <summary>
+        ''' Writes the documents (t_doc_ext: data, else the file at path) into a folder the user picks; with
+        ''' CreateSubFolders into one subfolder per document key (PMDoc-12 for contract 12). Reports how many were written.
+        ''' </summary>
         Public Shared Sub SaveDocument(ds As TORTERIODataSource, docIds As List(Of Integer))
-            Throw New NotImplementedException()
+            Dim ziel As String
+            Using dlg As New FolderBrowserDialog With {.Description = "Ordner für die Dokumente wählen"}
+                If dlg.ShowDialog() <> DialogResult.OK OrElse dlg.SelectedPath = "" Then Return
+                ziel = dlg.SelectedPath
+            End Using
+            Dim sauber = Function(s As String) String.Concat(s.Select(Function(c) If("\/:*?""<>|".Contains(c), "_"c, c)))
+            Dim dt = ds.RunQuery("select docid, name, bezeichnung, ext, path, key_value, data from t_doc_ext where docid = any(@ids) order by docid",
+                                 New Dictionary(Of String, Object) From {{"ids", docIds.ToArray()}})
+            Dim n = 0
+            For Each r As DataRow In dt.Rows
+                Dim ordner = If(CreateSubFolders AndAlso r("key_value").ToString() <> "", IO.Path.Combine(ziel, sauber(r("key_value").ToString())), ziel)
+                Dim name = sauber({r("name").ToString(), r("bezeichnung").ToString(), "Dokument " & r("docid").ToString()}.First(Function(x) x.Trim() <> ""))
+                Dim ext = r("ext").ToString().TrimStart("."c)
+                If ext <> "" AndAlso Not name.EndsWith("." & ext, StringComparison.OrdinalIgnoreCase) Then name &= "." & ext
+                Dim datei = IO.Path.Combine(ordner, name)
+                If IO.File.Exists(datei) Then datei = IO.Path.Combine(ordner, IO.Path.GetFileNameWithoutExtension(name) & "_" & r("docid").ToString() & IO.Path.GetExtension(name))
+                IO.Directory.CreateDirectory(ordner)
+                If Not IsDBNull(r("data")) Then
+                    IO.File.WriteAllBytes(datei, CType(r("data"), Byte()))
+                ElseIf IO.File.Exists(r("path").ToString()) Then
+                    IO.File.Copy(r("path").ToString(), datei)
+                Else
+                    Continue For
+                End If
+                n += 1
+            Next
+            MessageBox.Show(n & " von " & dt.Rows.Count & " Dokumenten gespeichert in " & ziel, "Dokumente exportieren", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Sub
     End Class
 

@@ -1,0 +1,103 @@
+Imports GarlaRen
+Imports TORTERIO.DRARALIO
+Imports TORTERIO.PlugInLib
+
+''' <summary>Starts VertragMain as the host stand-in does (stubs/Host/Host.vb): registered, docked in a shown window.</summary>
+Friend Module HostStart
+
+    Public Function StartVertragMain(userId As Integer) As VertragMain
+        DRARALIOSecurityProvider.Login(userId)
+        PlugInManager.Instance = New PlugInManager With {.SecurityProvider = New DRARALIOSecurityProvider()}
+        PlugInManager.Instance.PlugIns(GetType(VertragMain).FullName) = New PlugInInfo With {.TabName = "ProzessDokumente"}
+        Dim frm As New Form With {.Width = 1500, .Height = 900}
+        Dim main As New VertragMain With {.PlugInManager = PlugInManager.Instance, .ContainerForm = frm, .Dock = DockStyle.Fill}
+        frm.Controls.Add(main)
+        frm.Show()
+        Application.DoEvents()
+        Return main
+    End Function
+
+    ''' <summary>The main screen's own control of that name (the detail panel has controls of the same names).</summary>
+    Public Function Own(Of T As Control)(main As VertragMain, name As String) As T
+        Return main.Controls.Find(name, True).OfType(Of T)().First(Function(c)
+                                                                       Dim p = c.Parent
+                                                                       While p IsNot main
+                                                                           If TypeOf p Is ucVertragDetail Then Return False
+                                                                           p = p.Parent
+                                                                       End While
+                                                                       Return True
+                                                                   End Function)
+    End Function
+
+    Public Function ListedIds(main As VertragMain) As List(Of Integer)
+        Dim grid = Own(Of DataGridView)(main, "dgVertrag")
+        Return grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CInt(r.Cells("colAutoID").Value)).OrderBy(Function(i) i).ToList()
+    End Function
+
+End Module
+
+Public Class StartTests
+    Implements IClassFixture(Of DatabaseFixture)
+
+    Private ReadOnly db As DatabaseFixture
+
+    Public Sub New(fixture As DatabaseFixture)
+        db = fixture
+    End Sub
+
+    <Fact>
+    Public Sub TheListShowsTheValidContractsWithTheirTotals()
+        db.DataSource.ExcecuteNonQuery("
+INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis, auftragswert, auftragswertnetto) VALUES
+  (1, 'Reinigung', 'Dienstleistung', '100001-01', '2020-01-01', '2099-12-31', 1200, 1000),
+  (2, 'Miete Bauhof', 'Miete', '100002-01', '2020-01-01', '2099-12-31', 600, 500),
+  (3, 'Wartung alt', 'Dienstleistung', '100001-01', '2015-01-01', '2019-12-31', 300, 250);
+INSERT INTO t_pm_vertrag (vertragsid) VALUES (1), (2), (3);")
+        Using dis As New ModalDismisser()
+            Dim main = StartVertragMain(1)
+            Assert.Equal({1, 2}, ListedIds(main))
+            Dim cbTyp = Own(Of ComboBox)(main, "cbTyp")
+            Assert.Equal({"Bitte wählen", "Dienstleistung", "Miete"}, cbTyp.Items.Cast(Of DataRowView)().Select(Function(r) r("typ").ToString()))
+            Assert.Equal("Anzahl: 2", Own(Of Label)(main, "lblFilter").Text)
+            Dim totals = Own(Of Label)(main, "lbAuftragswert").Text
+            Assert.Contains("Brutto:" & FormatNumber(1800, 2), totals)
+            Assert.Contains("Netto:" & FormatNumber(1500, 2), totals)
+            Assert.Empty(dis.Messages)
+            main.ContainerForm.Close()
+        End Using
+    End Sub
+
+End Class
+
+Public Class RightsTests
+    Implements IClassFixture(Of DatabaseFixture)
+
+    Private ReadOnly db As DatabaseFixture
+
+    Public Sub New(fixture As DatabaseFixture)
+        db = fixture
+    End Sub
+
+    ''' <summary>Above group level 100 a contract is listed only with read right on its property or on one of its additional properties.</summary>
+    <Fact>
+    Public Sub AUserWithoutReadRightOnTheContractsPropertyDoesNotSeeIt()
+        db.DataSource.ExcecuteNonQuery("
+INSERT INTO sec_user VALUES (2, 'Leser');
+INSERT INTO sec_group VALUES (5, 'Leser', '');
+INSERT INTO sec_membership VALUES (2, 5);
+INSERT INTO sec_policy (groupid, policyname, projectkey, allowread, allowwrite, grouplevel) VALUES
+  (5, 'ProzessDokumente', NULL, 1, 0, 200), (5, 'ProzessDokumente', '100001', 1, 0, 200);
+INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitbis) VALUES
+  (1, 'Reinigung', 'Dienstleistung', '100001-01', '2099-12-31'),
+  (2, 'Miete Bauhof', 'Miete', '100002-01', '2099-12-31'),
+  (3, 'Winterdienst', 'Dienstleistung', '100002-02', '2099-12-31');
+INSERT INTO t_pm_vertrag (vertragsid) VALUES (1), (2), (3);
+INSERT INTO t_pm_vertrag_liegenschaft (vertragsid, liegid) VALUES (3, 100001);")
+        Using New ModalDismisser()
+            Dim main = StartVertragMain(2)
+            Assert.Equal({1, 3}, ListedIds(main))
+            main.ContainerForm.Close()
+        End Using
+    End Sub
+
+End Class
