@@ -12,7 +12,7 @@ Public Class Dblayer
 
     Public Shared ReadOnly Property EMailAbteilungsleitung As String
         Get
-            Throw New NotImplementedException()
+                Return TORTERIO.PropertyService.Get(Of String)("RKVView.ProzessDokumente.EMailAbteilungsleitung", "")
         End Get
     End Property
 
@@ -182,7 +182,11 @@ Public Class Dblayer
             New Dictionary(Of String, Object) From {{"fid", firmenID}, {"vid", vertragID}})
     End Function
     Public Shared Sub UpdateAnsprechpartner(ds As TORTERIODataSource, dr As DataRow, firmenID As Integer, vertragID As Integer)
-        Throw New NotImplementedException()
+        Dim p As New Dictionary(Of String, Object) From {{"id", dr("autoidAnsprechpartner")}, {"vid", vertragID}, {"fid", firmenID}, {"person", dr("ansprechperson")},
+            {"funktion", dr("funktion")}, {"email", dr("email")}, {"tel", dr("telefon")}, {"mobil", dr("mobil")}, {"anm", dr("anmerkung")}}
+        ds.ExcecuteNonQuery("update t_pm_ansprechpartner set firmenid=@fid, ansprechperson=@person, funktion=@funktion, email=@email, telefon=@tel, mobil=@mobil, anmerkung=@anm where autoid=@id", p)
+        ds.ExcecuteNonQuery("delete from t_pm_ansprechpartner_zuw where ansprechpartnerid=@id and vertragsid=@vid", p)
+        If Not IsDBNull(dr("zuw")) AndAlso CBool(dr("zuw")) Then ds.ExcecuteNonQuery("insert into t_pm_ansprechpartner_zuw (ansprechpartnerid, vertragsid) values (@id, @vid)", p)
     End Sub
     Public Shared Sub DeleteAnsprechpartner(ds As TORTERIODataSource, autoid As Integer)
         Throw New NotImplementedException()
@@ -200,19 +204,22 @@ Public Class Dblayer
         Throw New NotImplementedException()
     End Sub
     Public Shared Sub UpdateAuftragZuweisung(ds As TORTERIODataSource, art As Vertragzuweisung, vertragID As Integer, firmenID As Integer)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("update t_pm_vertrag set " & If(art = Vertragzuweisung.Auftragnehmer, "auftragnehmerid", "auftraggeberid") & " = @f where vertragsid = @id",
+            New Dictionary(Of String, Object) From {{"f", If(firmenID > 0, CObj(firmenID), DBNull.Value)}, {"id", vertragID}})
     End Sub
     Public Shared Sub UpdateDatenFirma(ds As TORTERIODataSource, firmenID As Integer, firma As String, strasse As String, telefon As String, fax As String, email As String, firmenbuchnr As String, uidNr As String, referenznr As String, aranr As String, ort As String, plz As String, mobil As String)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("update T_FIRMENVERWALTUNG set firma=@firma, adresse=@strasse, tel=@tel, fax=@fax, email=@email, firmenbuchnr=@fbnr, uidnummer=@uid, ankonr=@ref, aranr=@ara, ort=@ort, plz=@plz, handy=@mobil where autoid=@id",
+            New Dictionary(Of String, Object) From {{"firma", firma}, {"strasse", strasse}, {"tel", telefon}, {"fax", fax}, {"email", email}, {"fbnr", firmenbuchnr}, {"uid", uidNr}, {"ref", referenznr}, {"ara", aranr}, {"ort", ort}, {"plz", plz}, {"mobil", mobil}, {"id", firmenID}})
     End Sub
     Public Shared Sub UpdateBemerkung(ds As TORTERIODataSource, bemerkung As String, vertragID As Integer)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("update t_pm_doc set bemerkung = @b where autoid = @id", New Dictionary(Of String, Object) From {{"b", bemerkung}, {"id", vertragID}})
     End Sub
     Public Shared Sub UpdateStatusBetriebskosten(ds As TORTERIODataSource, vertragID As Integer, status As String)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("update t_pm_vertrag set betriebskosten_status = @s where vertragsid = @id", New Dictionary(Of String, Object) From {{"s", status}, {"id", vertragID}})
     End Sub
     Public Shared Sub UpdateVersicherung(ds As TORTERIODataSource, vertragID As Integer, kategorie As String, art As String, polizze As String)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("update t_pm_vertrag set versicherungkategorie = @k, versicherungart = @a, versicherungpolizze = @p where vertragsid = @id",
+            New Dictionary(Of String, Object) From {{"k", kategorie}, {"a", art}, {"p", polizze}, {"id", vertragID}})
     End Sub
     Public Shared Function GetPreistypen(ds As TORTERIODataSource) As DataTable
         Throw New NotImplementedException()
@@ -393,8 +400,49 @@ Public Class Dblayer
             betriebskostenDatumAktiv As Boolean, bankgarantieBis As Date, bankgarantieBisAktiv As Boolean,
             bankgarantieVon As Date, bankgarantieVonAktiv As Boolean, bankgarantieHoehe As Decimal,
             bankgarantieAnmerkung As String)
-        Throw New NotImplementedException()
+        Dim p As New Dictionary(Of String, Object) From {
+            {"id", vertragID}, {"uid", TORTERIO.DRARALIO.DRARALIOSecurityProvider.CurrentUser.ID}, {"status", status}, {"bezeichnung", bezeichnung},
+            {"laufzeitvon", Datum(laufzeitVon, laufzeitVonAktiv)}, {"laufzeitbis", Datum(laufzeitBis, laufzeitBisAktiv)}, {"auftragswert", auftragswert},
+            {"zuschlag", Datum(zuschlag, zuschlagAktiv)}, {"neuausschreibung", Datum(neuausschreibung, neuausschreibungAktiv)}, {"typ", typ},
+            {"erinnerung", Datum(erinnerung, erinnerungAktiv)}, {"liefertermin", Datum(liefertermin, lieferterminAktiv)}, {"inbearbeitung", Bit(inBearbeitung)},
+            {"bearbeiter", bearbeiter}, {"sichtbar", Bit(sichtbarFuerAlle)}, {"preisanpassung", Datum(preisanpassung, preisanpassungAktiv)},
+            {"netto", auftragswertNetto}, {"projektleiter", projektleiter},
+            {"verfahrensart", verfahrensart}, {"kuendigungsmoeglichkeit", kuendigungsmoeglichkeit}, {"liefertermintext", lieferterminText},
+            {"leistungsempfaenger", leistungsempfaenger}, {"vertragsart", vertragsart}, {"vertragsbereich", vertragsbereich}, {"jahresvolumen", jahresvolumen},
+            {"wiederkehrend", wiederkehrendeZahlung}, {"zustaendig", zustaendigePerson}, {"beendigungsgrund", beendigungsgrund}, {"az", az},
+            {"datevertrag", Datum(datumVertrag, datumVertragAktiv)}, {"zahlung", zahlunsmodalitaet}, {"gekuendigtvon", gekuendigtVon},
+            {"gekuendigt", Bit(vertragGekuendigt)}, {"gekuendigtzum", Datum(kuendigungsdatum, kuendigungsdatumAktiv)}, {"laufzeitende", Bit(laufzeitEnde)},
+            {"laufzeit", laufzeit}, {"laufzeittext", laufzeitText}, {"mindestlaufzeit", Datum(mindestlaufzeit, mindestlaufzeitAktiv)}, {"nrextern", nrExtern},
+            {"orgeinheit", orgeinheit}, {"kuendigungwann", kuendigungWann}, {"kuendigungwanntext", kuendigungWannText}, {"kuendigungwannzum", geKuendigtZum},
+            {"gekuendigtam", Datum(kuendigungAm, kuendigungAmAktiv)}, {"befristet", Bit(befristet)}, {"pruefkz", vertragsPruefKennzeichen},
+            {"kostenstelle", kostenstelle}, {"url", url}, {"bkanmerkung", betreibskostenAnmerkung}, {"bkdatum", Datum(betriebskostenDatum, betriebskostenDatumAktiv)},
+            {"bgbis", Datum(bankgarantieBis, bankgarantieBisAktiv)}, {"bgvon", Datum(bankgarantieVon, bankgarantieVonAktiv)}, {"bghoehe", bankgarantieHoehe},
+            {"bganmerkung", bankgarantieAnmerkung}}
+        ds.ExcecuteNonQuery("update t_pm_doc set status=@status, bezeichnung=@bezeichnung, laufzeitvon=@laufzeitvon, laufzeitbis=@laufzeitbis, auftragswert=@auftragswert, " &
+            "zuschlag=@zuschlag, neuausschreibung=@neuausschreibung, typ=@typ, erinnerungsdatum=@erinnerung, liefertermin=@liefertermin, inbearbeitung=@inbearbeitung, " &
+            "bearbeiter=@bearbeiter, sichtbarfueralle=@sichtbar, preisanpassung=@preisanpassung, auftragswertnetto=@netto, projektleiter=@projektleiter, chdat=now(), chuid=@uid where autoid=@id", p)
+        ds.ExcecuteNonQuery("insert into t_pm_vertrag (vertragsid) select @id where not exists (select 1 from t_pm_vertrag where vertragsid=@id)", p)
+        ds.ExcecuteNonQuery("update t_pm_vertrag set verfahrensart=@verfahrensart, kuendigungsmoeglichkeit=@kuendigungsmoeglichkeit, liefertermintext=@liefertermintext, " &
+            "leistungsempfaenger=@leistungsempfaenger, vertragsart=@vertragsart, vertragsbereich=@vertragsbereich, jahresvolumen=@jahresvolumen, wiederkehrendezahlung=@wiederkehrend, " &
+            "zustaendigeperson=@zustaendig, beendigungsgrund=@beendigungsgrund, az=@az, datevertrag=@datevertrag, zahlungsmodalitaet=@zahlung, gekuendigtvon=@gekuendigtvon, " &
+            "vertraggekuendigt=@gekuendigt, gekuendigtzum=@gekuendigtzum, laufzeitendebestaetigt=@laufzeitende, laufzeitanzahl=@laufzeit, laufzeittext=@laufzeittext, " &
+            "mindestlaufzeit=@mindestlaufzeit, nrextern=@nrextern, zustaendigeabteilung=@orgeinheit, kuendigungwann=@kuendigungwann, kuendigungwanntext=@kuendigungwanntext, " &
+            "kuendigungwannzum=@kuendigungwannzum, gekuendigtam=@gekuendigtam, vertragbefristet=@befristet, pruefkz=@pruefkz, kostenstelle=@kostenstelle, kundmachung=@url, " &
+            "betriebskostenanmerkung=@bkanmerkung, betriebskostendatum=@bkdatum, bankgarantie_bis=@bgbis, bankgarantie_von=@bgvon, bankgarantie_hoehe=@bghoehe, " &
+            "bankgrantie_anmerkung=@bganmerkung where vertragsid=@id", p)
     End Sub
+
+    Private Shared Function Datum(d As Date, aktiv As Boolean) As Object
+        Return If(aktiv, CObj(d.Date), DBNull.Value)
+    End Function
+
+    Private Shared Function Bit(b As Boolean) As Integer
+        Return If(b, 1, 0)
+    End Function
+
+    Private Shared Function Zahl(s As String) As Object
+        Return If(String.IsNullOrWhiteSpace(s), DBNull.Value, CObj(CDbl(s)))
+    End Function
 
     Public Shared Sub UpdateDatenMietflaechenmanagement(ds As TORTERIODataSource, vertragID As Integer, mieteltMV As String, kuendigungFuer As String,
             kuendigungsVerzichtVM As String, kuendigungsVerzichtMieter As String, parkplatzkosten As String,
@@ -406,7 +454,17 @@ Public Class Dblayer
             kuevVMAktiv As Boolean, kuevMAktiv As Boolean, bkAkonto As String, saleAndLeaseBack As Boolean,
             instandhaltung As String, anzahlParkplatz As String, verkaufsorganisation As String,
             vertriebsweg As String, sparte As String)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("update t_pm_vertrag set mietflaechemv=@mv, kuendigungsfristfuer=@kfuer, kuendigungsverzichtvm=@kvvm, kuendigungsverzichtm=@kvm, betriebskosten=@bk, " &
+            "kostenparkplatz=@kpp, pmust=@ust, zusaetzlichem2=@m2, kaution=@kaution, parkplaetze=@pp, waehrung=@waehrung, bauskostenzuschuss=@bkz, pauschalmiete=@pauschale, " &
+            "baukostenzuschussdatum=@bkzdatum, kuendigungsfrist=@kfrist, kuendigungsfristzum=@kfristzum, datumkuevvm=@kuevvm, datumkuevm=@kuevm, anwendungsbereich=@anw, " &
+            "bestandsrecht=@bestand, indexregelung=@ireg, indexberechnung=@iber, bkakonto=@akonto, saleleaseback=@slb, instandhaltung=@instand, anzahlparkplatz=@anzpp, " &
+            "verkaufsorganisation=@vko, vertriebsweg=@vweg, sparte=@sparte where vertragsid=@id",
+            New Dictionary(Of String, Object) From {{"id", vertragID}, {"mv", Zahl(mieteltMV)}, {"kfuer", kuendigungFuer}, {"kvvm", kuendigungsVerzichtVM}, {"kvm", kuendigungsVerzichtMieter},
+            {"bk", parkplatzkosten}, {"kpp", kostenParkplatz}, {"ust", ust}, {"m2", Zahl(zusaetzlicheM2)}, {"kaution", kaution}, {"pp", parkplaetze}, {"waehrung", waehrung},
+            {"bkz", baukostenzuschuss}, {"pauschale", pauschale}, {"bkzdatum", Datum(datumBaukostenzuschuss, datumBaukostenzuschussAktiv)}, {"kfrist", kuendingungsfrist},
+            {"kfristzum", kuendigungsfristZum}, {"kuevvm", Datum(kuevVM, kuevVMAktiv)}, {"kuevm", Datum(kuevM, kuevMAktiv)}, {"anw", anwedungsbereich}, {"bestand", bestandsrecht},
+            {"ireg", indexregelung}, {"iber", indexberechnung}, {"akonto", Zahl(bkAkonto)}, {"slb", Bit(saleAndLeaseBack)}, {"instand", instandhaltung}, {"anzpp", anzahlParkplatz},
+            {"vko", verkaufsorganisation}, {"vweg", vertriebsweg}, {"sparte", sparte}})
     End Sub
 
     Public Shared Sub UpdateDatenMietflaechenmanagementVELDATEC(ds As TORTERIODataSource, vertragID As Integer, ortMiete As String, unterzeichnung As String,
@@ -414,7 +472,13 @@ Public Class Dblayer
             schwellenwertPlus As Double, schwellenwertMinus As Double, indexueberpruefung As String,
             faszikelnummer As String, monatUeberpruefung As Integer, monatManuelleUeberpruefung As String,
             jahr As Integer, monat As Integer, ueberpruefung As Boolean, anteileGB As String)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("insert into t_pm_doc_zusatz (vertragsid) values (@id) on conflict (vertragsid) do nothing", New Dictionary(Of String, Object) From {{"id", vertragID}})
+        ds.ExcecuteNonQuery("update t_pm_doc_zusatz set ort=@ort, unterzeichnung=@unterz, kuendigungsverzicht=@kv, index=@index, steigerung=@steig, schwellenwertplus=@plus, " &
+            "schwellenwertminus=@minus, indexueberpruefung=@iue, faszikelnummer=@fasz, monatueberpruefung=@mue, monatueberpruefungmanuell=@mman, anpassungsjahr=@jahr, " &
+            "anpassungsmonat=@monat, ueberpruefung=@ue, anteilegb=@gb where vertragsid=@id",
+            New Dictionary(Of String, Object) From {{"id", vertragID}, {"ort", ortMiete}, {"unterz", unterzeichnung}, {"kv", kuendigungsverzicht}, {"index", indexBasisjahr},
+            {"steig", CStr(steigerung)}, {"plus", schwellenwertPlus}, {"minus", schwellenwertMinus}, {"iue", indexueberpruefung}, {"fasz", faszikelnummer}, {"mue", monatUeberpruefung},
+            {"mman", monatManuelleUeberpruefung}, {"jahr", jahr}, {"monat", monat}, {"ue", Bit(ueberpruefung)}, {"gb", anteileGB}})
     End Sub
 
     Public Shared Sub UpdateVersicherungsevidenz(ds As TORTERIODataSource, vertragID As Integer, praemienzahler As String, verwaltendeAbt As String,
@@ -423,7 +487,13 @@ Public Class Dblayer
             fahrgestellnummer As String, zusatzinformation As String, erstzulassungAktiv As Boolean,
             erstzulassung As String, anmeldungAktiv As Boolean, anmeldung As String, abmeldungAktiv As Boolean,
             abmeldung As String, ummeldungAktiv As Boolean, ummeldung As String, typ As String)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("update t_pm_vertrag set praemienzahler=@pz, verwabteilung=@abt, versicherungsnehmer=@vn, markler=@markler, kennzeichen=@kz, versichertesobjekt=@obj, " &
+            "inventarnummer=@inv, hubraum=@hub, kw=@kw, bonus=@bonus, fahrzeugart=@fa, fahrgestellnummer=@fgn, zusatzinformation=@zusatz, erstzulassung=@ez, anmeldung=@an, " &
+            "abmeldung=@ab, ummeldung=@um, type=@typ where vertragsid=@id",
+            New Dictionary(Of String, Object) From {{"id", vertragID}, {"pz", praemienzahler}, {"abt", verwaltendeAbt}, {"vn", versicherungsnehmer}, {"markler", markler},
+            {"kz", kennzeichen}, {"obj", versichertesObjekt}, {"inv", inventarnummer}, {"hub", hubraum}, {"kw", kw}, {"bonus", bonus}, {"fa", fahrzeugart}, {"fgn", fahrgestellnummer},
+            {"zusatz", zusatzinformation}, {"ez", Datum(CDate(erstzulassung), erstzulassungAktiv)}, {"an", Datum(CDate(anmeldung), anmeldungAktiv)},
+            {"ab", Datum(CDate(abmeldung), abmeldungAktiv)}, {"um", Datum(CDate(ummeldung), ummeldungAktiv)}, {"typ", typ}})
     End Sub
 
 End Class

@@ -233,7 +233,7 @@ Partial Public Class ucVertragDetail
     End Sub
 
 
-    Private Sub dgAuftraege_CellFormatting(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs)
+    Private Sub dgAuftraege_CellFormatting(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dgAuftraege.CellFormatting
         Try
             If dgAuftraege.Columns(e.ColumnIndex).Name = "colAuftrag" Then
                 ' A row whose erledigt value is True becomes read-only as it is painted. Null
@@ -249,7 +249,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub cmdAddAuflage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdAddAuflage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddAuflage.Click
         Try
             ' Empty text adds nothing.
             If tbAddAuflage.Text.ToString = String.Empty Then
@@ -273,7 +273,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub dgAuftraege_CellContentClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+    Private Sub dgAuftraege_CellContentClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgAuftraege.CellContentClick
         Try
             ' Header clicks report -1 and have no bound row, so they are ignored.
             If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
@@ -315,7 +315,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub dgAuftraege_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+    Private Sub dgAuftraege_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgAuftraege.CellValueChanged
         ButtonsAktivSchalten(True)
     End Sub
 
@@ -342,7 +342,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Function
 
-    Private Sub nUpDownMonatUeberpruefung_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub nUpDownMonatUeberpruefung_ValueChanged(sender As Object, e As EventArgs) Handles nUpDownMonatUeberpruefung.ValueChanged
         ' m_EnableEvents suppresses this while values are set from code.
         If m_EnableEvents Then
             ButtonsAktivSchalten(True)
@@ -446,7 +446,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub picVersicherungsTyp_Click(sender As Object, e As EventArgs)
+    Private Sub picVersicherungsTyp_Click(sender As Object, e As EventArgs) Handles picVersicherungsTyp.Click
         Try
             LookupBearbeiten(cmbVertragsrisiko, cmbVertragsrisiko.Bereich, cmbVertragsrisiko.SubBereich, cmbVertragsrisiko.DisplayName)
         Catch ex As Exception
@@ -470,7 +470,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub cmdAddVersTyp_Click(sender As Object, e As EventArgs)
+    Private Sub cmdAddVersTyp_Click(sender As Object, e As EventArgs) Handles cmdAddVersTyp.Click
         Try
             'Auswahl prüfen
             If Not cmbVertragsrisiko.SelValue = "-1" Then

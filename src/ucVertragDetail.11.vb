@@ -21,7 +21,7 @@ Partial Public Class ucVertragDetail
     ''' Shared handler for detail fields. The sender checks make sure only the control that changed
     ''' is copied to its overview twin.
     ''' </summary>
-    Private Sub TabEvidenz_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TabEvidenz_TextChanged(sender As Object, e As EventArgs) Handles tbAZ.TextChanged, cbLaufzeitText.SelectedValueChanged, NumUpDownLaufzeit.ValueChanged, cbIndex.SelectedValueChanged
 
         If Not IsNothing(tbAZ.Text) Then
             If sender Is tbAZ Then
@@ -53,7 +53,7 @@ Partial Public Class ucVertragDetail
             Me.nUpDownJahr.Minimum = CType((cbIndex.SelectedValue + 1), Decimal)
         End If
     End Sub
-    Private Sub dgVertragsrisiko_CellContentClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgVertragsrisiko_CellContentClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgVertragsrisiko.CellContentClick
         Try
             ' Negative indices are header clicks and carry no data row.
             If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
@@ -78,10 +78,10 @@ Partial Public Class ucVertragDetail
         End Try
 
     End Sub
-    Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
         Process.Start("http://www.statistik.at/Indexrechner/")
     End Sub
-    Private Sub cmdBerechnung_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdBerechnung_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBerechnung.Click
         IndexBerechnung()
     End Sub
     ''' <summary>
@@ -159,7 +159,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub cmsZoomAnlage_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub cmsZoomAnlage_Click(sender As System.Object, e As System.EventArgs) Handles cmsZoomAnlage.Click
         Try
             ' Needs a selected row. The context-menu handler below selects the row under the
             ' cursor first.
@@ -181,7 +181,7 @@ Partial Public Class ucVertragDetail
     ''' <summary>
     ''' Selects the right-clicked row so that the context menu acts on it.
     ''' </summary>
-    Private Sub dgInv_CellContextMenuStripNeeded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellContextMenuStripNeededEventArgs)
+    Private Sub dgInv_CellContextMenuStripNeeded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellContextMenuStripNeededEventArgs) Handles dgAnlagenzuw.CellContextMenuStripNeeded
         Try
             dgAnlagenzuw.Rows(e.RowIndex).Selected = True
         Catch ex As Exception
@@ -231,7 +231,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub cmdAddLiegenschaft_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub cmdAddLiegenschaft_Click(sender As System.Object, e As System.EventArgs) Handles cmdAddLiegenschaft.Click
         Try
             Dim selected As Boolean = True
             ' Assignment is allowed by default. A match on LiegID turns it off until the user
@@ -258,7 +258,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub dgZusLiegenschaft_CellContentClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgZusLiegenschaft_CellContentClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgZusLiegenschaft.CellContentClick
         Try
             If e.RowIndex >= 0 And e.ColumnIndex >= 0 Then
                 Dim drv As DataRowView = CType(dgZusLiegenschaft.Rows(e.RowIndex).DataBoundItem, DataRowView)
@@ -276,7 +276,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub MnuDeleteZuwZusLiegenschaft_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub MnuDeleteZuwZusLiegenschaft_Click(sender As System.Object, e As System.EventArgs) Handles MnuDeleteZuwZusLiegenschaft.Click
         If dgZusLiegenschaft.SelectedRows.Count > 0 Then
             If MsgBox("Wollen Sie die gewählten Liegenschaftszuweisungen wirklich entfernen?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Zuweisung löschen...") = MsgBoxResult.Yes Then
                 For Each row As DataGridViewRow In dgZusLiegenschaft.SelectedRows
@@ -290,7 +290,7 @@ Partial Public Class ucVertragDetail
     End Sub
 
 
-    Private Sub cmdSearchLiegenschaft_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub cmdSearchLiegenschaft_Click(sender As System.Object, e As System.EventArgs) Handles cmdSearchLiegenschaft.Click
         Try
             Dim dtSpalten As New dtSpalten
             dtSpalten.AddNeueSpalte("colLiegID", "LiegID", "Liegid", 80, DataGridViewAutoSizeColumnMode.None)
@@ -405,7 +405,7 @@ Partial Public Class ucVertragDetail
         ButtonsAktivSchalten(True)
     End Sub
 
-    Private Sub cbAuftragnehmer_SelectedValueChanged(sender As Object, e As EventArgs)
+    Private Sub cbAuftragnehmer_SelectedValueChanged(sender As Object, e As EventArgs) Handles cbAuftragnehmer.SelectedValueChanged
         If Not IsNothing(cbAuftragnehmer.SelectedValue) Then
             If sender Is cbAuftragnehmer Then
                 cbAuftragnehmerUebersicht.SelectedValue = cbAuftragnehmer.SelectedValue
@@ -413,7 +413,7 @@ Partial Public Class ucVertragDetail
         End If
     End Sub
 
-    Private Sub chkBefristetUebersicht_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkBefristetUebersicht_CheckedChanged(sender As Object, e As EventArgs) Handles chkBefristetUebersicht.CheckedChanged
         If Not IsNothing(chkBefristetUebersicht.Checked) Then
             If sender Is chkBefristetUebersicht Then
                 chkBefristet.Checked = chkBefristetUebersicht.Checked
@@ -433,10 +433,10 @@ Partial Public Class ucVertragDetail
 
 #End Region
 
-    Private Sub cmdReloadAuftragnehmer_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub cmdReloadAuftragnehmer_Click(sender As System.Object, e As System.EventArgs) Handles cmdReloadAuftragnehmer.Click
         ReloadNehmerGeber()
     End Sub
-    Private Sub cmdReloadAuftraggeber_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub cmdReloadAuftraggeber_Click(sender As System.Object, e As System.EventArgs) Handles cmdReloadAuftraggeber.Click
         ReloadNehmerGeber()
     End Sub
     ''' <summary>
@@ -467,7 +467,7 @@ Partial Public Class ucVertragDetail
     ''' Choosing by department enables the select button and locks the person combo. Otherwise the
     ''' person is entered in the combo.
     ''' </summary>
-    Private Sub CbFachabteilungPersonenauswahl_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CbFachabteilungPersonenauswahl_CheckedChanged(sender As Object, e As EventArgs) Handles CbFachabteilungPersonenauswahl.CheckedChanged
         If cbFachabteilungPersonenauswahl.Checked Then
             'IPA Select button anzeigen
             cmdIpaSelect.Enabled = True

@@ -5,7 +5,7 @@ Imports ISH.BLL.dtSpalten
 Partial Public Class ucVertragDetail
     Inherits System.Windows.Forms.UserControl
 
-    Private Sub tbKostenstelleZuweisen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tbKostenstelleZuweisen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbKostenstelleZuweisen.Click
         Dim sp As New TORTERIO.BLL.dtSpalten
         Dim SqlString As String = "select ID, UGROUP, OGROUP, NAME, VERWANTWORTLICHE, BESCHREIBUNG from T_KOSTEN order by ID"
 
@@ -28,7 +28,7 @@ Partial Public Class ucVertragDetail
         End If
     End Sub
 
-    Private Sub picKundmachung_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub picKundmachung_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picKundmachung.Click
         ' An empty field opens nothing. Any other text goes straight to the shell, which opens it
         ' with its associated handler.
         If tbUrl.Text <> String.Empty Then
@@ -36,7 +36,7 @@ Partial Public Class ucVertragDetail
         End If
     End Sub
 
-    Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
         Try
             ' Both document handlers are identical except for this category argument (1352 here,
             ' 1351 below). Change shared settings in both.
@@ -57,7 +57,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub LinkLabel4_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabel4_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel4.LinkClicked
         Try
             Dim m_DocManager As New TORTERIO.BLL.DRARALIO.FDoc(m_ds, Me.m_PluginManager, 1351, 1, CStr(m_VertragID), True)
             m_DocManager.DocServerPath = TORTERIO.PropertyService.Get(Of String)("RKVView.Documents.DocServerPath", "L:\RKVView_Dokumente")
@@ -75,7 +75,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub btnAddPreishistorie_Click(sender As Object, e As EventArgs)
+    Private Sub btnAddPreishistorie_Click(sender As Object, e As EventArgs) Handles btnAddPreishistorie.Click
         Try
             Dim f As New FAddPreishistorie(Me.m_ds)
             f.ShowDialog()
@@ -86,7 +86,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub cmdSaveVersicherung_Click(sender As Object, e As EventArgs)
+    Private Sub cmdSaveVersicherung_Click(sender As Object, e As EventArgs) Handles cmdSaveVersicherung.Click
         Try
             ' Without write permission the click does nothing and shows no message.
             If m_SecPolicyTabVersicherungEditierbar.AllowWrite Then

@@ -134,7 +134,7 @@ Partial Public Class ucVertragDetail
 
     End Sub
 
-    Private Sub cmdLiegZuweisung_Click(sender As Object, e As EventArgs)
+    Private Sub cmdLiegZuweisung_Click(sender As Object, e As EventArgs) Handles cmdLiegZuweisung.Click
         Dim FLiegZuweisung As FLiegZuweisung = New FLiegZuweisung(m_ds, m_VertragID, m_vertragsbezeichnung, m_rkvid, m_SecPolicy)
         FLiegZuweisung.StartPosition = FormStartPosition.CenterParent
         FLiegZuweisung.ShowDialog()
@@ -142,7 +142,7 @@ Partial Public Class ucVertragDetail
         RaiseEvent SaveVertrag(Me, Nothing)
     End Sub
 
-    Private Sub cmdLiegDel_Click(sender As Object, e As EventArgs)
+    Private Sub cmdLiegDel_Click(sender As Object, e As EventArgs) Handles cmdLiegDel.Click
         Try
             Dim dr As DataRow = Dblayer.GetCountDokumenteLiegenschaft(m_ds, 1350, m_rkvid, 10, m_VertragID)
             Dim drVertrag As DataRow = Dblayer.GetCountDokumenteLiegenschaft(m_ds, 1360, m_rkvid, 11, m_VertragID)
@@ -165,7 +165,7 @@ Partial Public Class ucVertragDetail
 
     End Sub
 
-    Private Sub cmdBearbeiter_Click(sender As Object, e As EventArgs)
+    Private Sub cmdBearbeiter_Click(sender As Object, e As EventArgs) Handles cmdBearbeiter.Click
         ' Tag holds the personnel numbers and is passed in as the preselection. Text shows the
         ' matching names. Both are set only when the dialog returns OK.
         Dim selector As New TORTERIO.BLL.Persons.PersonSelector(CStr(txtBearbeiter.Tag), 1, m_ds, , , , )
@@ -175,7 +175,7 @@ Partial Public Class ucVertragDetail
         End If
     End Sub
 
-    Private Sub cmdProjektleiter_Click(sender As Object, e As EventArgs)
+    Private Sub cmdProjektleiter_Click(sender As Object, e As EventArgs) Handles cmdProjektleiter.Click
         Dim selector As New TORTERIO.BLL.Persons.PersonSelector(CStr(tbProjektleiter.Tag), 5, m_ds, , , , )
         If selector.ShowSelector(Me) = DialogResult.OK Then
             tbProjektleiter.Tag = selector.PNRs
@@ -187,11 +187,11 @@ Partial Public Class ucVertragDetail
     ''' Every text change enables the action buttons, including changes made by the selector or the
     ''' last-editor combo.
     ''' </summary>
-    Private Sub txtBearbeiter_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtBearbeiter_TextChanged(sender As Object, e As EventArgs) Handles txtBearbeiter.TextChanged
         ButtonsAktivSchalten(True)
     End Sub
 
-    Private Sub cmdAuswahl_Click(sender As Object, e As EventArgs)
+    Private Sub cmdAuswahl_Click(sender As Object, e As EventArgs) Handles cmdAuswahl.Click
         Try
             Dim colAnzeigen As New TORTERIO.BLL.dtSpalten
             colAnzeigen.AddNeueSpalte("colGewerk", "Gewerk", "gewerk", 80)
@@ -221,7 +221,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub cmbLetzteBearbeiter_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub cmbLetzteBearbeiter_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbLetzteBearbeiter.SelectedIndexChanged
         Try
 
             ' "-1" marks the no-selection entry. Choosing it empties both Tag and Text of the
@@ -239,7 +239,7 @@ Partial Public Class ucVertragDetail
 
     End Sub
 
-    Private Sub cmdDokuFenster_Click(sender As Object, e As EventArgs) Handles cmdDokuFensterDokument.Click
+    Private Sub cmdDokuFenster_Click(sender As Object, e As EventArgs) Handles cmdDokuFensterDokument.Click, cmdDokuFenster.Click
 
         m_FormDocuebersicht = New FDocUebersicht(m_ds, m_PluginManager)
         m_FormDocuebersicht.Icon = System.Drawing.Icon.FromHandle(My.Resources.PlugInIcon.GetHicon())
@@ -266,7 +266,7 @@ Partial Public Class ucVertragDetail
         LoadTabDokumenteAndVertrag()
     End Sub
 
-    Private Sub cmdAddOption_Click(sender As Object, e As EventArgs)
+    Private Sub cmdAddOption_Click(sender As Object, e As EventArgs) Handles cmdAddOption.Click
         Try
 
             ' The end date must be strictly later than the start date, so equal dates are
@@ -315,7 +315,7 @@ Partial Public Class ucVertragDetail
 
     End Sub
 
-    Private Sub dgOption_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs)
+    Private Sub dgOption_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles dgOption.CellFormatting
         Try
             ' Only the two date columns are reformatted. DBNull cells are left unchanged so they
             ' stay empty.
@@ -334,7 +334,7 @@ Partial Public Class ucVertragDetail
 
     End Sub
 
-    Private Sub dgOption_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgOption_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgOption.CellContentClick
 
         Try
             ' Without write permission the whole handler does nothing. Header clicks (RowIndex -1)

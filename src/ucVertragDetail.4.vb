@@ -25,7 +25,7 @@ Partial Public Class ucVertragDetail
     ''' Buttons depend on the selected tab and on write permission. Without write permission, only
     ''' the delete button's visibility comes from IsLiegDeletionAllowed.
     ''' </summary>
-    Private Sub TabPage_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TabPage_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabUebersicht.Enter, TabDaten.Enter, TabZusatz.Enter, TabAuftragnehmer.Enter, TabAuftraggeber.Enter, TabOptionZiehen.Enter, TabDokumente.Enter, TabBemerkung.Enter, TabVertraege.Enter, TabAuflagen.Enter, TabMiete.Enter, TabMieteZusatz.Enter, TabBetriebskosten.Enter, TabVersicherung.Enter, TabAnlagen.Enter, TabLiegzuw.Enter, TabVersicherungen.Enter
 
         Dim tpSelected As System.Windows.Forms.TabPage = TaBControl1.SelectedTab
 
@@ -297,7 +297,7 @@ Partial Public Class ucVertragDetail
     End Sub
 
 
-    Private Sub cbAuftraggeber_SelectedIndexChanged(sender As Object, e As System.EventArgs)
+    Private Sub cbAuftraggeber_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles cbAuftraggeber.SelectedIndexChanged
         Try
             If m_EnableEvents Then
 
@@ -331,7 +331,7 @@ Partial Public Class ucVertragDetail
     End Sub
 
 
-    Private Sub dgAnsprechpartnerGeber_CellContentClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgAnsprechpartnerGeber_CellContentClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgAnsprechpartnerGeber.CellContentClick
         Try
             ' Header clicks have a row or column index of -1 and are ignored.
             If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
@@ -365,7 +365,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub dgAnsprechpartnerGeber_CellValueChanged(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgAnsprechpartnerGeber_CellValueChanged(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgAnsprechpartnerGeber.CellValueChanged
 
         Try
             ButtonsAktivSchalten(True)
@@ -375,7 +375,7 @@ Partial Public Class ucVertragDetail
 
     End Sub
 
-    Private Sub dgAnsprechpartnerGeber_CellClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgAnsprechpartnerGeber_CellClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgAnsprechpartnerGeber.CellClick
 
         Try
             ' A checkbox click marks the assignment as changed as soon as it happens.
@@ -423,7 +423,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub cmdSave_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub cmdSave_Click(sender As System.Object, e As System.EventArgs) Handles cmdSave.Click
         SpeichernDaten()
     End Sub
 

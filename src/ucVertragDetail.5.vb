@@ -280,7 +280,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub cmdVertragstyp_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub cmdVertragstyp_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdVertragstyp.MouseClick
         Try
             ' e.X and e.Y are relative to the button, so the menu opens where it was clicked.
             cmsVertragstyp.Show(cmdVertragstyp, e.X, e.Y)
@@ -293,7 +293,7 @@ Partial Public Class ucVertragDetail
     ''' Adds "Vertragstyp:&lt;typ&gt;;" as a keyword to every document listed in the grid of the
     ''' current tab.
     ''' </summary>
-    Private Sub cmnuSchlagwort_Click(sender As Object, e As EventArgs)
+    Private Sub cmnuSchlagwort_Click(sender As Object, e As EventArgs) Handles cmnuSchlagwort.Click
         Try
             If MsgBox("Wollen Sie den Vertragstyp als Schlagwort ergänzen?" & vbNewLine & "nur aktueller Karteitreiter", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
                 Dim dgView As DataGridView
@@ -335,7 +335,7 @@ Partial Public Class ucVertragDetail
     ''' Removes the current type's keyword from every document listed in the grid of the current
     ''' tab.
     ''' </summary>
-    Private Sub cmnuSchlagwortentfernen_Click(sender As Object, e As EventArgs)
+    Private Sub cmnuSchlagwortentfernen_Click(sender As Object, e As EventArgs) Handles cmnuSchlagwortentfernen.Click
         Try
             If MsgBox("Wollen Sie den Vertragstyp als Schlagwort entfernen?" & vbNewLine & "nur aktueller Karteitreiter", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
                 Dim dgView As DataGridView

@@ -13,7 +13,7 @@ Partial Public Class ucVertragDetail
 #Region "Menü"
 
 
-    Private Sub cmnuDokumentenart_Click(sender As Object, e As EventArgs)
+    Private Sub cmnuDokumentenart_Click(sender As Object, e As EventArgs) Handles cmnuDokumentenart.Click
         ' ergänzt den Vertragstyp als Dokumentenart
         ' wenn das Dokument schon einen Vertragstyp als Dokumentenart hat, wird es übersprungen
         ' Auf dem aktuellen Karteireiter der aktuellen Dokumente/Verträge
@@ -56,7 +56,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub cmnuDokumentenartEntfernen_Click(sender As Object, e As EventArgs)
+    Private Sub cmnuDokumentenartEntfernen_Click(sender As Object, e As EventArgs) Handles cmnuDokumentenartEntfernen.Click
         'den in der Dokumentenart ergänzten Vertragstyp wieder entfernen
         Try
 
@@ -107,7 +107,7 @@ Partial Public Class ucVertragDetail
         End If
     End Sub
 
-    Private Sub tbStatus_TextChanged(sender As Object, e As EventArgs) Handles tbMieteltMV.TextChanged,
+    Private Sub tbStatus_TextChanged(sender As Object, e As EventArgs) Handles tbStatus.TextChanged, tbAuftragswert.TextChanged, tbAuftragswertNetto.TextChanged, cbTyp.TextChanged, cbVerfahrensart.TextChanged, cbBezeichnung.TextChanged, cbBezeichnungUebersicht.TextChanged, cbLeistungsempfaenger.TextChanged, cbVertragsart.TextChanged, cbVertragsartUebersicht.TextChanged, tbMieteltMV.TextChanged,
 tbKuendigungFuer.TextChanged,
 tbKuendigungsVerzichtVM.TextChanged,
 tbKuendigungsVerzichtMieter.TextChanged,
@@ -190,7 +190,7 @@ cbLeistungsempfaengerUebersicht.TextChanged
     End Sub
 
 
-    Private Sub dtpLaufzeitVon_ValueChanged(sender As Object, e As EventArgs) Handles dtpBaukostenzuschuss.ValueChanged,
+    Private Sub dtpLaufzeitVon_ValueChanged(sender As Object, e As EventArgs) Handles dtpLaufzeitVon.ValueChanged, dtpLaufzeitBis.ValueChanged, dtpMindestlaufzeit.ValueChanged, dtpVertrag.ValueChanged, dtpVertragUebersicht.ValueChanged, dtpBaukostenzuschuss.ValueChanged,
 dtpKuevVM.ValueChanged, dtpKuevM.ValueChanged, dtpKuendigungsdatum.ValueChanged,
 dtpLaufzeitVonUebersicht.ValueChanged, dtpLaufzeitBisUebersicht.ValueChanged, dtpMindestlaufzeitUebersicht.ValueChanged
         If Me.m_EnableEvents Then
@@ -240,7 +240,7 @@ dtpLaufzeitVonUebersicht.ValueChanged, dtpLaufzeitBisUebersicht.ValueChanged, dt
         Call ButtonsAktivSchalten(True)
     End Sub
 
-    Private Sub cbBearbeiter_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub cbBearbeiter_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbBearbeiter.SelectedIndexChanged
 
         ' Trailing ';' separators are removed before the lookup, and apostrophes are doubled so
         ' the abbreviation stays inside the SQL literal.
@@ -269,7 +269,7 @@ dtpLaufzeitVonUebersicht.ValueChanged, dtpLaufzeitBisUebersicht.ValueChanged, dt
         Call ButtonsAktivSchalten(True)
     End Sub
 
-    Private Sub chkInBearbeitung_CheckedChanged(sender As Object, e As EventArgs) Handles chkVertragGekuendigt.CheckedChanged,
+    Private Sub chkInBearbeitung_CheckedChanged(sender As Object, e As EventArgs) Handles chkInBearbeitung.CheckedChanged, chkVertragGekuendigt.CheckedChanged,
 chkBefristet.CheckedChanged
         ' Only the fixed-term checkbox has an overview counterpart. The cancellation checkbox only
         ' enables saving.
@@ -279,7 +279,7 @@ chkBefristet.CheckedChanged
         Call ButtonsAktivSchalten(True)
     End Sub
 
-    Private Sub chkSichtbarFuerAlle_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkSichtbarFuerAlle_CheckedChanged(sender As Object, e As EventArgs) Handles chkSichtbarFuerAlle.CheckedChanged
         Call ButtonsAktivSchalten(True)
 
     End Sub
@@ -300,7 +300,7 @@ dtpKuevVM.MouseDown, dtpKuevM.MouseDown
 
 #Region "Auftragnehmer"
 
-    Private Sub cmdAddAuftragnehmer_Click(sender As Object, e As EventArgs)
+    Private Sub cmdAddAuftragnehmer_Click(sender As Object, e As EventArgs) Handles cmdAddFirma.Click
 
         Try
 
@@ -352,7 +352,7 @@ dtpKuevVM.MouseDown, dtpKuevM.MouseDown
         End Try
 
     End Sub
-    Private Sub cmdFirmaEdit_Click(sender As Object, e As EventArgs)
+    Private Sub cmdFirmaEdit_Click(sender As Object, e As EventArgs) Handles cmdFirmaEdit.Click
         Call AuftragnehmerTextboxenSperren(True)
     End Sub
 
@@ -483,7 +483,7 @@ dtpKuevVM.MouseDown, dtpKuevM.MouseDown
     End Sub
 
 
-    Private Sub cbAuftragnehmer_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub cbAuftragnehmer_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbAuftragnehmer.SelectedIndexChanged
         Try
             If m_EnableEvents Then
                 ' The overview combo is written only when it differs, and with events off, so its
@@ -519,7 +519,7 @@ dtpKuevVM.MouseDown, dtpKuevM.MouseDown
 
     End Sub
 
-    Private Sub dgAnsprechpartner_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgAnsprechpartner_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgAnsprechpartner.CellContentClick
         Try
             ' Negative indices come from header clicks and are ignored.
             If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
@@ -547,7 +547,7 @@ dtpKuevVM.MouseDown, dtpKuevM.MouseDown
 
     End Sub
 
-    Private Sub dgAnsprechpartner_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgAnsprechpartner_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles dgAnsprechpartner.CellValueChanged
         Try
             Call ButtonsAktivSchalten(True)
         Catch ex As Exception
@@ -555,7 +555,7 @@ dtpKuevVM.MouseDown, dtpKuevM.MouseDown
         End Try
     End Sub
 
-    Private Sub dgAnsprechpartner_CellClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgAnsprechpartner_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgAnsprechpartner.CellClick
         Try
             ' A checkbox cell raises CellValueChanged only after it leaves edit mode. Handling the
             ' click enables saving as soon as the assignment box is toggled.

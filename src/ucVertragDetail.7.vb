@@ -34,7 +34,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub cmdAddAnsprchpartner_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddAnsprechpartnerGeber.Click
+    Private Sub cmdAddAnsprchpartner_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddAnsprchpartner.Click
         Try
 
             Dim frm As New FAddAnsprechpartner(m_ds, CInt(cbAuftragnehmer.SelectedValue))
@@ -108,7 +108,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub cmdAddDokument_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdAddDokument_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddDokument.Click
         ' A contract without a property assignment (empty m_rkvid) cannot receive documents.
         If m_rkvid <> String.Empty Then
             Dim sp As DRARALIO.DRARALIOSecurityPolicy
@@ -155,7 +155,7 @@ Partial Public Class ucVertragDetail
 
     End Sub
 
-    Private Sub cmdDocAddAllg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdDocAddAllg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDocAddAllg.Click
         Try
             Dim PfadAllgemein As String = PropertyService.Get(Of String)("RKVView.ProzessDokumente.PfadAllgemeineVertraege", "")
 
@@ -189,7 +189,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub dgDokumente_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgDokumente_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgDokumente.CellContentClick
         ' Skips the header row (-1) and the row-header column (-1).
         If e.RowIndex >= 0 Then
             If e.ColumnIndex >= 0 Then
@@ -254,7 +254,7 @@ Partial Public Class ucVertragDetail
         End If
     End Sub
 
-    Private Sub dgDokumente_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs)
+    Private Sub dgDokumente_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dgDokumente.CellFormatting
         Try
             If dgDokumente.Columns(e.ColumnIndex).Name = "colDeleteZuw" Then
 
@@ -279,7 +279,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub dgDokumente_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub dgDokumente_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgDokumente.ColumnHeaderMouseClick
         Try
             Dim dvx As New DataView
             ' The grid may be bound to a DataView or a DataTable. In both cases the sort goes on

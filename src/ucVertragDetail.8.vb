@@ -97,7 +97,7 @@ Partial Public Class ucVertragDetail
             LogHandler.ShowError(GetType(ucVertragDetail), "Fehler beim Befüllen der Knoten " & vbNewLine & ex.Message, ex)
         End Try
     End Sub
-    Private Sub trv_MouseDoubleClick(sender As Object, e As MouseEventArgs)
+    Private Sub trv_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles trv.MouseDoubleClick
 
         Try
 
@@ -116,7 +116,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub radListenansciht_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub radListenansciht_CheckedChanged(sender As Object, e As EventArgs) Handles radListenansicht.CheckedChanged
 
         ' Shows the grid panel and hides the tree panel.
         SplitContainer1.Panel1Collapsed = False
@@ -124,7 +124,7 @@ Partial Public Class ucVertragDetail
         lbAnzahl.Visible = True
         DataGridFilterBox1.Visible = True
     End Sub
-    Private Sub radGrpSchlagwort_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub radGrpSchlagwort_CheckedChanged(sender As Object, e As EventArgs) Handles radGrpSchlagwort.CheckedChanged
         ' CheckedChanged also fires when this button is unchecked, so the tree is built only for
         ' the button being checked.
         If radGrpSchlagwort.Checked Then
@@ -140,7 +140,7 @@ Partial Public Class ucVertragDetail
 
 
     End Sub
-    Private Sub radGrpSchlagwoerter2_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub radGrpSchlagwoerter2_CheckedChanged(sender As Object, e As EventArgs) Handles radGrpSchlagwort2.CheckedChanged
         If radGrpSchlagwort2.Checked Then
             SplitContainer1.Panel1Collapsed = True
             SplitContainer1.Panel2Collapsed = False
@@ -214,7 +214,7 @@ Partial Public Class ucVertragDetail
             LogHandler.ShowError(GetType(ucVertragDetail), "Fehler beim Laden der Verträge." & vbNewLine & ex.Message, ex)
         End Try
     End Sub
-    Private Sub cmdAddVertrag_Click(sender As Object, e As EventArgs)
+    Private Sub cmdAddVertrag_Click(sender As Object, e As EventArgs) Handles cmdAddVertrag.Click
         ' Adding contract files requires an assigned Liegenschaft, i.e. a non-empty m_rkvid.
         If m_rkvid <> String.Empty Then
 
@@ -267,7 +267,7 @@ Partial Public Class ucVertragDetail
             MsgBox("Zuweisung zu einer Liegenschaft fehlt! " & vbNewLine & "Bitte zuerst zuweisen", MsgBoxStyle.Exclamation)
         End If
     End Sub
-    Private Sub cmdAddVertragAllg_Click(sender As Object, e As EventArgs)
+    Private Sub cmdAddVertragAllg_Click(sender As Object, e As EventArgs) Handles cmdAddVertragAllg.Click
 
         Try
 
@@ -319,7 +319,7 @@ Partial Public Class ucVertragDetail
 
     End Sub
 
-    Private Sub dgVertrag_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgVertrag_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgVertrag.CellContentClick
         ' A RowIndex of -1 is a header click and is ignored.
         If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
             Dim dgvRow As DataGridViewRow = dgVertrag.Rows(e.RowIndex)

@@ -14,7 +14,7 @@ Partial Class ucVertragDetail
 
 #Region "Event Handlers"
 
-    Private Sub trvVertrag_MouseDoubleClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub trvVertrag_MouseDoubleClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles trvVertrag.MouseDoubleClick
         Try
             Dim node As TreeNode
             node = trvVertrag.GetNodeAt(e.X, e.Y)
@@ -32,7 +32,7 @@ Partial Class ucVertragDetail
 
     End Sub
 
-    Private Sub dgVertrag_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs)
+    Private Sub dgVertrag_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dgVertrag.CellFormatting
         Try
             ' Rows with Unterscheidung "Doc" get a blank image, so no delete icon appears for
             ' them. Other rows get a tooltip saying only the assignment is removed.
@@ -59,7 +59,7 @@ Partial Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub radListenansichtVertrag_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub radListenansichtVertrag_CheckedChanged(sender As Object, e As EventArgs) Handles radListenansichtVertrag.CheckedChanged
         ' The list view shows the grid pane with its filter and count and collapses the tree pane.
         SplitContainer2.Panel1Collapsed = False
         SplitContainer2.Panel2Collapsed = True
@@ -67,7 +67,7 @@ Partial Class ucVertragDetail
         DataGridFilterBox2.Visible = True
 
     End Sub
-    Private Sub radGrpSchlagwoerterVertrag_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub radGrpSchlagwoerterVertrag_CheckedChanged(sender As Object, e As EventArgs) Handles radGrpSchlagwoerterVertrag.CheckedChanged
         If radGrpSchlagwoerterVertrag.Checked Then
             SplitContainer2.Panel1Collapsed = True
             SplitContainer2.Panel2Collapsed = False
@@ -82,7 +82,7 @@ Partial Class ucVertragDetail
 
     End Sub
 
-    Private Sub radGrpDokumentartVertrag_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub radGrpDokumentartVertrag_CheckedChanged(sender As Object, e As EventArgs) Handles radGrpSchlagwoerter2Vertrag.CheckedChanged
         If radGrpSchlagwoerter2Vertrag.Checked Then
             SplitContainer2.Panel1Collapsed = True
             SplitContainer2.Panel2Collapsed = False
@@ -93,7 +93,7 @@ Partial Class ucVertragDetail
         End If
     End Sub
 
-    Private Sub dgVertrag_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub dgVertrag_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgVertrag.ColumnHeaderMouseClick
         Try
             Dim dv As New DataView
             ' The grid may be bound to a DataView or to a DataTable. Sorting the table's
@@ -357,7 +357,7 @@ Partial Class ucVertragDetail
 
 #Region "Pläne"
 
-    Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         Try
 
             Dim doc As New BLL.DRARALIO.FDoc(m_ds, m_PluginManager, BLL.DRARALIO.eDocAttachment.Plan, eDocAttachment.Plan, m_rkvid, True)
@@ -462,7 +462,7 @@ Partial Class ucVertragDetail
 
         End Try
     End Sub
-    Private Sub cmdIpaSelect_Click(sender As Object, e As EventArgs)
+    Private Sub cmdIpaSelect_Click(sender As Object, e As EventArgs) Handles cmdIpaSelect.Click
         Try
 
             ' Tag is read with ToString, so it must already hold a value. A null Tag ends in the

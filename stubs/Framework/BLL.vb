@@ -230,7 +230,9 @@ Namespace TORTERIO.BLL
 
     Public Class FMKonto
         Public Shared Sub InsertKontodaten(ds As TORTERIODataSource, bereich As String, subBereich As String, elementName As String, unterscheidung As Integer, value As String)
-            Throw New NotImplementedException()
+            ds.ExcecuteNonQuery("insert into T_KONTO (bereich, subbereich, elementname, unterscheidung, wert) values (@b, @s, @e, @u, @w)",
+                New Dictionary(Of String, Object) From {{"b", bereich}, {"s", subBereich}, {"e", elementName}, {"u", unterscheidung},
+                {"w", If(String.IsNullOrWhiteSpace(value), DBNull.Value, CObj(CDec(value)))}})
         End Sub
 
         Public Shared Function SelectKontoByBereichSubbereichElementnameUnterscheidung(ds As TORTERIODataSource, bereich As String, subBereich As String, elementName As String, unterscheidung As Integer, formatted As Boolean) As String
@@ -258,7 +260,9 @@ Namespace TORTERIO.BLL
 
     Public Class FMTerminLayer
         Public Shared Sub HandleTerminEvent(ds As TORTERIODataSource, termin As PM.Parameters.Termin, userId As Integer)
-            Throw New NotImplementedException()
+            ' The reminder becomes the open event of its module, kind and key (PMClient); param holds date, addresses and text.
+            TORTERIO.PM.Runtime.ClientInterface.PMClient.CreateEventAbortExsisting(ds, termin.Modul, termin.Art, CStr(termin.Key),
+                String.Join(vbTab, termin.Datum, termin.Email1, termin.Email2, termin.Beschreibung), userId)
         End Sub
     End Class
 

@@ -1,0 +1,102 @@
+Imports GarlaRen
+
+''' <summary>Editing a contract in the detail panel and saving it with cmdSave (VertragMain started as the host starts it).</summary>
+Public Class DetailSaveTests
+    Implements IClassFixture(Of DatabaseFixture)
+
+    Private ReadOnly db As DatabaseFixture
+
+    Public Sub New(fixture As DatabaseFixture)
+        db = fixture
+    End Sub
+
+    Private Shared Function Find(Of T As Control)(parent As Control, name As String) As T
+        Return parent.Controls.Find(name, True).OfType(Of T)().First()
+    End Function
+
+    <Fact>
+    Public Sub TypingEnablesSaveAndSaveWritesTheFieldsAndReloadsTheList()
+        db.DataSource.ExcecuteNonQuery("
+INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis, zuschlag, auftragswert, auftragswertnetto, bemerkung) VALUES
+  (1, 'Reinigung', 'Dienstleistung', '000001-01', '2020-01-01', '2099-12-31', '2019-12-01', 1200, 1000, 'alt');
+INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');
+INSERT INTO T_PM_VERTRAG_AUFTRAG (autoid, vertragsid, auftrag, email, erinnerung, auflagentyp) VALUES (5, 1, 'Fenster reinigen', 'a@example.org', '2030-03-01', 2);")
+        Using dis As New ModalDismisser()
+            Dim main = StartVertragMain(1)
+            Dim grid = Own(Of DataGridView)(main, "dgVertrag")
+            grid.CurrentCell = grid.Rows(0).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+            Application.DoEvents()
+            Dim detail = main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
+            Dim cmdSave = Find(Of Button)(detail, "cmdSave")
+            Assert.False(cmdSave.Enabled)
+
+            Find(Of ComboBox)(detail, "cbBezeichnung").Text = "Reinigung neu"
+            Assert.True(cmdSave.Enabled)
+            Assert.Equal("Reinigung neu", Find(Of ComboBox)(detail, "cbBezeichnungUebersicht").Text)
+            Find(Of TextBox)(detail, "tbAZ").Text = "AZ-neu"
+            Assert.Equal("AZ-neu", Find(Of TextBox)(detail, "tbAZUebersicht").Text)
+            Find(Of TextBox)(detail, "tbBemerkung").Text = "neu"
+            Find(Of TextBox)(detail, "tbAuftragswert").Text = "1500"
+            Find(Of DateTimePicker)(detail, "dtpZuschlag").Checked = False
+            Dim auflagen = Find(Of DataGridView)(detail, "dgAuftraege")
+            auflagen.Rows(0).Cells("colAuftrag").Value = "Fenster und Türen reinigen"
+            auflagen.BindingContext(auflagen.DataSource).EndCurrentEdit()
+            cmdSave.PerformClick()
+            Application.DoEvents()
+
+            Assert.Equal({"Speicherung erfolgreich. "}, dis.Messages)
+            Dim row = db.DataSource.RunQuery("select d.bezeichnung, d.bemerkung, d.auftragswert, d.zuschlag, d.laufzeitbis, v.az from t_pm_doc d join t_pm_vertrag v on v.vertragsid = d.autoid").Rows(0)
+            Assert.Equal("Reinigung neu", row("bezeichnung"))
+            Assert.Equal("neu", row("bemerkung"))
+            Assert.Equal(1500.0, row("auftragswert"))
+            Assert.True(IsDBNull(row("zuschlag")))
+            Assert.Equal(#12/31/2099#, row("laufzeitbis"))
+            Assert.Equal("AZ-neu", row("az"))
+            Assert.Equal("Fenster und Türen reinigen", db.DataSource.RunQuery("select auftrag from T_PM_VERTRAG_AUFTRAG").Rows(0)(0))
+            Dim reminder = db.DataSource.RunQuery("select param from T_PM_EVENTS where modul = 'ProzessDokumente' and art = 'Auflagen' and event_key = '5' and aborted is null")
+            Assert.Contains("a@example.org", reminder.Rows.Cast(Of DataRow)().Single()(0).ToString())
+            Assert.Equal("Reinigung neu", Own(Of DataGridView)(main, "dgVertrag").Rows(0).Cells("colBezeichnung").Value)
+            Assert.False(cmdSave.Enabled)
+            main.ContainerForm.Close()
+        End Using
+    End Sub
+
+End Class
+
+''' <summary>With the NettoBrutto policy a contract is saved only with gross and net amounts above 0.</summary>
+Public Class DetailSaveRuleTests
+    Implements IClassFixture(Of DatabaseFixture)
+
+    Private ReadOnly db As DatabaseFixture
+
+    Public Sub New(fixture As DatabaseFixture)
+        db = fixture
+    End Sub
+
+    <Fact>
+    Public Sub WithoutANetAmountNothingIsSaved()
+        db.DataSource.ExcecuteNonQuery("
+INSERT INTO sec_policy (groupid, policyname, allowread, allowwrite, grouplevel) VALUES (1, 'ProzessDokumenteNettoBrutto', 1, 1, 10);
+INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis, auftragswert, auftragswertnetto) VALUES
+  (1, 'Reinigung', 'Dienstleistung', '000001-01', '2020-01-01', '2099-12-31', 1200, 1000);
+INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');")
+        Using dis As New ModalDismisser()
+            Dim main = StartVertragMain(1)
+            Dim grid = Own(Of DataGridView)(main, "dgVertrag")
+            grid.CurrentCell = grid.Rows(0).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+            Application.DoEvents()
+            Dim detail = main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
+            detail.Controls.Find("tbAZ", True).Single().Text = "AZ-neu"
+            detail.Controls.Find("tbAuftragswertNetto", True).Single().Text = ""
+            Dim cmdSave = detail.Controls.Find("cmdSave", True).OfType(Of Button)().Single()
+            cmdSave.PerformClick()
+            Application.DoEvents()
+
+            Assert.Contains("Netto- und Bruttoauftragswert", dis.Messages.Single())
+            Assert.Equal("AZ-1", db.DataSource.RunQuery("select az from t_pm_vertrag").Rows(0)(0))
+            Assert.True(cmdSave.Enabled)
+            main.ContainerForm.Close()
+        End Using
+    End Sub
+
+End Class
