@@ -85,16 +85,17 @@ Public Class Dblayer
         Dim v = ds.RunQuery("select max(autoid) from t_pm_doc").Rows(0)(0)
         Return If(IsDBNull(v), 0, CInt(v))
     End Function
+    Private Const NichtZugewiesen = "and not exists (select 1 from t_pm_doc_zuw a where a.docid = d.docid and a.vertragsid = @vid and a.categoryid = @cat and a.wid = @wid) "
     Public Shared Function GetDokumente(ds As TORTERIODataSource, kategorieID As Integer, rkvid As String, wortID As Integer, vertragID As Integer) As DataTable
-        ' Documents filed under the contract's own key ("Doc", any case as in SQL Server) and documents assigned to it ("Zuweisung").
+        ' Documents filed under the property's or the contract's own key ("Doc", any case as in SQL Server) and documents assigned to it ("Zuweisung").
         Dim cols = "d.docid, d.categoryid, d.name, d.bezeichnung, d.ext, d.path, d.az, d.schlagwoerter, d.schlagwoerter2, " &
             "to_char(d.datum_vertrag, 'DD.MM.YYYY') as datum_vertrag, to_char(d.datum_beginn, 'DD.MM.YYYY') as datum_beginn, " &
             "to_char(d.datum_ende, 'DD.MM.YYYY') as datum_ende, to_char(d.datum_erinnerung, 'DD.MM.YYYY') as datum_erinnerung, " &
             "d.datum_vertrag as DTVertragSort, d.datum_beginn as DTBeginnSort, d.datum_ende as DTEndeSort, d.datum_erinnerung as DTErinnerungSort"
-        Return ds.RunQuery("select " & cols & ", 'Doc' as unterscheidung from t_doc_ext d where d.categoryid = @cat and d.wid = @wid and upper(d.key_value) = upper(@key) " &
+        Return ds.RunQuery("select " & cols & ", 'Doc' as unterscheidung from t_doc_ext d where d.categoryid = @cat and d.wid = @wid and upper(d.key_value) in (upper(@key), upper(@rkvid)) " & NichtZugewiesen &
             "union all select " & cols & ", 'Zuweisung' from t_pm_doc_zuw z join t_doc_ext d on d.docid = z.docid " &
             "where z.vertragsid = @vid and z.categoryid = @cat and z.wid = @wid order by DTVertragSort desc nulls last, bezeichnung",
-            New Dictionary(Of String, Object) From {{"cat", kategorieID}, {"wid", wortID}, {"key", "PMDoc-" & vertragID}, {"vid", vertragID}})
+            New Dictionary(Of String, Object) From {{"cat", kategorieID}, {"wid", wortID}, {"key", "PMDoc-" & vertragID}, {"rkvid", If(rkvid, "")}, {"vid", vertragID}})
     End Function
     ''' <summary>The contract's tables besides t_pm_doc, by key column; True where rows have their own autoid.</summary>
     Private Shared ReadOnly VertragTabellen As New List(Of Tuple(Of String, String, Boolean)) From {
@@ -167,13 +168,14 @@ Public Class Dblayer
             "select autoid from d", p).Rows.Count = 1
     End Function
     Public Shared Sub UpdateRKVID(ds As TORTERIODataSource, rkvid As String, vertragID As Integer)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("update t_pm_doc set rkvid = @r where autoid = @id", New Dictionary(Of String, Object) From {{"r", If(rkvid = "", DBNull.Value, CObj(rkvid))}, {"id", vertragID}})
     End Sub
     Public Shared Sub UpdateLeistungsempfaenger(ds As TORTERIODataSource, leistungsempfaenger As String, vertragID As Integer)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("update t_pm_vertrag set leistungsempfaenger = @l where vertragsid = @id", New Dictionary(Of String, Object) From {{"l", leistungsempfaenger}, {"id", vertragID}})
     End Sub
     Public Shared Function InsertAnsprechpartner(ds As TORTERIODataSource, firmenID As Integer, ansprechpartner As String, email As String, mobil As String, anmerkung As String) As Boolean
-        Throw New NotImplementedException()
+        Return ds.RunQuery("insert into t_pm_ansprechpartner (firmenid, ansprechperson, email, mobil, anmerkung) values (@fid, @p, @e, @m, @a) returning autoid",
+            New Dictionary(Of String, Object) From {{"fid", firmenID}, {"p", ansprechpartner}, {"e", email}, {"m", mobil}, {"a", anmerkung}}).Rows.Count = 1
     End Function
     Public Shared Function GetAnsprechpartner(ds As TORTERIODataSource, firmenID As Integer, vertragID As Integer) As DataTable
         Return ds.RunQuery("select z.vertragsid is not null as zuw, a.ansprechperson, a.funktion, a.email, a.telefon, a.mobil, a.anmerkung, " &
@@ -189,19 +191,22 @@ Public Class Dblayer
         If Not IsDBNull(dr("zuw")) AndAlso CBool(dr("zuw")) Then ds.ExcecuteNonQuery("insert into t_pm_ansprechpartner_zuw (ansprechpartnerid, vertragsid) values (@id, @vid)", p)
     End Sub
     Public Shared Sub DeleteAnsprechpartner(ds As TORTERIODataSource, autoid As Integer)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("delete from t_pm_ansprechpartner_zuw where ansprechpartnerid = @id; delete from t_pm_ansprechpartner where autoid = @id", New Dictionary(Of String, Object) From {{"id", autoid}})
     End Sub
     Public Shared Function GetAuftragnehmerGeber(ds As TORTERIODataSource) As DataTable
         Return ds.RunQuery("select autoid as firmenautoid, firma as Firmenname from T_FIRMENVERWALTUNG where geloescht is null or geloescht = 0 order by firma")
     End Function
     Public Shared Function GetAuftragnehmerByID(ds As TORTERIODataSource, firmenID As Integer) As DataTable
-        Throw New NotImplementedException()
+        Return ds.RunQuery("with a as (select *, row_number() over (order by autoid) as n from t_pm_ansprechpartner where firmenid = @id) " &
+            "select f.autoid as auftragnehmerid, f.firma as Firmenname, f.adresse, f.tel as telefonnummer, f.fax as faxnummer, f.email as EmailAdresse, f.firmenbuchnr, f.uidnummer as uidnr, f.ankonr as ankoerefnr, f.aranr, " &
+            "a1.ansprechperson as ansprechperson1, a1.mobil as mobil1, a1.email as email1, a1.anmerkung as anmerkung1, a2.ansprechperson as ansprechperson2, a2.mobil as mobil2, a2.email as email2, a2.anmerkung as anmerkung2 " &
+            "from T_FIRMENVERWALTUNG f left join a a1 on a1.n = 1 left join a a2 on a2.n = 2 where f.autoid = @id", New Dictionary(Of String, Object) From {{"id", firmenID}})
     End Function
     Public Shared Function GetAuftragnehmerZugewiesen(ds As TORTERIODataSource, firmenID As Integer) As Boolean
-        Throw New NotImplementedException()
+        Return ds.RunQuery("select 1 from t_pm_vertrag where auftragnehmerid = @id or auftraggeberid = @id limit 1", New Dictionary(Of String, Object) From {{"id", firmenID}}).Rows.Count > 0
     End Function
     Public Shared Sub DeleteAuftragnehmer(ds As TORTERIODataSource, firmenID As Integer)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("update T_FIRMENVERWALTUNG set geloescht = 1 where autoid = @id", New Dictionary(Of String, Object) From {{"id", firmenID}})
     End Sub
     Public Shared Sub UpdateAuftragZuweisung(ds As TORTERIODataSource, art As Vertragzuweisung, vertragID As Integer, firmenID As Integer)
         ds.ExcecuteNonQuery("update t_pm_vertrag set " & If(art = Vertragzuweisung.Auftragnehmer, "auftragnehmerid", "auftraggeberid") & " = @f where vertragsid = @id",
@@ -222,37 +227,47 @@ Public Class Dblayer
             New Dictionary(Of String, Object) From {{"k", kategorie}, {"a", art}, {"p", polizze}, {"id", vertragID}})
     End Sub
     Public Shared Function GetPreistypen(ds As TORTERIODataSource) As DataTable
-        Throw New NotImplementedException()
+        Return ds.RunQuery("select preistypid as PreisTypID, name as Name, artid as ArtID from T_PM_PREISTYP order by name")
     End Function
     Public Shared Function GetPreistypArten(ds As TORTERIODataSource) As DataTable
-        Throw New NotImplementedException()
+        Return ds.RunQuery("select id as ID, name as Name from T_PM_PREISTYP_ART order by id")
     End Function
     Public Shared Sub InsertUpdatePreisTyp(ds As TORTERIODataSource, dr As DataRow, isNew As Boolean)
-        Throw New NotImplementedException()
+        If isNew Then dr("PreisTypID") = Guid.NewGuid()
+        ds.ExcecuteNonQuery(If(isNew, "insert into T_PM_PREISTYP (preistypid, name, artid) values (@id, @n, @a)", "update T_PM_PREISTYP set name = @n, artid = @a where preistypid = @id"),
+            New Dictionary(Of String, Object) From {{"id", dr("PreisTypID")}, {"n", dr("Name")}, {"a", dr("ArtID")}})
     End Sub
     Public Shared Sub DeletePreisTyp(ds As TORTERIODataSource, preisTypID As Guid)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("delete from T_PM_PREISHISTORIE where preistypid = @id; delete from T_PM_PREISTYP where preistypid = @id", New Dictionary(Of String, Object) From {{"id", preisTypID}})
     End Sub
     Public Shared Function GetPreishistorie(ds As TORTERIODataSource, vertragID As Integer, preisTypID As Guid) As DataTable
-        Throw New NotImplementedException()
+        Return ds.RunQuery("select autoid, preis as Preis, preisvon, preisbis, anmerkung as Anmerkung, typwert, typ from T_PM_PREISHISTORIE where vertragsid = @v and preistypid = @t order by preisvon desc",
+            New Dictionary(Of String, Object) From {{"v", vertragID}, {"t", preisTypID}})
     End Function
     Public Shared Sub InsertPreishistorie(ds As TORTERIODataSource, vertragID As Integer, preis As Double, preisVon As Date, preisTypID As Guid)
-        Throw New NotImplementedException()
+        ' The open entry before the new one ends the day before.
+        Dim p As New Dictionary(Of String, Object) From {{"v", vertragID}, {"t", preisTypID}, {"p", CDec(preis)}, {"d", preisVon.Date}}
+        ds.ExcecuteNonQuery("update T_PM_PREISHISTORIE set preisbis = cast(@d as date) - 1 where vertragsid = @v and preistypid = @t and preisbis is null and preisvon < @d", p)
+        ds.ExcecuteNonQuery("insert into T_PM_PREISHISTORIE (vertragsid, preistypid, preis, preisvon) values (@v, @t, @p, @d)", p)
     End Sub
     Public Shared Sub UpdatePreisHistorie(ds As TORTERIODataSource, dr As DataRow)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("update T_PM_PREISHISTORIE set preis = @p, preisvon = @von, preisbis = @bis, anmerkung = @a, typwert = @tw, typ = @t where autoid = @id",
+            New Dictionary(Of String, Object) From {{"p", dr("Preis")}, {"von", dr("preisvon")}, {"bis", dr("preisbis")}, {"a", dr("Anmerkung")}, {"tw", dr("typwert")}, {"t", dr("typ")}, {"id", dr("autoid")}})
     End Sub
     Public Shared Sub DeletePreisHistorie(ds As TORTERIODataSource, autoid As Integer)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("delete from T_PM_PREISHISTORIE where autoid = @id", New Dictionary(Of String, Object) From {{"id", autoid}})
     End Sub
     Public Shared Function GetLetztePreishistorie(ds As TORTERIODataSource, vertragID As Integer, preisTypID As Guid) As Double
-        Throw New NotImplementedException()
+        Dim dt = ds.RunQuery("select preis, preisvon, anmerkung from T_PM_PREISHISTORIE where vertragsid = @v and preistypid = @t and preisvon <= current_date order by preisvon desc limit 1", New Dictionary(Of String, Object) From {{"v", vertragID}, {"t", preisTypID}})
+        Return If(dt.Rows.Count = 0 OrElse IsDBNull(dt.Rows(0)("preis")), 0, CDbl(dt.Rows(0)("preis")))
     End Function
     Public Shared Function GetActValueDate(ds As TORTERIODataSource, vertragID As Integer, preisTypID As Guid) As String
-        Throw New NotImplementedException()
+        Dim dt = ds.RunQuery("select preis, preisvon, anmerkung from T_PM_PREISHISTORIE where vertragsid = @v and preistypid = @t and preisvon <= current_date order by preisvon desc limit 1", New Dictionary(Of String, Object) From {{"v", vertragID}, {"t", preisTypID}})
+        Return If(dt.Rows.Count = 0, "", CDate(dt.Rows(0)("preisvon")).ToShortDateString())
     End Function
     Public Shared Function GetActAnmerkung(ds As TORTERIODataSource, vertragID As Integer, preisTypID As Guid) As String
-        Throw New NotImplementedException()
+        Dim dt = ds.RunQuery("select preis, preisvon, anmerkung from T_PM_PREISHISTORIE where vertragsid = @v and preistypid = @t and preisvon <= current_date order by preisvon desc limit 1", New Dictionary(Of String, Object) From {{"v", vertragID}, {"t", preisTypID}})
+        Return If(dt.Rows.Count = 0, "", dt.Rows(0)("anmerkung").ToString())
     End Function
     Public Shared Function GetIndexArt(ds As TORTERIODataSource) As DataTable
         Return ds.RunQuery("select index_uid, index_name_lang from T_PM_DOC_INDEX order by index_name_lang")
@@ -308,58 +323,73 @@ Public Class Dblayer
             "where a.vertragsid = @vid order by a.autoid", New Dictionary(Of String, Object) From {{"vid", vertragID}})
     End Function
     Public Shared Function InsertAuftrag(ds As TORTERIODataSource, vertragID As Integer, auftrag As String, auflagenTyp As Integer) As Integer
-        Throw New NotImplementedException()
+        Return CInt(ds.RunQuery("insert into T_PM_VERTRAG_AUFTRAG (vertragsid, auftrag, auflagentyp, chuid, chdat) values (@vid, @a, @t, @u, now()) returning autoid",
+            New Dictionary(Of String, Object) From {{"vid", vertragID}, {"a", auftrag}, {"t", auflagenTyp}, {"u", DRARALIOSecurityProvider.CurrentUser.ID}}).Rows(0)(0))
     End Function
     Public Shared Function DeleteAuftrag(ds As TORTERIODataSource, autoid As Integer) As Boolean
-        Throw New NotImplementedException()
+        Return ds.ExcecuteNonQuery("delete from T_PM_VERTRAG_AUFTRAG where autoid = @id", New Dictionary(Of String, Object) From {{"id", autoid}}) > 0
     End Function
     Public Shared Function LoadDGVersicherungsrisiko(ds As TORTERIODataSource, vertragID As Integer) As DataTable
         Return ds.RunQuery("select autoid, vertragsid, kategorie, betrag from T_PM_DOC_VERSICHERUNG_KATEGORIE where vertragsid = @vid order by kategorie",
             New Dictionary(Of String, Object) From {{"vid", vertragID}})
     End Function
     Public Shared Function InsertVersicherungsrisiko(ds As TORTERIODataSource, vertragID As Integer, risiko As String) As Boolean
-        Throw New NotImplementedException()
+        Return ds.ExcecuteNonQuery("insert into T_PM_DOC_VERSICHERUNG_KATEGORIE (vertragsid, kategorie) values (@vid, @k)",
+            New Dictionary(Of String, Object) From {{"vid", vertragID}, {"k", risiko}}) > 0
     End Function
     Public Shared Function GetZusaetzlicheLiegenschaftenByVertragsID(ds As TORTERIODataSource, vertragID As Integer) As DataTable
         Return ds.RunQuery("select z.autoid, z.liegid, l.wirtschaftskoerper from t_pm_vertrag_liegenschaft z left join T_LIEGENSCHAFT l on l.liegid = z.liegid " &
             "where z.vertragsid = @vid order by l.wirtschaftskoerper", New Dictionary(Of String, Object) From {{"vid", vertragID}})
     End Function
     Public Shared Sub InsertZusaetzlicheLiegenschaften(ds As TORTERIODataSource, vertragID As Integer, liegID As String)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("insert into t_pm_vertrag_liegenschaft (vertragsid, liegid) values (@vid, @l)", New Dictionary(Of String, Object) From {{"vid", vertragID}, {"l", CInt(liegID)}})
     End Sub
     Public Shared Function DeleteZusaetzlicheLiegenschaften(ds As TORTERIODataSource, autoid As Integer) As Boolean
-        Throw New NotImplementedException()
+        Return ds.RunQuery("delete from t_pm_vertrag_liegenschaft where autoid = @id returning autoid", New Dictionary(Of String, Object) From {{"id", autoid}}).Rows.Count > 0
     End Function
     Public Shared Function GetBearbeiterAlle(ds As TORTERIODataSource) As DataTable
         Return ds.RunQuery("select kurzzeichen as bearbeiter from t_pm_bearbeiter order by kurzzeichen")
     End Function
+    ''' <summary>Number (cnt) of the contract's documents of this category and word, as GetDokumente lists them.</summary>
     Public Shared Function GetCountDokumenteLiegenschaft(ds As TORTERIODataSource, kategorieID As Integer, rkvid As String, wortID As Integer, vertragID As Integer) As DataRow
-        Throw New NotImplementedException()
+        Return ds.RunQuery("select (select count(*) from t_doc_ext d where d.categoryid = @cat and d.wid = @wid and upper(d.key_value) in (upper(@key), upper(@rkvid)) " & NichtZugewiesen & ") + " &
+            "(select count(*) from t_pm_doc_zuw z where z.vertragsid = @vid and z.categoryid = @cat and z.wid = @wid) as cnt",
+            New Dictionary(Of String, Object) From {{"cat", kategorieID}, {"wid", wortID}, {"key", "PMDoc-" & vertragID}, {"rkvid", If(rkvid, "")}, {"vid", vertragID}}).Rows(0)
     End Function
     Public Shared Sub AddOption(ds As TORTERIODataSource, optionVon As Date, optionBis As Date, vertragID As Integer)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("insert into t_pm_option (vertragsid, optionvon, optionbis) values (@vid, @von, @bis)",
+            New Dictionary(Of String, Object) From {{"vid", vertragID}, {"von", optionVon.Date}, {"bis", optionBis.Date}})
     End Sub
     Public Shared Function GetOptionen(ds As TORTERIODataSource, vertragID As Integer) As DataTable
         Return ds.RunQuery("select autoid, vertragsid, optionvon, optionbis, optiongezogen = 1 as optiongezogen from t_pm_option where vertragsid = @vid order by optionvon",
             New Dictionary(Of String, Object) From {{"vid", vertragID}})
     End Function
     Public Shared Sub DeleteOption(ds As TORTERIODataSource, autoid As Integer)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("delete from t_pm_option where autoid = @id and optiongezogen = 0", New Dictionary(Of String, Object) From {{"id", autoid}})
     End Sub
+    ' gezogen is the option's current state (the caller passes it in both branches): the option is toggled.
     Public Shared Sub UpdateOption(ds As TORTERIODataSource, autoid As Integer, vertragID As Integer, gezogen As Boolean, optionVon As String, optionBis As String)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("update t_pm_option set optiongezogen = @g where autoid = @id and vertragsid = @vid",
+            New Dictionary(Of String, Object) From {{"g", If(gezogen, 0, 1)}, {"id", autoid}, {"vid", vertragID}})
     End Sub
+    ' The re-tender date moves on by the exercised option's length (both days included).
     Public Shared Sub UpdateOptionDatumNeuausErinnerung(ds As TORTERIODataSource, neuausschreibung As Date, optionVon As Date, optionBis As Date, vertragID As Integer)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("update t_pm_doc set neuausschreibung = @n where autoid = @vid",
+            New Dictionary(Of String, Object) From {{"n", neuausschreibung.Date.Add(optionBis.Date.AddDays(1) - optionVon.Date)}, {"vid", vertragID}})
     End Sub
     Public Shared Sub UpdateOptionDatumNeuausErinnerungLoeschen(ds As TORTERIODataSource, vertragID As Integer)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("update t_pm_doc set neuausschreibung = null where autoid = @vid", New Dictionary(Of String, Object) From {{"vid", vertragID}})
     End Sub
+    ''' <summary>Defines the keyword of that kind (Schlagwort, Schlagwort2) unless it is defined already.</summary>
     Public Shared Sub InsertSchlagwortDef(ds As TORTERIODataSource, schlagwort As String, art As String)
-        Throw New NotImplementedException()
+        ds.ExcecuteNonQuery("insert into t_doc_schlagwortdef (schlagwort, art) select @s, @a where not exists (select 1 from t_doc_schlagwortdef where schlagwort = @s and art = @a)",
+                            New Dictionary(Of String, Object) From {{"s", schlagwort}, {"a", art}})
     End Sub
+    ''' <summary>Appends the keyword to the document's column schlagwoerter or schlagwoerter2 (entries separated by ';').</summary>
     Public Shared Sub UpdateDocSchlagwort(ds As TORTERIODataSource, doc As TORTERIO.BLL.Documents.Document, schlagwort As String, art As String, spalte As String)
-        Throw New NotImplementedException()
+        Dim c = {"schlagwoerter", "schlagwoerter2"}.Single(Function(x) x = spalte.ToLower())
+        ds.ExcecuteNonQuery("update t_doc_ext set " & c & " = coalesce(" & c & ", '') || case when coalesce(" & c & ", '') = '' or " & c & " like '%;' then '' else ';' end || @s where docid = @id",
+                            New Dictionary(Of String, Object) From {{"s", schlagwort}, {"id", doc.DocID}})
     End Sub
     Public Shared Function GetDistinctSchlagwoerter(ds As TORTERIODataSource, kategorieID As Integer, rkvid As String, wortID As Integer, vertragID As Integer, spalte As String) As DataTable
         Throw New NotImplementedException()

@@ -17,6 +17,23 @@ Public Class FDocUebersicht
         InitializeComponent()
         m_ds = ds
         m_PluginManager = pluginManager
+        Dim cmdZuweisen As New Button With {.Name = "cmdZuweisen", .Text = "Dem Vertrag zuweisen", .Dock = DockStyle.Bottom, .Height = 30}
+        AddHandler cmdZuweisen.Click, AddressOf Zuweisen
+        Controls.Add(dgAlle)
+        Controls.Add(cmdZuweisen)
+        dgAlle.DataSource = m_ds.RunQuery("select docid, bezeichnung, key_value, schlagwoerter, schlagwoerter2 from t_doc_ext order by bezeichnung, docid")
+    End Sub
+
+    Private ReadOnly dgAlle As New DataGridView With {.Name = "dgAlle", .Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False, .SelectionMode = DataGridViewSelectionMode.FullRowSelect}
+
+    ''' <summary>Assigns the selected documents to contract ZugewieseneAutoID under the category and word of ZusaetzlicheIDs.</summary>
+    Private Sub Zuweisen(sender As Object, e As EventArgs)
+        Dim ids = ZusaetzlicheIDs.Split("-"c)
+        For Each r As DataGridViewRow In dgAlle.SelectedRows
+            m_ds.ExcecuteNonQuery("insert into t_pm_doc_zuw (docid, vertragsid, categoryid, wid) select @d, @v, @c, @w where not exists " &
+                "(select 1 from t_pm_doc_zuw where docid = @d and vertragsid = @v and categoryid = @c and wid = @w)",
+                New Dictionary(Of String, Object) From {{"d", CInt(r.Cells("docid").Value)}, {"v", ZugewieseneAutoID}, {"c", CInt(ids(0))}, {"w", CInt(ids(1))}})
+        Next
     End Sub
 
     Private Sub FDocUebersicht_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed

@@ -33,7 +33,7 @@ Public Class ucAuftragnehmer
             Else
                 ' -1 marks the contract as having no contractor.
                 m_ucVertragDetail.m_AuftragnehmerID = -1
-                LoadComboAuftragnehmer(-1)
+                If neu Then LoadComboAuftragnehmer(-1)
             End If
             ' Only a caller passing neu = True moves the combo to the stored contractor; the
             ' combo's own handler passes False so it does not rebind itself.

@@ -24,7 +24,7 @@ Partial Public Class ucVertragDetail
             ' An empty AuswahlString means the choice is keyed by AuswahlID, and ID 0 becomes -1.
             ' CObj gives both branches the common type Object so SelectedValue can take either an
             ' integer or a string.
-            cbKostenstelle.SelectedValue = If(f.AuswahlString = "", CObj(If(f.AuswahlID = 0, -1, f.AuswahlID)), CObj(f.AuswahlString))
+            cbKostenstelle.SelectedValue = If(f.AuswahlString = "", CObj(CStr(If(f.AuswahlID = 0, -1, f.AuswahlID))), CObj(f.AuswahlString))
         End If
     End Sub
 

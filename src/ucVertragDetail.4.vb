@@ -44,7 +44,7 @@ Partial Public Class ucVertragDetail
         End If
 
         cmdAddFirma.Visible = m_SecPolicy.AllowWrite AndAlso tpSelected.Name = TabAuftragnehmer.Name
-        cmdDeleteFirma.Visible = cmdAddFirma.Visible
+        cmdDeleteFirma.Visible = m_SecPolicy.AllowWrite AndAlso tpSelected.Name = TabAuftragnehmer.Name
 
         cmdLiegZuweisung.Visible = m_SecPolicy.AllowWrite AndAlso (tpSelected.Name = TabDaten.Name OrElse tpSelected.Name = tabUebersicht.Name OrElse tpSelected.Name = TabZusatz.Name)
 

@@ -135,7 +135,7 @@ tbMobilGeber.TextChanged,
 cbVerfahrensartUebersicht.TextChanged,
 cbVerfahrensartUebersicht.SelectedValueChanged,
 cbTypUebersicht.TextChanged,
-cbLeistungsempfaengerUebersicht.TextChanged
+cbLeistungsempfaengerUebersicht.TextChanged, tbVersicherungKategorie.TextChanged, tbVersicherungArt.TextChanged, tbVersicherungPolizze.TextChanged, tbVersicherungssumme.TextChanged, tbPraemie.TextChanged, tbGesamtbetrag.TextChanged, tbKFZSteuer.TextChanged, tbPraemienzahler.TextChanged, tbVerwaltendeAbt.TextChanged, tbVersicherungsnehmer.TextChanged, tbMarkler.TextChanged, tbKennzeichen.TextChanged, tbVersichertesObjekt.TextChanged, tbInventarnummer.TextChanged, tbHubraum.TextChanged, tbKW.TextChanged, tbBonus.TextChanged, tbFahrzeugart.TextChanged, tbFahrgestellnummer.TextChanged, tbType.TextChanged, tbZusatzinformation.TextChanged, cbKostenstelle.SelectedValueChanged
         ' Writing to the paired control raises its change event, which comes back into this same
         ' handler. Turning events off first stops the two controls from updating each other in a
         ' loop.

@@ -1,4 +1,4 @@
-Imports ISH.XMLStructure
+﻿Imports ISH.XMLStructure
 Imports ISH.Prozessdokumente
 Imports ISH.MIG_Table
 Imports ISH.FormsTools
@@ -756,6 +756,7 @@ Partial Public Class ucVertragDetail
             nUpDownJahr.Minimum = 1950
             LoadMiete2()
             LoadTabBetriebskosten(row)
+            LoadPreishistorien()
             LoadVersicherungsevidenzDaten(row)
             LoadDatenAnlagen(row)
             LoadDatenZusLiegenschaft(m_VertragID)
@@ -805,8 +806,35 @@ Partial Public Class ucVertragDetail
         Next
     End Sub
 
+    Private Sub LoadPreishistorien()
+        SetPreishistorie(TableLayoutPanel12, 2, PM_PreisTypID.Heizkosten, Label169.Text, True)
+        SetPreishistorie(TableLayoutPanel19, 3, PM_PreisTypID.Versicherung_Wert, Label93.Text, False)
+        SetPreishistorie(TableLayoutPanel19, 4, PM_PreisTypID.Versicherung_Zugang, Label95.Text, False)
+        SetPreishistorie(TableLayoutPanel19, 5, PM_PreisTypID.Versicherung_Abgang, Label161.Text, False)
+        SetPreishistorie(TableLayoutPanel19, 6, PM_PreisTypID.Versicherung_Investitionsdeckung, Label168.Text, False)
+        SetPreishistorie(TableLayoutPanel19, 7, PM_PreisTypID.Versicherung_Versicherungsflaeche, Label162.Text, False)
+        AddCustomPreishistorien()
+    End Sub
+
+    Private Sub SetPreishistorie(tlp As TableLayoutPanel, zeile As Integer, preisTypID As Guid, titel As String, showAnmerkung As Boolean)
+        Dim alt = tlp.GetControlFromPosition(1, zeile)
+        If alt IsNot Nothing Then tlp.Controls.Remove(alt) : alt.Dispose()
+        tlp.Controls.Add(New ucPreishistorie(m_ds, m_VertragID, preisTypID, showAnmerkung, titel, titel, Not m_SecPolicy.AllowWrite) With {.Name = "ucPreis" & preisTypID.ToString("N")}, 1, zeile)
+    End Sub
+
     Private Sub AddCustomPreishistorien()
-        Throw New NotImplementedException()
+        tlpCustomPreishistorien.SuspendLayout()
+        tlpCustomPreishistorien.Controls.Clear()
+        tlpCustomPreishistorien.RowStyles.Clear()
+        Dim dt As DataTable = Dblayer.GetPreistypen(m_ds)
+        tlpCustomPreishistorien.RowCount = Math.Max(1, dt.Rows.Count)
+        For i = 0 To dt.Rows.Count - 1
+            Dim name As String = dt.Rows(i)("Name").ToString()
+            tlpCustomPreishistorien.RowStyles.Add(New RowStyle(SizeType.AutoSize))
+            tlpCustomPreishistorien.Controls.Add(New Label With {.Text = name, .AutoSize = True, .Anchor = AnchorStyles.Left}, 0, i)
+            tlpCustomPreishistorien.Controls.Add(New ucPreishistorie(m_ds, m_VertragID, CType(dt.Rows(i)("PreisTypID"), Guid), True, name, name, Not m_SecPolicy.AllowWrite), 1, i)
+        Next
+        tlpCustomPreishistorien.ResumeLayout()
     End Sub
 
     Private Function IsLiegDeletionAllowed() As Boolean

@@ -67,8 +67,12 @@ Namespace TORTERIO.BLL
             Return ds.RunQuery("select pnr, ident from T_FMS_Person where dvernr = '1' and pnr = any(@p)", New Dictionary(Of String, Object) From {{"p", pnrs}})
         End Function
 
+        ' pnrs is a ";"-list; the persons' e-mail addresses (only the first unless all), joined by separator.
         Public Shared Function GetEmailFromPNR(ds As TORTERIODataSource, pnrs As String, all As Boolean, separator As String) As String
-            Throw New NotImplementedException()
+            Dim liste = If(pnrs, "").Split(";"c).Select(Function(x) x.Trim()).Where(Function(x) x <> "").ToArray()
+            Dim mails = ds.RunQuery("select email from T_FMS_Person where dvernr = '1' and pnr = any(@p) and coalesce(email, '') <> '' order by array_position(@p, pnr)",
+                New Dictionary(Of String, Object) From {{"p", liste}}).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).ToList()
+            Return String.Join(separator, If(all, mails, mails.Take(1)))
         End Function
 
         Public Shared Function ToX14Date(value As Date) As String
@@ -180,11 +184,18 @@ Namespace TORTERIO.BLL
         End Function
 
         Public Shared Function SelectDocument(ds As TORTERIODataSource, docId As Integer) As Document
-            Throw New NotImplementedException()
+            Dim dt = ds.RunQuery("select * from t_doc_ext where docid = @id", New Dictionary(Of String, Object) From {{"id", docId}})
+            If dt.Rows.Count = 0 Then Return Nothing
+            Dim r = dt.Rows(0)
+            Dim s = Function(c As String) r(c).ToString()
+            Return New Document With {.DocID = docId, .Name = s("name"), .Bezeichnung = s("bezeichnung"), .Ext = s("ext"), .Key = s("key_value"), .Category = If(IsDBNull(r("categoryid")), 0, CInt(r("categoryid"))),
+                .Word = If(IsDBNull(r("wid")), 0, CInt(r("wid"))), .Schlagwoerter = s("schlagwoerter"), .Schlagwoerter2 = s("schlagwoerter2"), .Data = If(IsDBNull(r("data")), Nothing, CType(r("data"), Byte()))}
         End Function
 
+        ''' <summary>Removes the document's assignment to the contract (t_pm_doc_zuw), not the document; True if one was removed.</summary>
         Public Shared Function DeleteDocumentToVertrag(ds As TORTERIODataSource, vertragId As Integer, docId As String, category As Integer, word As Integer) As Boolean
-            Throw New NotImplementedException()
+            Return ds.ExcecuteNonQuery("delete from t_pm_doc_zuw where vertragsid = @v and docid = @d and categoryid = @c and wid = @w",
+                New Dictionary(Of String, Object) From {{"v", vertragId}, {"d", CInt(docId)}, {"c", category}, {"w", word}}) > 0
         End Function
     End Class
 
@@ -224,7 +235,7 @@ Namespace TORTERIO.BLL
         End Function
 
         Public Shared Function GetPersonByPNR(ds As TORTERIODataSource, pnr As String) As DataTable
-            Throw New NotImplementedException()
+            Return ds.RunQuery("select * from T_FMS_Person where dvernr = '1' and pnr = @p", New Dictionary(Of String, Object) From {{"p", pnr}})
         End Function
     End Class
 
@@ -261,6 +272,8 @@ Namespace TORTERIO.BLL
     Public Class FMTerminLayer
         Public Shared Sub HandleTerminEvent(ds As TORTERIODataSource, termin As PM.Parameters.Termin, userId As Integer)
             ' The reminder becomes the open event of its module, kind and key (PMClient); param holds date, addresses and text.
+            ' Without a date the reminder is removed.
+            If String.IsNullOrEmpty(termin.Datum) Then TORTERIO.PM.Runtime.ClientInterface.PMClient.AbortEvent(ds, termin.Modul, termin.Art, CStr(termin.Key)) : Return
             TORTERIO.PM.Runtime.ClientInterface.PMClient.CreateEventAbortExsisting(ds, termin.Modul, termin.Art, CStr(termin.Key),
                 String.Join(vbTab, termin.Datum, termin.Email1, termin.Email2, termin.Beschreibung), userId)
         End Sub
@@ -407,16 +420,67 @@ Namespace TORTERIO.BLL
 
     Public Class FLookup
         Inherits Form
+        Private ReadOnly m_Grid As New DataGridView With {.Name = "dgLookup", .Dock = DockStyle.Fill, .AllowUserToAddRows = True, .AllowUserToDeleteRows = True}
+        Private ReadOnly m_Ok As New Button With {.Name = "btnOK", .Text = "OK", .Dock = DockStyle.Bottom}
         Public Sub New(ds As TORTERIODataSource, bereich As String, subBereich As String, displayName As String, userId As Integer, valueColumn As String)
-            Throw New NotImplementedException()
+            ' Edits the lookup values (T_LOOKUP_VALUES.value_str) of bereich/subBereich; OK saves them.
+            Text = "Werte bearbeiten - " & displayName
+            Size = New Size(400, 300)
+            Dim dt = ds.RunQuery("select autoid, value_str from T_LOOKUP_VALUES where bereich = @b and subbereich = @s order by value_str",
+                New Dictionary(Of String, Object) From {{"b", bereich}, {"s", subBereich}})
+            m_Grid.DataSource = dt
+            Controls.Add(m_Grid)
+            Controls.Add(m_Ok)
+            AddHandler m_Grid.DataBindingComplete, Sub() m_Grid.Columns("autoid").Visible = False
+            AddHandler m_Ok.Click, Sub()
+                                       m_Grid.EndEdit()
+                                       BindingContext(dt).EndCurrentEdit()
+                                       For Each r As DataRow In dt.Rows
+                                           Select Case r.RowState
+                                               Case DataRowState.Deleted
+                                                   ds.ExcecuteNonQuery("delete from T_LOOKUP_VALUES where autoid = @id", New Dictionary(Of String, Object) From {{"id", r("autoid", DataRowVersion.Original)}})
+                                               Case DataRowState.Added
+                                                   If r("value_str").ToString() = "" Then Continue For
+                                                   ds.ExcecuteNonQuery("insert into T_LOOKUP_VALUES (bereich, subbereich, value_str) values (@b, @s, @v)",
+                                                       New Dictionary(Of String, Object) From {{"b", bereich}, {"s", subBereich}, {"v", r("value_str").ToString()}})
+                                               Case DataRowState.Modified
+                                                   ds.ExcecuteNonQuery("update T_LOOKUP_VALUES set value_str = @v where autoid = @id",
+                                                       New Dictionary(Of String, Object) From {{"v", r("value_str").ToString()}, {"id", r("autoid")}})
+                                           End Select
+                                       Next
+                                       DialogResult = DialogResult.OK
+                                   End Sub
         End Sub
     End Class
 
     Public Class ucFirmaAdd
         Inherits UserControl
         Public Property CancelButton As Button
+        Private ReadOnly m_ds As TORTERIODataSource
+        Private ReadOnly m_Felder As New Dictionary(Of String, TextBox)
         Public Sub New(ds As TORTERIODataSource, mode As EnumMode, firmenId As Integer)
-            Throw New NotImplementedException()
+            m_ds = ds
+            Size = New Drawing.Size(360, 190)
+            Dim y = 10
+            For Each f In {"Firma", "Adresse", "PLZ", "Ort", "UIDNummer"}
+                Controls.Add(New Label With {.Text = f, .Location = New Drawing.Point(10, y + 3), .Width = 90})
+                m_Felder(f) = New TextBox With {.Name = "tb" & f, .Location = New Drawing.Point(100, y), .Width = 240}
+                Controls.Add(m_Felder(f))
+                y += 28
+            Next
+            Dim ok As New Button With {.Name = "cmdSave", .Text = "Speichern", .Location = New Drawing.Point(180, y)}
+            CancelButton = New Button With {.Name = "cmdCancel", .Text = "Abbrechen", .Location = New Drawing.Point(265, y), .DialogResult = DialogResult.Cancel}
+            AddHandler ok.Click, AddressOf Speichern
+            Controls.AddRange({ok, CancelButton})
+        End Sub
+        Private Sub Speichern(sender As Object, e As EventArgs)
+            If m_Felder("Firma").Text.Trim() = "" Then
+                MsgBox("Firma muß ausgefüllt werden.", MsgBoxStyle.Exclamation)
+                Return
+            End If
+            m_ds.ExcecuteNonQuery("insert into T_FIRMENVERWALTUNG (firma, adresse, plz, ort, uidnummer) values (@Firma, @Adresse, @PLZ, @Ort, @UIDNummer)",
+                m_Felder.ToDictionary(Function(k) k.Key, Function(k) CObj(k.Value.Text)))
+            FindForm().DialogResult = DialogResult.OK
         End Sub
     End Class
 

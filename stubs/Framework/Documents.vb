@@ -1,10 +1,11 @@
-' Stand-in for the framework's document management (TORTERIO.BLL.Documents, TORTERIO.BLL.DRARALIO.FDoc).
+' Stand-in for the framework's document management (TORTERIO.BLL.Documents, TORTERIO.BLL.DRARALIO.FDoc); OpenDocument uses the program in GARLAREN_DOC_OPENER, default the desktop's.
 Imports TORTERIO.XMLStructure
 Imports TORTERIO.PlugInLib
 
 Namespace TORTERIO.BLL.Documents
 
     Public Class Document
+        Public Property DocID As Integer
         Public Property Name As String
         Public Property Bezeichnung As String
         Public Property Data As Byte()
@@ -48,8 +49,20 @@ Namespace TORTERIO.BLL.Documents
             ds.ExcecuteNonQuery("delete from t_doc_ext where docid = @id", New Dictionary(Of String, Object) From {{"id", docId}})
         End Sub
 
+        ''' <summary>Opens the document with its program: the file at path, else its data written to a temporary file.</summary>
         Public Shared Sub OpenDocument(docId As Integer, ds As TORTERIODataSource)
-            Throw New NotImplementedException()
+            Dim r = ds.RunQuery("select docid, name, ext, path, data from t_doc_ext where docid = @id", New Dictionary(Of String, Object) From {{"id", docId}}).Rows(0)
+            Dim datei = r("path").ToString()
+            If Not IsDBNull(r("data")) Then
+                datei = IO.Path.Combine(IO.Path.GetTempPath(), r("docid").ToString() & "_" & If(r("name").ToString() <> "", r("name").ToString(), "Dokument." & r("ext").ToString()))
+                IO.File.WriteAllBytes(datei, CType(r("data"), Byte()))
+            End If
+            Dim programm = Environment.GetEnvironmentVariable("GARLAREN_DOC_OPENER")
+            If String.IsNullOrEmpty(programm) Then
+                Process.Start(New ProcessStartInfo(datei) With {.UseShellExecute = True})
+            Else
+                Process.Start(programm, """" & datei & """").WaitForExit()
+            End If
         End Sub
 
         ''' <summary>
@@ -114,8 +127,51 @@ Namespace TORTERIO.BLL.DRARALIO
         Public Property ShowAddLink As Boolean
         Public Property ShowEntfernenColumn As Boolean
 
+        Private ReadOnly m_ds As TORTERIODataSource
+        Private ReadOnly m_pm As PlugInManager
+        Private ReadOnly m_Cat, m_Wid As Integer
+        Private ReadOnly m_Key, m_Path As String
+        Private ReadOnly m_Grid As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False, .Name = "dgDocs"}
+
+        ''' <summary>Lists the documents of category/wid/key and adds files: into t_doc_ext (UseDatabaseForDocuments), else copied to path or DocServerPath\key.</summary>
         Public Sub New(ds As TORTERIODataSource, pm As PlugInManager, category As Integer, word As Integer, key As String, allowWrite As Boolean, Optional path As String = "")
-            Throw New NotImplementedException()
+            m_ds = ds : m_pm = pm : m_Cat = category : m_Wid = word : m_Key = key : m_Path = path
+            Text = "Dokumente " & key
+            Width = 700 : Height = 400
+            Dim leiste As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 35}
+            Dim add As New Button With {.Text = "Hinzufügen", .Name = "cmdAdd", .Enabled = allowWrite, .AutoSize = True}
+            Dim ok As New Button With {.Text = "OK", .DialogResult = DialogResult.OK}
+            AddHandler add.Click, Sub() Hinzufuegen()
+            leiste.Controls.AddRange({add, ok})
+            Controls.Add(m_Grid) : Controls.Add(leiste)
+            AcceptButton = ok
+            LoadDocs()
+        End Sub
+
+        Private Sub LoadDocs()
+            m_Grid.DataSource = m_ds.RunQuery("select docid, bezeichnung, ext, schlagwoerter from t_doc_ext where categoryid = @c and wid = @w and key_value = @k order by docid",
+                                              New Dictionary(Of String, Object) From {{"c", m_Cat}, {"w", m_Wid}, {"k", m_Key}})
+        End Sub
+
+        Private Sub Hinzufuegen()
+            Using dlg As New OpenFileDialog With {.Title = "Dokument hinzufügen"}
+                If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
+                Dim datei = dlg.FileName
+                Dim doc As New Documents.Document With {.Name = IO.Path.GetFileName(datei), .Bezeichnung = IO.Path.GetFileNameWithoutExtension(datei),
+                    .Ext = IO.Path.GetExtension(datei).TrimStart("."c), .Key = m_Key, .Category = m_Cat, .Word = m_Wid, .Schlagwoerter = AddSchlagwort}
+                Dim ziel As String = Nothing
+                If UseDatabaseForDocuments Then
+                    doc.Data = IO.File.ReadAllBytes(datei)
+                Else
+                    Dim ordner = If(m_Path <> "", m_Path, IO.Path.Combine(DocServerPath, m_Key))
+                    IO.Directory.CreateDirectory(ordner)
+                    ziel = IO.Path.Combine(ordner, doc.Name)
+                    IO.File.Copy(datei, ziel, True)
+                End If
+                Dim id = Documents.DocumentHelper.AddDocument(doc, m_ds, m_pm, Global.TORTERIO.DRARALIO.DRARALIOSecurityProvider.CurrentUser.ID)
+                If ziel IsNot Nothing Then m_ds.ExcecuteNonQuery("update t_doc_ext set path = @p where docid = @id", New Dictionary(Of String, Object) From {{"p", ziel}, {"id", id}})
+                LoadDocs()
+            End Using
         End Sub
     End Class
 

@@ -36,7 +36,7 @@ Namespace TORTERIO.PlugInLib
     Public Class PlugInManager
         Public Shared Property Instance As PlugInManager
         Public Shared Property ReportsPath As String
-        Public Shared Property PluginSwitch As PluginSwitch
+        Public Shared Property PluginSwitch As New PluginSwitch
         Public ReadOnly Property PlugIns As New Dictionary(Of String, PlugInInfo)
         Public Property SecurityProvider As DRARALIOSecurityProvider
 
@@ -50,8 +50,9 @@ Namespace TORTERIO.PlugInLib
     End Class
 
     Public Class PluginSwitch
+        ''' <summary>Stand-in for switching the host to another plug-in: it shows which element it was asked for.</summary>
         Public Sub SwitchPluginDOX(pluginKey As String, hid As Object)
-            Throw New NotImplementedException()
+            MessageBox.Show("Wechsel zu " & pluginKey & ": " & hid.ToString(), "PluginSwitch")
         End Sub
     End Class
 

@@ -20,3 +20,6 @@ CREATE OR REPLACE FUNCTION convert_text(v anyelement) RETURNS text
 CREATE OR REPLACE FUNCTION dbo.spSplitString(list text, sep text) RETURNS TABLE (PNR text)
   LANGUAGE sql IMMUTABLE AS $$
   SELECT trim(p) FROM unnest(string_to_array(list, sep)) AS p WHERE trim(p) <> '' $$;
+CREATE OR REPLACE FUNCTION charindex(find text, s text, start integer) RETURNS integer AS $$
+  SELECT CASE WHEN strpos(substr(s, greatest(start, 1)), find) = 0 THEN 0 ELSE strpos(substr(s, greatest(start, 1)), find) + greatest(start, 1) - 1 END
+$$ LANGUAGE sql IMMUTABLE;

@@ -1,0 +1,123 @@
+Imports GarlaRen
+
+''' <summary>Price histories in the detail panel: a new price type (FAddPreishistorie) gets its row, whose history (FPreishistorie) sets the current value.</summary>
+Public Class RentPriceTests
+    Implements IClassFixture(Of DatabaseFixture)
+
+    Private ReadOnly db As DatabaseFixture
+
+    Public Sub New(fixture As DatabaseFixture)
+        db = fixture
+    End Sub
+
+    Private Shared Function Find(Of T As Control)(parent As Control, name As String) As T
+        Return parent.Controls.Find(name, True).OfType(Of T)().First()
+    End Function
+
+    <Fact>
+    Public Sub NewPriceTypeGetsARowWhoseHistorySetsTheCurrentValue()
+        db.DataSource.ExcecuteNonQuery("
+INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES (1, 'Garage', 'Mietvertrag', '000001-01', '2020-01-01', '2099-12-31');
+INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');")
+        Using dis As New ModalDismisser With {.Answer = DialogResult.Yes}
+            dis.OnDialog = Sub(f)
+                               If TypeOf f Is FAddPreishistorie Then
+                                   Find(Of TextBox)(f, "tbPreishistorie").Text = "Stellplatz"
+                                   Find(Of Button)(f, "btnHinzufügen").PerformClick()
+                                   Find(Of Button)(f, "btnSpeichern").PerformClick()
+                               Else
+                                   For Each p In {({"100", #1/1/2024#}), ({"120", #1/1/2025#})}
+                                       Find(Of TextBox)(f, "tbPreis").Text = CStr(p(0))
+                                       Find(Of DateTimePicker)(f, "dtpDatumVon").Value = CDate(p(1))
+                                       Find(Of Button)(f, "cmdAdd").PerformClick()
+                                   Next
+                               End If
+                               f.Close()
+                           End Sub
+            Dim main = StartVertragMain(1)
+            Dim grid = Own(Of DataGridView)(main, "dgVertrag")
+            grid.CurrentCell = grid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CInt(r.Cells("colAutoID").Value) = 1).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+            Application.DoEvents()
+            Dim detail = main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
+            Assert.Equal(5, Find(Of TableLayoutPanel)(detail, "TableLayoutPanel19").Controls.OfType(Of ucPreishistorie)().Count())
+
+            Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabBetriebskosten")
+            Find(Of Button)(detail, "btnAddPreishistorie").PerformClick()
+            Dim row = Find(Of TableLayoutPanel)(detail, "tlpCustomPreishistorien").Controls.OfType(Of ucPreishistorie)().Single()
+            Find(Of Button)(row, "btnPreishistorie").PerformClick()
+
+            Assert.Empty(dis.Messages)
+            Assert.Equal(FormatNumber(120, 2), Find(Of TextBox)(row, "tbAktWert").Text)
+            Dim hist = db.DataSource.RunQuery("select preis, preisbis from T_PM_PREISHISTORIE h join T_PM_PREISTYP t on t.preistypid = h.preistypid where t.name = 'Stellplatz' and h.vertragsid = 1 order by preisvon")
+            Assert.Equal(#12/31/2024#, hist.Rows(0)("preisbis"))
+            Assert.True(IsDBNull(hist.Rows(1)("preisbis")))
+            main.ContainerForm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub IndexCalculationShowsTheAdjustedValueAndThresholdsAndSaveKeepsThem()
+        db.DataSource.ExcecuteNonQuery("
+INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis, auftragswert, auftragswertnetto) VALUES (2, 'Büro', 'Mietvertrag', '000002-01', '2020-01-01', '2099-12-31', 60000, 50000);
+INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (2, 'AZ-2');
+INSERT INTO T_PM_DOC_INDEX_VALUES (index_uid, index_basisjahr, index_jahr, index_monat, index_value) VALUES
+  ('981f8b90-b86b-454b-ad69-74573c478ab9', '2020', 2021, 3, 100), ('981f8b90-b86b-454b-ad69-74573c478ab9', '2020', 2024, 6, 110);")
+        Using dis As New ModalDismisser()
+            Dim main = StartVertragMain(1)
+            Dim grid = Own(Of DataGridView)(main, "dgVertrag")
+            grid.CurrentCell = grid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CInt(r.Cells("colAutoID").Value) = 2).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+            Application.DoEvents()
+            Dim detail = main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
+            Dim cmdBerechnung = Find(Of Button)(detail, "cmdBerechnung")
+            Dim tab As Control = cmdBerechnung
+            While Not TypeOf tab Is TabPage
+                tab = tab.Parent
+            End While
+            Find(Of TabControl)(detail, "TaBControl1").SelectedTab = CType(tab, TabPage)
+            Find(Of ComboBox)(detail, "cbIndex").SelectedValue = "2020"
+            Find(Of NumericUpDown)(detail, "nUpDownJahr").Value = 2021
+            Find(Of NumericUpDown)(detail, "nUpDownMonat").Value = 3
+            Find(Of NumericUpDown)(detail, "NumUpdSteigerung").Value = 5
+            cmdBerechnung.PerformClick()
+
+            Assert.EndsWith(FormatNumber(55000, 2), Find(Of Label)(detail, "lbIndexWerte").Text)
+            Assert.Equal("Schwellenwert - 95    Schwellenwert + 105", Find(Of Label)(detail, "lbSchwellenwerte").Text)
+            Find(Of Button)(detail, "cmdSave").PerformClick()
+            Application.DoEvents()
+            Dim z = db.DataSource.RunQuery("select index, anpassungsjahr, schwellenwertplus from t_pm_doc_zusatz where vertragsid = 2").Rows(0)
+            Assert.Equal({"2020", "2021", "105"}, {z(0).ToString(), z(1).ToString(), z(2).ToString()})
+            main.ContainerForm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ASecondOpenEndedPriceIsRefused()
+        db.DataSource.ExcecuteNonQuery("
+INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES (3, 'Lager', 'Mietvertrag', '000003-01', '2020-01-01', '2099-12-31');
+INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (3, 'AZ-3');
+INSERT INTO T_PM_PREISHISTORIE (vertragsid, preistypid, preis, preisvon) VALUES
+  (3, '6C8FB599-F942-4B8E-873D-77B835B45715', 80, '2023-01-01'), (3, '6C8FB599-F942-4B8E-873D-77B835B45715', 90, '2024-01-01');")
+        Using dis As New ModalDismisser With {.Answer = DialogResult.Yes}
+            dis.OnDialog = Sub(f)
+                               Dim dg = Find(Of DataGridView)(f, "dgPreishistorie")
+                               dg.Rows(0).Cells("colAnmerkung").Value = "geändert"
+                               Find(Of Button)(f, "cmdSave").PerformClick()
+                               f.Close()
+                           End Sub
+            Dim main = StartVertragMain(1)
+            Dim grid = Own(Of DataGridView)(main, "dgVertrag")
+            grid.CurrentCell = grid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CInt(r.Cells("colAutoID").Value) = 3).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+            Application.DoEvents()
+            Dim detail = main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
+            Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabBetriebskosten")
+            Dim heiz = Find(Of ucPreishistorie)(detail, "ucPreis" & PM_PreisTypID.Heizkosten.ToString("N"))
+            Assert.Equal(FormatNumber(90, 2), Find(Of TextBox)(heiz, "tbAktWert").Text)
+            Find(Of Button)(heiz, "btnPreishistorie").PerformClick()
+
+            Assert.StartsWith("In der Spalte ""gültig bis""", dis.Messages(0))
+            Assert.Equal(0, db.DataSource.RunQuery("select * from T_PM_PREISHISTORIE where anmerkung is not null").Rows.Count)
+            main.ContainerForm.Close()
+        End Using
+    End Sub
+
+End Class
