@@ -132,7 +132,8 @@ Public Class MenuJobTests
     End Function
 
     Private Shared Function Mappe(ParamArray zeilen As Object()()) As String
-        Dim datei = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xlsx")
+        Dim datei = Path.Combine(Path.GetTempPath(), "garlaren_" & Guid.NewGuid().ToString("N"), "Mappe.xlsx")
+        Directory.CreateDirectory(Path.GetDirectoryName(datei))
         Using pkg As New ExcelPackage()
             Dim ws = pkg.Workbook.Worksheets.Add("Tabelle1")
             For r = 0 To zeilen.Length - 1

@@ -154,7 +154,7 @@ Namespace TORTERIO.BLL.DRARALIO
         End Sub
 
         Private Sub Hinzufuegen()
-            Using dlg As New OpenFileDialog With {.Title = "Dokument hinzufügen"}
+            Using dlg As New OpenFileDialog With {.Title = "Dokument hinzufügen", .InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Personal)}
                 If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
                 Dim datei = dlg.FileName
                 Dim doc As New Documents.Document With {.Name = IO.Path.GetFileName(datei), .Bezeichnung = IO.Path.GetFileNameWithoutExtension(datei),
