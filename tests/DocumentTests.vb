@@ -48,10 +48,17 @@ INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid) VALUES
                 Assert.Empty(dis.Messages)
                 Assert.Equal(1, db.DataSource.RunQuery("select count(*) from t_doc_schlagwortdef where schlagwort = 'Vertragstyp:Dienstleistung;'").Rows(0)(0))
                 Assert.Equal("Dokumente (1)", Find(Of TabPage)(detail, "TabDokumente").Text)
-                Dim r = db.DataSource.RunQuery("select key_value, categoryid, wid, schlagwoerter, path from t_doc_ext where bezeichnung = 'Angebot'").Rows(0)
+                Dim r = db.DataSource.RunQuery("select key_value, categoryid, wid, schlagwoerter, path from t_doc_ext where bezeichnung = 'Angebot' order by docid").Rows(0)
                 Assert.Equal({"000001-01", "1350", "10", "Vertragstyp:Dienstleistung"}, {r(0).ToString(), r(1).ToString(), r(2).ToString(), r(3).ToString()})
                 Assert.Equal("%PDF-1.4", IO.File.ReadAllText(r("path").ToString()))
                 Assert.Equal("Angebot", Find(Of DataGridView)(detail, "dgDokumente").Rows(0).Cells("colBezeichnung").Value)
+
+                Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabVertraege")
+                Application.DoEvents()
+                Find(Of Button)(detail, "cmdAddVertrag").PerformClick()
+                Application.DoEvents()
+                Assert.Equal("Verträge (2)", Find(Of TabPage)(detail, "TabVertraege").Text)
+                Assert.Equal(1L, db.DataSource.RunQuery("select count(*) from t_doc_ext where bezeichnung = 'Angebot' and categoryid = 1360 and wid = 11 and key_value = '000001-01'").Rows(0)(0))
                 main.ContainerForm.Close()
             End Using
         Finally
@@ -102,21 +109,24 @@ INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid) VALUES
         db.DataSource.ExcecuteNonQuery("DELETE FROM t_pm_doc; DELETE FROM t_pm_vertrag; DELETE FROM t_doc_ext; DELETE FROM t_pm_doc_zuw;
 INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES (1, 'Reinigung', 'Dienstleistung', '000001-01', '2020-01-01', '2099-12-31');
 INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');
-INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid, schlagwoerter2) VALUES ('Plan', 'PMDocNr', '000001-01', 1350, 10, 'Plan;'), ('Leer', 'PMDocNr', '000001-01', 1350, 10, NULL);")
+INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid, schlagwoerter, schlagwoerter2) VALUES ('Plan', 'PMDocNr', '000001-01', 1350, 10, 'Plan;', 'Plan;'), ('Leer', 'PMDocNr', '000001-01', 1350, 10, NULL, NULL);")
         Using dis As New ModalDismisser With {.Answer = DialogResult.Yes}
             Dim main = StartVertragMain(1)
             Dim detail = ShowContract(main)
             Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabDokumente")
             Application.DoEvents()
             Dim menu = Function(n As String) CType(GetType(ucVertragDetail).GetProperty(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(detail), ToolStripMenuItem)
-            Dim arten = Function() String.Join("|", db.DataSource.RunQuery("select coalesce(schlagwoerter2, '') from t_doc_ext order by bezeichnung").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()))
-            menu("cmnuDokumentenart").PerformClick()
-            menu("cmnuDokumentenart").PerformClick()
-            Assert.Equal("Vertragstyp:Dienstleistung;|Plan;Vertragstyp:Dienstleistung;", arten())
-            Assert.Equal("Plan;Vertragstyp:Dienstleistung;", Find(Of DataGridView)(detail, "dgDokumente").Rows.Cast(Of DataGridViewRow)().Single(Function(r) r.Cells("colBezeichnung").Value = "Plan").Cells("colSchlagwort2").Value)
-            menu("cmnuDokumentenartEntfernen").PerformClick()
-            Assert.Equal("|Plan;", arten())
-            Assert.Equal(3, dis.Messages.Where(Function(m) m.StartsWith("Vertragstyp wurde")).Count())
+            Dim arten = Function(spalte As String) String.Join("|", db.DataSource.RunQuery("select coalesce(" & spalte & ", '') from t_doc_ext order by bezeichnung").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()))
+            ' the document type (schlagwoerter2) and its twin, the keyword (schlagwoerter)
+            For Each t In {("cmnuDokumentenart", "cmnuDokumentenartEntfernen", "schlagwoerter2", "colSchlagwort2"), ("cmnuSchlagwort", "cmnuSchlagwortentfernen", "schlagwoerter", "colSchlagwort")}
+                menu(t.Item1).PerformClick()
+                menu(t.Item1).PerformClick()
+                Assert.Equal("Vertragstyp:Dienstleistung;|Plan;Vertragstyp:Dienstleistung;", arten(t.Item3))
+                Assert.Equal("Plan;Vertragstyp:Dienstleistung;", Find(Of DataGridView)(detail, "dgDokumente").Rows.Cast(Of DataGridViewRow)().Single(Function(r) r.Cells("colBezeichnung").Value = "Plan").Cells(t.Item4).Value)
+                menu(t.Item2).PerformClick()
+                Assert.Equal("|Plan;", arten(t.Item3))
+            Next
+            Assert.Equal(6, dis.Messages.Where(Function(m) m.StartsWith("Vertragstyp wurde")).Count())
             main.ContainerForm.Close()
         End Using
     End Sub
@@ -175,15 +185,50 @@ INSERT INTO t_doc_ext (bezeichnung, name, key_type, key_value, categoryid, wid, 
         End Try
     End Sub
 
-    ''' <summary>Answers FDoc by adding the file once (through its file dialog) and closing it with OK.</summary>
+    <Fact>
+    Public Sub DateHeaderSortsOnTheDateAndDownloadWritesTheDocumentIntoThePickedFolder()
+        db.DataSource.ExcecuteNonQuery("DELETE FROM t_pm_doc; DELETE FROM t_pm_vertrag; DELETE FROM t_doc_ext; DELETE FROM t_pm_doc_zuw;
+INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES (1, 'Reinigung', 'Dienstleistung', '000001-01', '2020-01-01', '2099-12-31');
+INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');
+INSERT INTO t_doc_ext (bezeichnung, name, ext, key_type, key_value, categoryid, wid, datum_vertrag, data) VALUES
+ ('Alt', 'Alt.txt', 'txt', 'PMDocNr', 'PMDoc-1', 1350, 10, '2020-01-15', convert_to('A', 'UTF8')), ('Neu', 'Neu.txt', 'txt', 'PMDocNr', 'PMDoc-1', 1350, 10, '2021-02-01', convert_to('N', 'UTF8'));")
+        Dim ziel = IO.Path.Combine(IO.Path.GetTempPath(), "garlaren_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(ziel)
+        Using dis As New ModalDismisser With {.Answer = DialogResult.Yes, .OnDialog = Sub(f) PickFolder(f, ziel)}
+            Dim main = StartVertragMain(1)
+            Dim detail = ShowContract(main)
+            Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabDokumente")
+            Application.DoEvents()
+            Dim grid = Find(Of DataGridView)(detail, "dgDokumente")
+            Assert.Equal("Neu", grid.Rows(0).Cells("colBezeichnung").Value)
+            ' ascending by date (DTVertragSort), where the text 01.02.2021 would come before 15.01.2020
+            GetType(DataGridView).GetMethod("OnColumnHeaderMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                Invoke(grid, {New DataGridViewCellMouseEventArgs(grid.Columns("colDatumVertrag").Index, -1, 2, 2, New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0))})
+            Assert.Equal("Alt", grid.Rows(0).Cells("colBezeichnung").Value)
+            ClickCell(grid, 0, "colDokDownload")
+            Assert.Equal({"Alt.txt"}, IO.Directory.GetFiles(ziel).Select(Function(x) IO.Path.GetFileName(x)))
+            Assert.Equal("A", IO.File.ReadAllText(IO.Path.Combine(ziel, "Alt.txt")))
+            Assert.Equal({"Wollen Sie das Dokument auf dem Computer speichern?", "1 von 1 Dokumenten gespeichert in " & ziel}, dis.Messages)
+            main.ContainerForm.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Answers Mono's folder dialog (a CommonDialog form; its dialog is the field owner) with the folder and OK.</summary>
+    Private Shared Sub PickFolder(dialog As Form, folder As String)
+        CType(dialog.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialog), FolderBrowserDialog).SelectedPath = folder
+        dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+    End Sub
+
+    ''' <summary>Answers each FDoc by adding the file once (through its file dialog) and closing it with OK once it lists one more document.</summary>
     Private Shared Function FDocAddsFile(datei As String) As Action(Of Form)
-        Dim geklickt = False
+        Dim vorher As New Dictionary(Of Form, Integer)
         Return Sub(f)
                    If TypeOf f Is FDoc Then
-                       If Not geklickt Then
-                           geklickt = True
+                       Dim n = Find(Of DataGridView)(f, "dgDocs").Rows.Count
+                       If Not vorher.ContainsKey(f) Then
+                           vorher(f) = n
                            f.BeginInvoke(Sub() Find(Of Button)(f, "cmdAdd").PerformClick())
-                       ElseIf Find(Of DataGridView)(f, "dgDocs").Rows.Count = 1 Then
+                       ElseIf n = vorher(f) + 1 Then
                            f.DialogResult = DialogResult.OK
                        End If
                    Else
@@ -211,8 +256,15 @@ INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');")
                 Application.DoEvents()
                 Assert.Empty(dis.Messages)
                 Assert.Equal("Verträge (1)", Find(Of TabPage)(detail, "TabVertraege").Text)
-                Dim r = db.DataSource.RunQuery("select key_value, categoryid, wid, convert_from(data, 'UTF8') from t_doc_ext").Rows(0)
-                Assert.Equal({"PMDoc-1", "1360", "11", "Vertragstext"}, r.ItemArray.Select(Function(x) x.ToString()))
+                Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabDokumente")
+                Application.DoEvents()
+                Find(Of Button)(detail, "cmdDocAddAllg").PerformClick()
+                Application.DoEvents()
+                Assert.Empty(dis.Messages)
+                Assert.Equal("Dokumente (1)", Find(Of TabPage)(detail, "TabDokumente").Text)
+                Dim rows = db.DataSource.RunQuery("select key_value, categoryid, wid, convert_from(data, 'UTF8') from t_doc_ext order by docid").Rows
+                Assert.Equal({"PMDoc-1", "1360", "11", "Vertragstext"}, rows(0).ItemArray.Select(Function(x) x.ToString()))
+                Assert.Equal({"PMDoc-1", "1350", "10", "Vertragstext"}, rows(1).ItemArray.Select(Function(x) x.ToString()))
                 main.ContainerForm.Close()
             End Using
         Finally

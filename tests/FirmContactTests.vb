@@ -85,6 +85,7 @@ INSERT INTO t_pm_vertrag (vertragsid, auftragnehmerid) VALUES (1, 1);")
             Find(Of Button)(detail, "cmdEditFirmaGeber").PerformClick()
             dis.OnDialog = Sub(f)
                                Find(Of TextBox)(f, "tbAnsprechpartner").Text = "Clara"
+                               Find(Of TextBox)(f, "tbEmail").Text = "c@example.org"
                                Find(Of Button)(f, "cmdSave").PerformClick()
                            End Sub
             Find(Of Button)(detail, "cmdAddAnsprechpartnerGeber").PerformClick()
@@ -98,6 +99,25 @@ INSERT INTO t_pm_vertrag (vertragsid, auftragnehmerid) VALUES (1, 1);")
             Assert.Equal("Leitung", db.DataSource.RunQuery("select funktion from t_pm_ansprechpartner where autoid = 10").Rows(0)(0))
             Assert.Equal("b@example.org", db.DataSource.RunQuery("select email from t_pm_ansprechpartner where firmenid = 1 and ansprechperson = 'Bernd'").Rows(0)(0))
             Assert.Equal(3, db.DataSource.RunQuery("select auftraggeberid from t_pm_vertrag").Rows(0)(0))
+
+            ' A mail cell starts the program named by its mailto URI: here a script in PATH that leaves a mark.
+            Dim bin = Path.Combine(Path.GetTempPath(), "garlaren_" & Guid.NewGuid().ToString("N"))
+            Directory.CreateDirectory(bin)
+            For Each address In {"anna@example.org", "c@example.org"}
+                File.WriteAllText(Path.Combine(bin, "mailto:" & address), "#!/bin/sh" & vbLf & "touch '" & Path.Combine(bin, address) & "'" & vbLf)
+                Process.Start("chmod", "+x '" & Path.Combine(bin, "mailto:" & address) & "'").WaitForExit()
+            Next
+            Dim oldPath = Environment.GetEnvironmentVariable("PATH")
+            Environment.SetEnvironmentVariable("PATH", bin & ":" & oldPath)
+            Try
+                ClickCell(contacts, 0, "colEmail")
+                ClickCell(Find(Of DataGridView)(detail, "dgAnsprechpartnerGeber"), 0, "colEmail")
+                Assert.True(Threading.SpinWait.SpinUntil(Function() File.Exists(Path.Combine(bin, "anna@example.org")) AndAlso File.Exists(Path.Combine(bin, "c@example.org")), 10000))
+            Finally
+                Environment.SetEnvironmentVariable("PATH", oldPath)
+                Directory.Delete(bin, True)
+            End Try
+            Assert.Equal(3, dis.Messages.Count)
             detail.FindForm().Close()
         End Using
     End Sub
@@ -114,7 +134,21 @@ INSERT INTO t_pm_vertrag (vertragsid, auftragnehmerid) VALUES (1, 1);")
             Assert.Equal(0, db.DataSource.RunQuery("select * from t_pm_ansprechpartner").Rows.Count)
             Assert.Equal(0, Find(Of DataGridView)(detail, "dgAnsprechpartner").Rows.Count)
 
-            Find(Of ComboBox)(detail, "cbAuftragnehmer").SelectedValue = 2
+            ' Pick the contractor through the pick list; a contact added meanwhile shows after a reload.
+            dis.OnDialog = Sub(f)
+                               Dim auswahl = CType(f, TORTERIO.BLL.FAuswahl)
+                               auswahl.Suche.Text = "Putz"
+                               auswahl.Liste.Rows(0).Selected = True
+                               auswahl.DialogResult = DialogResult.OK
+                           End Sub
+            Find(Of Button)(detail, "cmdAuswahl").PerformClick()
+            Assert.Equal("Putz KG", Find(Of TextBox)(detail, "tbFirma").Text)
+            db.DataSource.ExcecuteNonQuery("INSERT INTO t_pm_ansprechpartner (firmenid, ansprechperson) VALUES (2, 'Dora')")
+            Dim tabs = Find(Of TabControl)(detail, "TaBControl1")
+            tabs.SelectedTab = tabs.TabPages("TabAuftraggeber")
+            Find(Of Button)(detail, "cmdReloadAuftraggeber").PerformClick()
+            Assert.Equal("Dora", Find(Of DataGridView)(detail, "dgAnsprechpartner").Rows(0).Cells("colAnsprechperson").Value)
+            ShowContractorTab(detail)
             Find(Of Button)(detail, "cmdDeleteFirma").PerformClick()
             Assert.Equal(1, db.DataSource.RunQuery("select geloescht from T_FIRMENVERWALTUNG where autoid = 2").Rows(0)(0))
             Find(Of Button)(detail, "cmdReloadAuftragnehmer").PerformClick()

@@ -108,6 +108,38 @@ INSERT INTO t_pm_vertrag (vertragsid) VALUES (1);")
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TheKundmachungPictureStartsThePathInTheUrlFieldAndNothingWhenItIsEmpty()
+        Dim ordner = IO.Path.Combine(IO.Path.GetTempPath(), "garlaren_" & Guid.NewGuid().ToString("N"))
+        Dim skript = IO.Path.Combine(ordner, "kundmachung.sh")
+        Dim marke = IO.Path.Combine(ordner, "marker")
+        IO.Directory.CreateDirectory(ordner)
+        IO.File.WriteAllText(skript, "#!/bin/sh" & vbLf & "echo geoeffnet > '" & marke & "'" & vbLf)
+        Process.Start("chmod", "+x " & skript).WaitForExit()
+        Try
+            Using dis As New ModalDismisser()
+                Dim detail = ShowContract()
+                Dim url = Find(Of TextBox)(detail, "tbUrl")
+                Dim pic = Find(Of PictureBox)(detail, "picKundmachung")
+                Show(pic)
+                Dim klick = GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance)
+                url.Text = ""
+                klick.Invoke(pic, {EventArgs.Empty})
+                url.Text = skript
+                klick.Invoke(pic, {EventArgs.Empty})
+                Dim bis = Now.AddSeconds(10)
+                While Not IO.File.Exists(marke) AndAlso Now < bis
+                    Threading.Thread.Sleep(100)
+                End While
+                Assert.Equal("geoeffnet", IO.File.ReadAllText(marke).Trim())
+                Assert.Empty(dis.Messages)
+                detail.FindForm().Close()
+            End Using
+        Finally
+            IO.Directory.Delete(ordner, True)
+        End Try
+    End Sub
+
 End Class
 
 ''' <summary>A user who may edit insurance only saves it with cmdSaveVersicherung.</summary>

@@ -51,6 +51,17 @@ INSERT INTO t_pm_vertrag (vertragsid, leistungsempfaenger) VALUES (1, 'Amtshaus,
             Assert.Equal("2-01", row("rkvid"))
             Assert.Equal("Schule, Turnsaal", row("leistungsempfaenger"))
             Assert.Equal("Schule", Own(Of DataGridView)(main, "dgVertrag").Rows(0).Cells("colLiegenschaftszuweisung").Value)
+
+            ' With the setting RKVView.Costumer = IMMO_STP the text is object type, property, street and house number.
+            db.DataSource.ExcecuteNonQuery("UPDATE T_OBJEKT SET objekttyp = 'Sporthalle', strasse = 'Schulgasse', hausnr = '5' WHERE liegid = 2")
+            Environment.SetEnvironmentVariable("RKVView.Costumer", "IMMO_STP")
+            Try
+                Find(Of Button)(detail, "cmdLiegZuweisung").PerformClick()
+                Application.DoEvents()
+            Finally
+                Environment.SetEnvironmentVariable("RKVView.Costumer", Nothing)
+            End Try
+            Assert.Equal("Sporthalle, Schule, Schulgasse5", db.DataSource.RunQuery("select leistungsempfaenger from t_pm_vertrag").Rows(0)(0))
             main.ContainerForm.Close()
         End Using
     End Sub
@@ -123,6 +134,13 @@ INSERT INTO sec_policy (groupid, policyname, projectkey, allowread, allowwrite, 
             ContentClick(grid, 0, "colDelete")
             Assert.Equal(1, grid.Rows.Count)
             Assert.Equal(1, CInt(db.DataSource.RunQuery("select count(*) from t_pm_vertrag_liegenschaft").Rows(0)(0)))
+
+            ' The grid's context menu deletes the selected rows.
+            grid.Rows(0).Selected = True
+            grid.ContextMenuStrip.Items("mnuDeleteZuwZusLiegenschaft").PerformClick()
+            Assert.Equal(0, grid.Rows.Count)
+            Assert.Equal(0, CInt(db.DataSource.RunQuery("select count(*) from t_pm_vertrag_liegenschaft").Rows(0)(0)))
+            Assert.Equal("Wollen Sie die gewählten Liegenschaftszuweisungen wirklich entfernen?", dis.Messages.Last())
             main.ContainerForm.Close()
         End Using
     End Sub

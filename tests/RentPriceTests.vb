@@ -120,4 +120,57 @@ INSERT INTO T_PM_PREISHISTORIE (vertragsid, preistypid, preis, preisvon) VALUES
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ThePlanAndOperatingCostAndInsuranceLinksAddFilesUnderTheirCategoryAndKey()
+        db.DataSource.ExcecuteNonQuery("
+INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES (4, 'Halle', 'Mietvertrag', '000004-01', '2020-01-01', '2099-12-31');
+INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (4, 'AZ-4');")
+        Dim ordner = IO.Path.Combine(IO.Path.GetTempPath(), "garlaren_" & Guid.NewGuid().ToString("N"))
+        Dim datei = IO.Path.Combine(ordner, "Plan.txt")
+        IO.Directory.CreateDirectory(ordner)
+        IO.File.WriteAllText(datei, "Plan")
+        Environment.SetEnvironmentVariable("RKVView.Documents.DocServerPath", IO.Path.Combine(ordner, "server"))
+        Dim geklickt As New HashSet(Of Form)
+        Try
+            ' Each FDoc window: add the file once through its file dialog, then close with OK.
+            Using dis As New ModalDismisser With {.OnDialog = Sub(f)
+                                                                 If Not TypeOf f Is TORTERIO.BLL.DRARALIO.FDoc Then
+                                                                     ModalDismisser.PickFile(f, datei)
+                                                                 ElseIf geklickt.Add(f) Then
+                                                                     f.BeginInvoke(Sub() Find(Of Button)(f, "cmdAdd").PerformClick())
+                                                                 ElseIf Find(Of DataGridView)(f, "dgDocs").Rows.Count = 1 Then
+                                                                     f.DialogResult = DialogResult.OK
+                                                                 End If
+                                                             End Sub}
+                Dim main = StartVertragMain(1)
+                Dim grid = Own(Of DataGridView)(main, "dgVertrag")
+                grid.CurrentCell = grid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CInt(r.Cells("colAutoID").Value) = 4).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+                Application.DoEvents()
+                Dim detail = main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
+                ' LinkLabel1/LinkLabel4 (operating costs, one shown per policy) and LinkLabel3 (insurance).
+                For Each name In {"LinkLabel1", "LinkLabel4", "LinkLabel3"}
+                    Dim link = Find(Of LinkLabel)(detail, name)
+                    Dim tab As Control = link
+                    While Not TypeOf tab Is TabPage
+                        tab = tab.Parent
+                    End While
+                    Find(Of TabControl)(detail, "TaBControl1").SelectedTab = CType(tab, TabPage)
+                    GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                        Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
+                    Application.DoEvents()
+                Next
+
+                Assert.Empty(dis.Messages)
+                Dim rows = db.DataSource.RunQuery("select categoryid, wid, key_value, path from t_doc_ext order by categoryid").Rows.Cast(Of DataRow)()
+                Assert.Equal({$"{CInt(TORTERIO.BLL.DRARALIO.eDocAttachment.Plan)} {CInt(TORTERIO.BLL.DRARALIO.eDocAttachment.Plan)} 000004-01", "1351 1 4", "1352 1 4"},
+                             rows.Select(Function(r) $"{r(0)} {r(1)} {r(2)}"))
+                Assert.All(rows, Sub(r) Assert.Equal("Plan", IO.File.ReadAllText(r("path").ToString())))
+                main.ContainerForm.Close()
+            End Using
+        Finally
+            Environment.SetEnvironmentVariable("RKVView.Documents.DocServerPath", Nothing)
+            IO.Directory.Delete(ordner, True)
+        End Try
+    End Sub
+
 End Class
