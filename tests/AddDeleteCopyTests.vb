@@ -15,7 +15,7 @@ INSERT INTO t_objekt (liegid, objid, objektbez) VALUES (100001, '01', 'Turnsaal'
 INSERT INTO sec_user VALUES (3, 'Sachbearbeiter') ON CONFLICT DO NOTHING;
 INSERT INTO sec_group VALUES (6, 'Sachbearbeitung', '') ON CONFLICT DO NOTHING;
 INSERT INTO sec_membership VALUES (3, 6) ON CONFLICT DO NOTHING;")
-        If CInt(Scalar("select count(*) from sec_policy where groupid = 6")) = 0 Then db.DataSource.ExcecuteNonQuery("
+        If CInt(db.Scalar("select count(*) from sec_policy where groupid = 6")) = 0 Then db.DataSource.ExcecuteNonQuery("
 INSERT INTO sec_policy (groupid, policyname, projectkey, allowread, allowwrite, grouplevel) VALUES
   (6, 'ProzessDokumente', NULL, 1, 1, 600), (6, 'ProzessDokumente', '100001', 1, 1, 600)")
     End Sub
@@ -41,12 +41,12 @@ INSERT INTO sec_policy (groupid, policyname, projectkey, allowread, allowwrite, 
                            End Sub
             Dim main = StartVertragMain(1)
             Menue(main, "HinfzufügenToolStripMenuItem")
-            Dim id = CInt(Scalar("select max(autoid) from t_pm_doc"))
+            Dim id = CInt(db.Scalar("select max(autoid) from t_pm_doc"))
             Assert.Equal("Hinzufügen erfolgreich.", dis.Messages.Single())
             Assert.Equal(id, CInt(Own(Of DataGridView)(main, "dgVertrag").SelectedRows(0).Cells("colAutoID").Value))
             Assert.Equal("Winterdienst", Teil(Of ComboBox)(Detail(main), "cbBezeichnung").Text)
             main.ContainerForm.Close()
-            Assert.Equal("Winterdienst|Dienstleistung|100001-01|2024-01-01||G|1", Scalar("select concat_ws('|', bezeichnung, typ, rkvid, laufzeitvon, " &
+            Assert.Equal("Winterdienst|Dienstleistung|100001-01|2024-01-01||G|1", db.Scalar("select concat_ws('|', bezeichnung, typ, rkvid, laufzeitvon, " &
                 "coalesce(cast(laufzeitbis as text), ''), status, (select count(*) from t_pm_vertrag where vertragsid = autoid)) from t_pm_doc where autoid = " & id))
         End Using
     End Sub
@@ -63,17 +63,17 @@ INSERT INTO sec_policy (groupid, policyname, projectkey, allowread, allowwrite, 
             main.AssignHID = "000002.07"
             Assert.DoesNotContain(fremd, ListedIds(main))
             Menue(main, "HinfzufügenToolStripMenuItem")
-            Dim id = CInt(Scalar("select max(autoid) from t_pm_doc"))
+            Dim id = CInt(db.Scalar("select max(autoid) from t_pm_doc"))
             Assert.Equal({id}, ListedIds(main))
             main.ContainerForm.Close()
-            Assert.Equal("000002.07", Scalar("select string_agg(hid, ',') from t_pm_doc_assign where doc_id = " & id))
+            Assert.Equal("000002.07", db.Scalar("select string_agg(hid, ',') from t_pm_doc_assign where doc_id = " & id))
         End Using
     End Sub
 
     <Fact>
     Public Sub OhneBezeichnungZeigtDerDialogDenFehlerUndSpeichertNichts()
         Dim fehler As String = Nothing
-        Dim vorher = Scalar("select count(*) from t_pm_doc")
+        Dim vorher = db.Scalar("select count(*) from t_pm_doc")
         Using New ModalDismisser With {.OnDialog = Sub(f)
                                                        Teil(Of Button)(f, "cmdSave").PerformClick()
                                                        fehler = FehlerText(f, "cbBezeichnung")
@@ -84,14 +84,14 @@ INSERT INTO sec_policy (groupid, policyname, projectkey, allowread, allowwrite, 
             main.ContainerForm.Close()
         End Using
         Assert.Equal("Bezeichnung muss ausgefüllt werden.", fehler)
-        Assert.Equal(vorher, Scalar("select count(*) from t_pm_doc"))
+        Assert.Equal(vorher, db.Scalar("select count(*) from t_pm_doc"))
     End Sub
 
     ''' <summary>Above group level 500 a property must be chosen, and the type only picked from the list.</summary>
     <Fact>
     Public Sub UeberGruppenstufe500IstDieLiegenschaftPflicht()
         Dim fehler As String = Nothing, typListe As ComboBoxStyle
-        Dim vorher = Scalar("select count(*) from t_pm_doc")
+        Dim vorher = db.Scalar("select count(*) from t_pm_doc")
         Using New ModalDismisser With {.OnDialog = Sub(f)
                                                        Teil(Of ComboBox)(f, "cbBezeichnung").Text = "Hausmeister"
                                                        Teil(Of Button)(f, "cmdSave").PerformClick()
@@ -105,7 +105,7 @@ INSERT INTO sec_policy (groupid, policyname, projectkey, allowread, allowwrite, 
         End Using
         Assert.Equal("Es muss eine Liegenschaft ausgewählt werden.", fehler)
         Assert.Equal(ComboBoxStyle.DropDownList, typListe)
-        Assert.Equal(vorher, Scalar("select count(*) from t_pm_doc"))
+        Assert.Equal(vorher, db.Scalar("select count(*) from t_pm_doc"))
     End Sub
 
     <Fact>
@@ -129,7 +129,7 @@ INSERT INTO sec_policy (groupid, policyname, projectkey, allowread, allowwrite, 
             Dim main = StartVertragMain(1)
             DialogOrdner(Path.GetDirectoryName(datei))
             Menue(main, "HinfzufuegenAIToolStripMenuItem")
-            Dim id = CInt(Scalar("select max(autoid) from t_pm_doc"))
+            Dim id = CInt(db.Scalar("select max(autoid) from t_pm_doc"))
             Dim det = Detail(main)
             Assert.Equal("KI: Mietvertrag Lagerhalle|Miete|2024-04-01|True|2027-03-31", vorbelegt)
             Assert.Equal(id, CInt(Own(Of DataGridView)(main, "dgVertrag").SelectedRows(0).Cells("colAutoID").Value))
@@ -142,8 +142,8 @@ INSERT INTO sec_policy (groupid, policyname, projectkey, allowread, allowwrite, 
             Assert.Equal("Dokumente (1)", Teil(Of TabPage)(det, "TabDokumente").Text)
             main.ContainerForm.Close()
         End Using
-        Assert.Equal("Mietvertrag_Lagerhalle.txt|1350|10|" & New FileInfo(datei).Length, Scalar("select concat_ws('|', name, categoryid, wid, length(data)) from t_doc_ext where key_value = 'PMDOC-" &
-            Scalar("select max(autoid) from t_pm_doc").ToString() & "'"))
+        Assert.Equal("Mietvertrag_Lagerhalle.txt|1350|10|" & New FileInfo(datei).Length, db.Scalar("select concat_ws('|', name, categoryid, wid, length(data)) from t_doc_ext where key_value = 'PMDOC-" &
+            db.Scalar("select max(autoid) from t_pm_doc").ToString() & "'"))
         Directory.Delete(Path.GetDirectoryName(datei), True)
     End Sub
 
@@ -170,9 +170,9 @@ INSERT INTO sec_policy (groupid, policyname, projectkey, allowread, allowwrite, 
             main.ContainerForm.Close()
         End Using
         Dim liste = "(" & mit & "," & ohne & ")"
-        Assert.Equal("0|0|0|0", Scalar("select concat_ws('|', (select count(*) from t_pm_doc where autoid in " & liste & "), (select count(*) from t_pm_vertrag where vertragsid in " & liste &
+        Assert.Equal("0|0|0|0", db.Scalar("select concat_ws('|', (select count(*) from t_pm_doc where autoid in " & liste & "), (select count(*) from t_pm_vertrag where vertragsid in " & liste &
             "), (select count(*) from t_pm_option where vertragsid in " & liste & "), (select count(*) from t_pm_doc_assign where doc_id in " & liste & "))"))
-        Assert.Equal("PMDoc-" & ohne, Scalar("select string_agg(key_value, ',') from t_doc_ext where key_value in ('PMDoc-" & mit & "', 'PMDoc-" & ohne & "')"))
+        Assert.Equal("PMDoc-" & ohne, db.Scalar("select string_agg(key_value, ',') from t_doc_ext where key_value in ('PMDoc-" & mit & "', 'PMDoc-" & ohne & "')"))
     End Sub
 
     <Fact>
@@ -184,23 +184,19 @@ INSERT INTO sec_policy (groupid, policyname, projectkey, allowread, allowwrite, 
         Using dis As New ModalDismisser With {.Answer = DialogResult.Yes}
             Dim main = StartVertragMain(1)
             Klick(main, alt, "colCopy")
-            Dim neu = CInt(Scalar("select max(autoid) from t_pm_doc"))
+            Dim neu = CInt(db.Scalar("select max(autoid) from t_pm_doc"))
             Assert.NotEqual(alt, neu)
             Assert.Equal(neu, CInt(Own(Of DataGridView)(main, "dgVertrag").SelectedRows(0).Cells("colAutoID").Value))
             main.ContainerForm.Close()
-            Assert.Equal("Bewachung|100001-01|Rahmenvertrag|1|1", Scalar("select concat_ws('|', d.bezeichnung, d.rkvid, v.vertragsart, (select count(*) from t_pm_option o where o.vertragsid = d.autoid), " &
+            Assert.Equal("Bewachung|100001-01|Rahmenvertrag|1|1", db.Scalar("select concat_ws('|', d.bezeichnung, d.rkvid, v.vertragsart, (select count(*) from t_pm_option o where o.vertragsid = d.autoid), " &
                 "(select count(*) from t_pm_vertrag_liegenschaft z where z.vertragsid = d.autoid)) from t_pm_doc d join t_pm_vertrag v on v.vertragsid = d.autoid where d.autoid = " & neu))
         End Using
     End Sub
 
     Private Function Vertrag(bezeichnung As String, rkvid As String) As Integer
-        Dim id = CInt(Scalar("insert into t_pm_doc (bezeichnung, typ, rkvid, laufzeitbis) values ('" & bezeichnung & "', 'Dienstleistung', '" & rkvid & "', '2099-12-31') returning autoid"))
+        Dim id = CInt(db.Scalar("insert into t_pm_doc (bezeichnung, typ, rkvid, laufzeitbis) values ('" & bezeichnung & "', 'Dienstleistung', '" & rkvid & "', '2099-12-31') returning autoid"))
         db.DataSource.ExcecuteNonQuery("insert into t_pm_vertrag (vertragsid) values (" & id & ")")
         Return id
-    End Function
-
-    Private Function Scalar(sql As String) As Object
-        Return db.DataSource.RunQuery(sql).Rows(0)(0)
     End Function
 
     Private Shared Sub Menue(main As VertragMain, name As String)

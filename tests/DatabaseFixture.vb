@@ -31,6 +31,10 @@ Public Class DatabaseFixture
         XMLProject.ActiveProject = New XMLProject(DataSource)
     End Sub
 
+    Public Function Scalar(sql As String) As Object
+        Return DataSource.RunQuery(sql).Rows(0)(0)
+    End Function
+
     Public Shared Function RepoRoot() As String
         Dim d = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
         While Not File.Exists(Path.Combine(d.FullName, "stubs", "db.sh"))

@@ -10,10 +10,6 @@ Public Class DetailSaveTests
         db = fixture
     End Sub
 
-    Private Shared Function Find(Of T As Control)(parent As Control, name As String) As T
-        Return parent.Controls.Find(name, True).OfType(Of T)().First()
-    End Function
-
     <Fact>
     Public Sub TypingEnablesSaveAndSaveWritesTheFieldsAndReloadsTheList()
         db.DataSource.ExcecuteNonQuery("

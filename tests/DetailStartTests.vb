@@ -12,10 +12,6 @@ Public Class DetailStartTests
         db = fixture
     End Sub
 
-    Private Shared Function Find(Of T As Control)(parent As Control, name As String) As T
-        Return parent.Controls.Find(name, True).OfType(Of T)().First()
-    End Function
-
     Private Sub Insert()
         db.DataSource.ExcecuteNonQuery("
 INSERT INTO T_FMS_Person (PNR, IDENT, NAME) VALUES ('4711', 'MUSTER', 'Max Muster');

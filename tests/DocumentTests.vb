@@ -11,10 +11,6 @@ Public Class DocumentTests
         db = fixture
     End Sub
 
-    Private Shared Function Find(Of T As Control)(parent As Control, name As String) As T
-        Return parent.Controls.Find(name, True).OfType(Of T)().First()
-    End Function
-
     Private Function ShowContract(main As VertragMain) As ucVertragDetail
         Dim grid = Own(Of DataGridView)(main, "dgVertrag")
         grid.CurrentCell = grid.Rows(0).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
@@ -65,12 +61,6 @@ INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid) VALUES
             Environment.SetEnvironmentVariable("RKVView.Documents.DocServerPath", Nothing)
             Environment.SetEnvironmentVariable("RKVView.Dokumente.SchlagwortAutomHinzufuegen", Nothing)
         End Try
-    End Sub
-
-    Private Shared Sub ClickCell(grid As DataGridView, row As Integer, col As String)
-        GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-            Invoke(grid, {New DataGridViewCellEventArgs(grid.Columns(col).Index, row)})
-        Application.DoEvents()
     End Sub
 
     <Fact>

@@ -11,15 +11,6 @@ Public Class FirmContactTests
         db = fixture
     End Sub
 
-    Private Shared Function Find(Of T As Control)(parent As Control, name As String) As T
-        Return parent.Controls.Find(name, True).OfType(Of T)().First()
-    End Function
-
-    Private Shared Sub ClickCell(grid As DataGridView, row As Integer, col As String)
-        GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(grid.Columns(col).Index, row)})
-        Application.DoEvents()
-    End Sub
-
     Private Shared Sub ShowContractorTab(detail As ucVertragDetail)
         Dim tabs = Find(Of TabControl)(detail, "TaBControl1")
         tabs.SelectedTab = tabs.TabPages("TabAuftragnehmer")

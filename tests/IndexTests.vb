@@ -12,14 +12,6 @@ Public Class IndexTests
         db = fixture
     End Sub
 
-    Private Shared Function Find(Of T As Control)(f As Control, name As String) As T
-        Return CType(f.Controls.Find(name, True).Single(), T)
-    End Function
-
-    Private Function Scalar(sql As String) As Object
-        Return db.DataSource.RunQuery(sql).Rows(0)(0)
-    End Function
-
     <Fact>
     Public Sub IndexManagementAddsYearsSavesValuesAndReminderAndImportsTheWorkbook()
         Dim drives = Path.Combine(Path.GetTempPath(), "garlaren_" & Guid.NewGuid().ToString("N"))
@@ -94,7 +86,7 @@ Public Class IndexTests
         save.Focus()
         save.PerformClick()
         Assert.Equal("Speichern erfolgreich", m_Dis.Messages.Last())
-        Assert.Equal(101.5D, CDec(Scalar("select index_value from T_PM_DOC_INDEX_VALUES where index_jahr=2021 and index_monat=2")))
+        Assert.Equal(101.5D, CDec(db.Scalar("select index_value from T_PM_DOC_INDEX_VALUES where index_jahr=2021 and index_monat=2")))
     End Sub
 
     Private Sub SecondVisit(f As Form)
@@ -103,13 +95,13 @@ Public Class IndexTests
         Assert.Equal(New Date(2031, 3, 1), Find(Of DateTimePicker)(f, "dtpIndexRemind").Value)
         remind.Checked = False
         Find(Of Button)(f, "cmdSave").PerformClick()
-        Assert.Equal(0L, CLng(Scalar("select count(*) from T_PM_EVENTS where aborted is null")))
+        Assert.Equal(0L, CLng(db.Scalar("select count(*) from T_PM_EVENTS where aborted is null")))
 
         m_Dis.Answer = DialogResult.Yes
         Find(Of Button)(f, "cmdImportIndex").PerformClick()
         m_Dis.Answer = DialogResult.OK
-        Assert.Equal(8L * 14, CLng(Scalar("select count(*) from T_PM_DOC_INDEX_VALUES where index_uid='981f8b90-b86b-454b-ad69-74573c478ab9'")))
-        Assert.Equal(102.2D, CDec(Scalar("select index_value from T_PM_DOC_INDEX_VALUES where index_basisjahr='2015' and index_jahr=2020 and index_monat=2")))
+        Assert.Equal(8L * 14, CLng(db.Scalar("select count(*) from T_PM_DOC_INDEX_VALUES where index_uid='981f8b90-b86b-454b-ad69-74573c478ab9'")))
+        Assert.Equal(102.2D, CDec(db.Scalar("select index_value from T_PM_DOC_INDEX_VALUES where index_basisjahr='2015' and index_jahr=2020 and index_monat=2")))
     End Sub
 
     <Fact>
@@ -133,7 +125,7 @@ Public Class IndexTests
             Assert.Equal({"Das Jahr 2016 ist bereits vorhanden."}, dis.Messages)
         End Using
         Assert.Equal(New DialogResult() {DialogResult.OK, DialogResult.Cancel}, results.ToArray())
-        Assert.Equal(12L, CLng(Scalar("select count(*) from T_PM_DOC_INDEX_VALUES where index_basisjahr='2015' and index_jahr=2016")))
+        Assert.Equal(12L, CLng(db.Scalar("select count(*) from T_PM_DOC_INDEX_VALUES where index_basisjahr='2015' and index_jahr=2016")))
         db.DataSource.ExcecuteNonQuery("delete from T_PM_DOC_INDEX_VALUES")
     End Sub
 

@@ -11,10 +11,6 @@ Public Class InsuranceAssetTests
         db = fixture
     End Sub
 
-    Private Shared Function Find(Of T As Control)(parent As Control, name As String) As T
-        Return parent.Controls.Find(name, True).OfType(Of T)().First()
-    End Function
-
     Private Function ShowContract() As ucVertragDetail
         db.DataSource.ExcecuteNonQuery("
 DELETE FROM t_pm_doc; DELETE FROM t_pm_vertrag;

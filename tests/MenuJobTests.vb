@@ -29,7 +29,7 @@ Public Class MenuJobTests
             verwaltung.PerformClick()
             verwaltung.ContextMenuStrip.Items("cmnuImportExcelLIG").PerformClick()
             Assert.Equal("1 Liegenschaften importiert, 1 bereits vorhanden.", dis.Messages.Last())
-            Assert.Equal("Nordweg", Scalar("select strasse from t_liegenschaft where liegid = 8"))
+            Assert.Equal("Nordweg", db.Scalar("select strasse from t_liegenschaft where liegid = 8"))
 
             datei = land
             For Each lauf In {"2 Grundstücksabschnitte importiert, 0", "0 Grundstücksabschnitte importiert, 2"}
@@ -39,9 +39,9 @@ Public Class MenuJobTests
             Next
             main.ParentForm.Dispose()
         End Using
-        Assert.Equal("12/3 Bauland;12/4 Grünland", Scalar("select string_agg(z.gstnr || ' ' || a.hauptwidmung, ';' order by z.gstnr) from T_LIEG_ZUW_GRST z " &
+        Assert.Equal("12/3 Bauland;12/4 Grünland", db.Scalar("select string_agg(z.gstnr || ' ' || a.hauptwidmung, ';' order by z.gstnr) from T_LIEG_ZUW_GRST z " &
             "join LDB_TBLBenuetzAbschn a on a.kgnr = z.kgnr and a.eznr = z.eznr and a.gstnr = z.gstnr where z.liegid = 8"))
-        Assert.Equal("Urfahr", Scalar("select gbbez from LDB_TBLGB where gbnr = '45204'"))
+        Assert.Equal("Urfahr", db.Scalar("select gbbez from LDB_TBLGB where gbnr = '45204'"))
         File.Delete(lig)
         File.Delete(land)
     End Sub
@@ -63,7 +63,7 @@ Public Class MenuJobTests
             Assert.Equal({"G", "", "G"}, ids.Select(Function(id) Zelle(dg, id, "colPruefKZ")))
             main.ParentForm.Dispose()
         End Using
-        Assert.Equal("G;;G", Scalar("select string_agg(coalesce(pruefkz, ''), ';' order by vertragsid) from t_pm_vertrag where vertragsid in (" & String.Join(",", ids) & ")"))
+        Assert.Equal("G;;G", db.Scalar("select string_agg(coalesce(pruefkz, ''), ';' order by vertragsid) from t_pm_vertrag where vertragsid in (" & String.Join(",", ids) & ")"))
     End Sub
 
     <Fact>
@@ -84,7 +84,7 @@ Public Class MenuJobTests
             Assert.Equal({"", "HUBK;MAIA"}, ids.Select(Function(id) String.Join(";", Zelle(dg, id, "coZusPersonFach").Split(";"c).OrderBy(Function(x) x))))
             main.ParentForm.Dispose()
         End Using
-        Assert.Equal("1002;1001;", Scalar("select zustaendigeperson from t_pm_vertrag where vertragsid = " & ids(1)))
+        Assert.Equal("1002;1001;", db.Scalar("select zustaendigeperson from t_pm_vertrag where vertragsid = " & ids(1)))
     End Sub
 
     ' VertragMain as the host starts it (stubs/Host/Host.vb), docked in a shown window.
@@ -101,7 +101,7 @@ Public Class MenuJobTests
     End Function
 
     Private Function Vertrag(bezeichnung As String) As Integer
-        Dim id = CInt(Scalar("insert into t_pm_doc (bezeichnung, typ, status) values ('" & bezeichnung & "', 'Dienstleistung', 'G') returning autoid"))
+        Dim id = CInt(db.Scalar("insert into t_pm_doc (bezeichnung, typ, status) values ('" & bezeichnung & "', 'Dienstleistung', 'G') returning autoid"))
         db.DataSource.ExcecuteNonQuery("insert into t_pm_vertrag (vertragsid) values (" & id & ")")
         Return id
     End Function
@@ -122,14 +122,6 @@ Public Class MenuJobTests
     End Function
 
     ' Answers Mono's open-file dialog: types the path into its file name box and presses Open.
-
-    Private Shared Function Find(Of T As Control)(c As Control, name As String) As T
-        Return CType(c.Controls.Find(name, True).Single(), T)
-    End Function
-
-    Private Function Scalar(sql As String) As Object
-        Return db.DataSource.RunQuery(sql).Rows(0)(0)
-    End Function
 
     Private Shared Function Mappe(ParamArray zeilen As Object()()) As String
         Dim datei = Path.Combine(Path.GetTempPath(), "garlaren_" & Guid.NewGuid().ToString("N"), "Mappe.xlsx")

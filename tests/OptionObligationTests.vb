@@ -11,15 +11,6 @@ Public Class OptionObligationTests
         db = fixture
     End Sub
 
-    Private Shared Function Find(Of T As Control)(parent As Control, name As String) As T
-        Return parent.Controls.Find(name, True).OfType(Of T)().First()
-    End Function
-
-    Private Shared Sub ClickCell(grid As DataGridView, column As String, row As Integer)
-        grid.GetType().GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(grid.Columns(column).Index, row)})
-        Application.DoEvents()
-    End Sub
-
     Private Function Detail(main As VertragMain, tab As String) As ucVertragDetail
         Dim grid = Own(Of DataGridView)(main, "dgVertrag")
         grid.CurrentCell = grid.Rows(0).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
@@ -51,7 +42,7 @@ INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');")
             Assert.Equal("31.12.2071", optionen.Rows(0).Cells("colOptionBis").FormattedValue)
 
             dis.Messages.Clear()
-            ClickCell(optionen, "colOption", 0)
+            ClickCell(optionen, 0, "colOption")
             Dim doc = db.DataSource.RunQuery("select d.status, d.neuausschreibung, o.optiongezogen from t_pm_doc d join t_pm_option o on o.vertragsid = d.autoid").Rows(0)
             Assert.Equal(1, doc("optiongezogen"))
             Assert.Equal("G", doc("status"))
@@ -59,15 +50,15 @@ INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');")
             Assert.True(CBool(optionen.Rows(0).Cells("colOption").Value))
 
             dis.Messages.Clear()
-            ClickCell(optionen, "colDelete", 0)
+            ClickCell(optionen, 0, "colDelete")
             Assert.Contains("Option wurde gezogen", dis.Messages.Single())
             Assert.Equal(1, optionen.Rows.Count)
 
-            ClickCell(optionen, "colOption", 0)
+            ClickCell(optionen, 0, "colOption")
             doc = db.DataSource.RunQuery("select d.neuausschreibung, o.optiongezogen from t_pm_doc d join t_pm_option o on o.vertragsid = d.autoid").Rows(0)
             Assert.Equal(0, doc("optiongezogen"))
             Assert.True(IsDBNull(doc("neuausschreibung")))
-            ClickCell(optionen, "colDelete", 0)
+            ClickCell(optionen, 0, "colDelete")
             Assert.Equal(0, optionen.Rows.Count)
             Assert.Equal(0L, db.DataSource.RunQuery("select count(*) from t_pm_option").Rows(0)(0))
             main.ContainerForm.Close()
@@ -97,7 +88,7 @@ INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (2, 'AZ-2');")
             Assert.Equal(1, auflagen.Rows.Count)
             Dim id = CInt(db.DataSource.RunQuery("select autoid from T_PM_VERTRAG_AUFTRAG where auftrag = 'Prüfbuch führen' and auflagentyp = 2").Rows(0)(0))
 
-            ClickCell(auflagen, "colPersAuswahl", 0)
+            ClickCell(auflagen, 0, "colPersAuswahl")
             Assert.Equal("mueller@example.org", auflagen.Rows(0).Cells("colEmail").Value)
             auflagen.Rows(0).Cells("colErinnerung").Value = #3/1/2030#
             auflagen.BindingContext(auflagen.DataSource).EndCurrentEdit()
@@ -108,7 +99,7 @@ INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (2, 'AZ-2');")
             Assert.Contains("mueller@example.org", CStr(db.DataSource.RunQuery(offen).Rows(0)(0)))
 
             dis.Messages.Clear()
-            ClickCell(auflagen, "colDelete", 0)
+            ClickCell(auflagen, 0, "colDelete")
             Assert.Equal({"Wollen Sie die Auflage wirklich löschen?", "Das Löschen war erfolgreich"}, dis.Messages)
             Assert.Equal(0L, db.DataSource.RunQuery("select count(*) from T_PM_VERTRAG_AUFTRAG").Rows(0)(0))
             Assert.Equal(0, db.DataSource.RunQuery(offen).Rows.Count)

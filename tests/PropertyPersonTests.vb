@@ -11,14 +11,6 @@ Public Class PropertyPersonTests
         db = fixture
     End Sub
 
-    Private Shared Function Find(Of T As Control)(parent As Control, name As String) As T
-        Return parent.Controls.Find(name, True).OfType(Of T)().First()
-    End Function
-
-    Private Shared Sub ContentClick(grid As DataGridView, row As Integer, col As String)
-        GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(grid.Columns(col).Index, row)})
-    End Sub
-
     Private Function Start(sql As String, ByRef main As VertragMain, Optional user As Integer = 1) As ucVertragDetail
         db.DataSource.ExcecuteNonQuery("DELETE FROM t_pm_vertrag_liegenschaft; DELETE FROM t_doc_ext; DELETE FROM t_pm_vertrag; DELETE FROM t_pm_doc_zusatz; DELETE FROM t_pm_doc; DELETE FROM T_OBJEKT; DELETE FROM T_LIEGENSCHAFT; DELETE FROM T_FMS_Person; DELETE FROM t_pm_bearbeiter;
 INSERT INTO T_LIEGENSCHAFT (liegid, wirtschaftskoerper) VALUES (1, 'Amtshaus'), (2, 'Schule');
@@ -41,7 +33,7 @@ INSERT INTO t_pm_vertrag (vertragsid, leistungsempfaenger) VALUES (1, 'Amtshaus,
                                Dim g = Find(Of DataGridView)(f, "dgLiegenschaft")
                                Find(Of TextBox)(f, "txtFilter").Text = "Schule"
                                Assert.Equal(1, g.Rows.Count)
-                               ContentClick(g, 0, "colAuswahl")
+                               ClickCell(g, 0, "colAuswahl")
                            End Sub
             Find(Of Button)(detail, "cmdLiegZuweisung").PerformClick()
             Application.DoEvents()
@@ -131,7 +123,7 @@ INSERT INTO sec_policy (groupid, policyname, projectkey, allowread, allowwrite, 
             Assert.Equal({1, 2}, db.DataSource.RunQuery("select liegid from t_pm_vertrag_liegenschaft order by liegid").Rows.Cast(Of DataRow)().Select(Function(r) CInt(r(0))))
 
             dis.Answer = DialogResult.Yes
-            ContentClick(grid, 0, "colDelete")
+            ClickCell(grid, 0, "colDelete")
             Assert.Equal(1, grid.Rows.Count)
             Assert.Equal(1, CInt(db.DataSource.RunQuery("select count(*) from t_pm_vertrag_liegenschaft").Rows(0)(0)))
 

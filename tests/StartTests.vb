@@ -29,6 +29,17 @@ Friend Module HostStart
                                                                    End Function)
     End Function
 
+    Public Function Find(Of T As Control)(parent As Control, name As String) As T
+        Return parent.Controls.Find(name, True).OfType(Of T)().First()
+    End Function
+
+    ''' <summary>A click on a grid cell's content, as a user's click raises it.</summary>
+    Public Sub ClickCell(grid As DataGridView, row As Integer, col As String)
+        GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(grid, {New DataGridViewCellEventArgs(grid.Columns(col).Index, row)})
+        Application.DoEvents()
+    End Sub
+
     Public Function ListedIds(main As VertragMain) As List(Of Integer)
         Dim grid = Own(Of DataGridView)(main, "dgVertrag")
         Return grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CInt(r.Cells("colAutoID").Value)).OrderBy(Function(i) i).ToList()

@@ -67,9 +67,12 @@ Namespace TORTERIO.BLL.Documents
 
         ''' <summary>
         ''' Writes the documents (t_doc_ext: data, else the file at path) into a folder the user picks; with
-        ''' CreateSubFolders into one subfolder per document key (PMDoc-12 for contract 12). Reports how many were written.
+        ''' CreateSubFolders (set for this call, then cleared) into one subfolder per document key (PMDoc-12 for contract 12).
+        ''' Reports how many were written.
         ''' </summary>
         Public Shared Sub SaveDocument(ds As TORTERIODataSource, docIds As List(Of Integer))
+            Dim unterordner = CreateSubFolders
+            CreateSubFolders = False
             Dim ziel As String
             Using dlg As New FolderBrowserDialog With {.Description = "Ordner für die Dokumente wählen"}
                 If dlg.ShowDialog() <> DialogResult.OK OrElse dlg.SelectedPath = "" Then Return
@@ -80,7 +83,7 @@ Namespace TORTERIO.BLL.Documents
                                  New Dictionary(Of String, Object) From {{"ids", docIds.ToArray()}})
             Dim n = 0
             For Each r As DataRow In dt.Rows
-                Dim ordner = If(CreateSubFolders AndAlso r("key_value").ToString() <> "", IO.Path.Combine(ziel, sauber(r("key_value").ToString())), ziel)
+                Dim ordner = If(unterordner AndAlso r("key_value").ToString() <> "", IO.Path.Combine(ziel, sauber(r("key_value").ToString())), ziel)
                 Dim name = sauber({r("name").ToString(), r("bezeichnung").ToString(), "Dokument " & r("docid").ToString()}.First(Function(x) x.Trim() <> ""))
                 Dim ext = r("ext").ToString().TrimStart("."c)
                 If ext <> "" AndAlso Not name.EndsWith("." & ext, StringComparison.OrdinalIgnoreCase) Then name &= "." & ext
