@@ -16,7 +16,8 @@ Public Class DetailSaveTests
 INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis, zuschlag, auftragswert, auftragswertnetto, bemerkung) VALUES
   (1, 'Reinigung', 'Dienstleistung', '000001-01', '2020-01-01', '2099-12-31', '2019-12-01', 1200, 1000, 'alt');
 INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');
-INSERT INTO T_PM_VERTRAG_AUFTRAG (autoid, vertragsid, auftrag, email, erinnerung, auflagentyp) VALUES (5, 1, 'Fenster reinigen', 'a@example.org', '2030-03-01', 2);")
+INSERT INTO T_PM_VERTRAG_AUFTRAG (autoid, vertragsid, auftrag, email, erinnerung, auflagentyp) VALUES (5, 1, 'Fenster reinigen', 'a@example.org', '2030-03-01', 2);
+INSERT INTO t_pm_pruefkz VALUES ('G', 'Geprüft');")
         Using dis As New ModalDismisser()
             Dim main = StartVertragMain(1)
             Dim grid = Own(Of DataGridView)(main, "dgVertrag")
@@ -34,6 +35,7 @@ INSERT INTO T_PM_VERTRAG_AUFTRAG (autoid, vertragsid, auftrag, email, erinnerung
             Find(Of TextBox)(detail, "tbBemerkung").Text = "neu"
             Find(Of TextBox)(detail, "tbAuftragswert").Text = "1500"
             Find(Of DateTimePicker)(detail, "dtpZuschlag").Checked = False
+            Find(Of ComboBox)(detail, "cbVertragsPruefKennzeichen").SelectedValue = "G"
             Dim auflagen = Find(Of DataGridView)(detail, "dgAuftraege")
             auflagen.Rows(0).Cells("colAuftrag").Value = "Fenster und Türen reinigen"
             auflagen.BindingContext(auflagen.DataSource).EndCurrentEdit()
@@ -41,13 +43,14 @@ INSERT INTO T_PM_VERTRAG_AUFTRAG (autoid, vertragsid, auftrag, email, erinnerung
             Application.DoEvents()
 
             Assert.Equal({"Speicherung erfolgreich. "}, dis.Messages)
-            Dim row = db.DataSource.RunQuery("select d.bezeichnung, d.bemerkung, d.auftragswert, d.zuschlag, d.laufzeitbis, v.az from t_pm_doc d join t_pm_vertrag v on v.vertragsid = d.autoid").Rows(0)
+            Dim row = db.DataSource.RunQuery("select d.bezeichnung, d.bemerkung, d.auftragswert, d.zuschlag, d.laufzeitbis, v.az, v.pruefkz from t_pm_doc d join t_pm_vertrag v on v.vertragsid = d.autoid").Rows(0)
             Assert.Equal("Reinigung neu", row("bezeichnung"))
             Assert.Equal("neu", row("bemerkung"))
             Assert.Equal(1500.0, row("auftragswert"))
             Assert.True(IsDBNull(row("zuschlag")))
             Assert.Equal(#12/31/2099#, row("laufzeitbis"))
             Assert.Equal("AZ-neu", row("az"))
+            Assert.Equal("G", row("pruefkz"))
             Assert.Equal("Fenster und Türen reinigen", db.DataSource.RunQuery("select auftrag from T_PM_VERTRAG_AUFTRAG").Rows(0)(0))
             Dim reminder = db.DataSource.RunQuery("select param from T_PM_EVENTS where modul = 'ProzessDokumente' and art = 'Auflagen' and event_key = '5' and aborted is null")
             Assert.Contains("a@example.org", reminder.Rows.Cast(Of DataRow)().Single()(0).ToString())
