@@ -48,6 +48,7 @@ INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid) VALUES
                 Assert.Equal({"000001-01", "1350", "10", "Vertragstyp:Dienstleistung"}, {r(0).ToString(), r(1).ToString(), r(2).ToString(), r(3).ToString()})
                 Assert.Equal("%PDF-1.4", IO.File.ReadAllText(r("path").ToString()))
                 Assert.Equal("Angebot", Find(Of DataGridView)(detail, "dgDokumente").Rows(0).Cells("colBezeichnung").Value)
+                Assert.Equal("Anzahl: 1", Find(Of Label)(detail, "lbAnzahl").Text)
 
                 Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabVertraege")
                 Application.DoEvents()

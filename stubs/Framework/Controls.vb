@@ -23,8 +23,8 @@ Namespace TORTERIO
     End Class
 
     ''' <summary>
-    ''' A search box over a grid: its text (unless empty or the prompt) filters the grid's DataView to
-    ''' the rows where a visible bound column contains it, ANDed (ORed) with ManualFilter.
+    ''' A search box over a grid: its text (unless empty or the prompt) filters the grid's DataView (or table's view) to
+    ''' the rows where a visible bound column contains it, ANDed (ORed) with ManualFilter; FilterLabel shows the rows listed.
     ''' </summary>
     Public Class DataGridFilterBox
         Inherits UserControl
@@ -84,8 +84,6 @@ Namespace TORTERIO
             m_Timer.Stop()
             m_Box.ForeColor = SystemColors.WindowText
             ApplyFilter()
-            Dim dv = TryCast(m_Grid?.DataSource, DataView)
-            If FilterLabel IsNot Nothing AndAlso dv IsNot Nothing Then FilterLabel.Text = "Anzahl: " & dv.Count
         End Sub
 
         Private Sub GridDataSourceChanged(sender As Object, e As EventArgs)
@@ -109,7 +107,7 @@ Namespace TORTERIO
         End Function
 
         Private Sub ApplyFilter()
-            Dim dv = TryCast(m_Grid?.DataSource, DataView)
+            Dim dv = If(TryCast(m_Grid?.DataSource, DataView), TryCast(m_Grid?.DataSource, DataTable)?.DefaultView)
             If dv Is Nothing Then Return
             Dim adgv = TryCast(m_Grid, ADGV.AdvancedDataGridView)
             If adgv IsNot Nothing Then
@@ -117,6 +115,7 @@ Namespace TORTERIO
             Else
                 dv.RowFilter = BuildFilter(dv)
             End If
+            If FilterLabel IsNot Nothing Then FilterLabel.Text = "Anzahl: " & dv.Count
         End Sub
     End Class
 
