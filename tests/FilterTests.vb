@@ -107,14 +107,16 @@ INSERT INTO t_pm_vertrag (vertragsid) VALUES (1), (2), (3), (4);")
             Own(Of Button)(main, "cmdSaveEinstellungen").PerformClick()
             Own(Of ComboBox)(main, "cbTyp").SelectedValue = "Dienstleistung"
             Own(Of CheckBoxComboBox)(main, "cmbCheck").CheckBoxItems(4).Checked = True
-            Editor(main, "MAIA").Checked = True
+            ' an editor saved, then none (it is dropped), then another one (kept though the set before had none)
             Editor(main, "HUBK").Checked = True
             Own(Of DataGridFilterBox)(main, "DataGridFilterBox1").SetFiltertext = "Wartung"
             Own(Of Button)(main, "cmdFilterSave").PerformClick()
             Editor(main, "HUBK").Checked = False
+            Own(Of Button)(main, "cmdFilterSave").PerformClick()
+            Editor(main, "MAIA").Checked = True
             Own(Of DataGridFilterBox)(main, "DataGridFilterBox1").SetFiltertext = "alt"
             Own(Of Button)(main, "cmdFilterSave").PerformClick()
-            Assert.Equal({"Speichern der Ansichtseinstellungen erfolgreich", "Speichern der Filtereinstellungen erfolgreich", "Speichern der Filtereinstellungen erfolgreich"}, dis.Messages)
+            Assert.Equal({"Speichern der Ansichtseinstellungen erfolgreich"}.Concat(Enumerable.Repeat("Speichern der Filtereinstellungen erfolgreich", 3)), dis.Messages)
             main.ContainerForm.Close()
 
             main = StartVertragMain(1)

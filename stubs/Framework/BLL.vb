@@ -40,13 +40,23 @@ Namespace TORTERIO.BLL
                                New Dictionary(Of String, Object) From {{"m", modul}, {"b", bereich}, {"u", userId}})
         End Function
 
-        ''' <summary>Stores one setting. A key stored before, written while the last stored key is another one,
-        ''' begins a new set that replaces all earlier settings; a run of calls with one key stores a list.</summary>
+        ''' <summary>Stores one setting. The settings saved together form a set, in which a key comes once or as one run of
+        ''' rows (a list); the rows older than the newest set are removed, so the newest set replaces the earlier ones.</summary>
         Public Shared Sub InsertFilterEinstellungen(ds As TORTERIODataSource, modul As String, bereich As String, key As String, value As Object, userId As Integer)
             Const Alle = " from fm_filtereinstellung where modul=@m and bereich=@b and userid=@u"
-            ds.ExcecuteNonQuery("delete" & Alle & " and exists (select 1" & Alle & " and key=@k) and @k <> (select key" & Alle & " order by id desc limit 1); " &
-                                "insert into fm_filtereinstellung (modul, bereich, userid, key, value) values (@m, @b, @u, @k, @v)",
-                                New Dictionary(Of String, Object) From {{"m", modul}, {"b", bereich}, {"u", userId}, {"k", key}, {"v", Convert.ToString(value, CultureInfo.InvariantCulture)}})
+            Dim p As New Dictionary(Of String, Object) From {{"m", modul}, {"b", bereich}, {"u", userId}, {"k", key}, {"v", Convert.ToString(value, CultureInfo.InvariantCulture)}}
+            ds.ExcecuteNonQuery("insert into fm_filtereinstellung (modul, bereich, userid, key, value) values (@m, @b, @u, @k, @v)", p)
+            ' Newest first: the first row whose key came already, not in one run, belongs to an older set.
+            Dim gesehen As New HashSet(Of String)
+            Dim vorher As String = Nothing
+            For Each r As DataRow In ds.RunQuery("select id, key" & Alle & " order by id desc", p).Rows
+                If r("key").ToString() <> vorher AndAlso Not gesehen.Add(r("key").ToString()) Then
+                    p("id") = r("id")
+                    ds.ExcecuteNonQuery("delete" & Alle & " and id <= @id", p)
+                    Exit For
+                End If
+                vorher = r("key").ToString()
+            Next
         End Sub
 
         Public Shared Function GetMaxAutoIDFromTable(ds As TORTERIODataSource, table As String, column As String) As Integer

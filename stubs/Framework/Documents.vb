@@ -136,7 +136,7 @@ Namespace TORTERIO.BLL.DRARALIO
         Private ReadOnly m_Key, m_Path As String
         Private ReadOnly m_Grid As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False, .Name = "dgDocs"}
 
-        ''' <summary>Lists the documents of category/wid/key and adds files: into t_doc_ext (UseDatabaseForDocuments), else copied to path or DocServerPath\key.</summary>
+        ''' <summary>Lists the documents of category/wid/key and adds files: into t_doc_ext (UseDatabaseForDocuments), else copied to path or DocServerPath\key (a drive letter mapped as in Excel.vb).</summary>
         Public Sub New(ds As TORTERIODataSource, pm As PlugInManager, category As Integer, word As Integer, key As String, allowWrite As Boolean, Optional path As String = "")
             m_ds = ds : m_pm = pm : m_Cat = category : m_Wid = word : m_Key = key : m_Path = path
             Text = "Dokumente " & key
@@ -166,7 +166,7 @@ Namespace TORTERIO.BLL.DRARALIO
                 If UseDatabaseForDocuments Then
                     doc.Data = IO.File.ReadAllBytes(datei)
                 Else
-                    Dim ordner = If(m_Path <> "", m_Path, IO.Path.Combine(DocServerPath, m_Key))
+                    Dim ordner = ExcelAutomation.Application.MapPath(If(m_Path <> "", m_Path, IO.Path.Combine(DocServerPath, m_Key)))
                     IO.Directory.CreateDirectory(ordner)
                     ziel = IO.Path.Combine(ordner, doc.Name)
                     IO.File.Copy(datei, ziel, True)
