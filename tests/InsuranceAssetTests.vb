@@ -83,7 +83,7 @@ INSERT INTO t_pm_vertrag (vertragsid) VALUES (1);")
 
     <Fact>
     Public Sub ThePickedCostCentreIsSavedWithTheContract()
-        db.DataSource.ExcecuteNonQuery("INSERT INTO T_KOSTEN (ID, NAME, UGROUP) VALUES ('4711', 'Fuhrpark', 'U1'), ('4712', 'Bauhof', 'U2');")
+        db.DataSource.ExcecuteNonQuery("INSERT INTO T_KOSTEN (ID, NAME, UGROUP) VALUES ('4711', 'Fuhrpark', 'U1'), ('BH-12', 'Bauhof', 'U2');")
         Using dis As New ModalDismisser()
             Dim detail = ShowContract()
             Dim cb = Find(Of ComboBox)(detail, "cbKostenstelle")
@@ -99,7 +99,7 @@ INSERT INTO t_pm_vertrag (vertragsid) VALUES (1);")
             Assert.Equal("Bauhof", cb.Text)
             Find(Of Button)(detail, "cmdSave").PerformClick()
             Application.DoEvents()
-            Assert.Equal("4712", db.DataSource.RunQuery("select kostenstelle from t_pm_vertrag").Rows(0)(0))
+            Assert.Equal("BH-12", db.DataSource.RunQuery("select kostenstelle from t_pm_vertrag").Rows(0)(0))
             detail.FindForm().Close()
         End Using
     End Sub

@@ -365,8 +365,8 @@ Namespace TORTERIO.BLL
         End Sub
     End Class
 
-    ''' <summary>Pick list over a table or an SQL string. OK: Numeric sets AuswahlID; String sets AuswahlString
-    ''' to the key value, or with Mehrfachauswahl to the quoted keys joined by commas.</summary>
+    ''' <summary>Pick list over a table or an SQL string. OK: Numeric sets AuswahlID (a key that is no number goes to
+    ''' AuswahlString); String sets AuswahlString to the key value, or with Mehrfachauswahl to the quoted keys joined by commas.</summary>
     Public Class FAuswahl
         Inherits Form
         Public Property Mehrfachauswahl As Boolean
@@ -416,7 +416,7 @@ Namespace TORTERIO.BLL
                 Dim werte = Liste.SelectedRows.Cast(Of DataGridViewRow)().OrderBy(Function(r) r.Index).Select(Function(r) CType(r.DataBoundItem, DataRowView)(m_Key).ToString()).ToList()
                 If werte.Count = 0 Then
                     DialogResult = DialogResult.Cancel
-                ElseIf RueckgabeNumericOrString = EnumRueckgabeNumericOrString.Numeric Then
+                ElseIf RueckgabeNumericOrString = EnumRueckgabeNumericOrString.Numeric AndAlso IsNumeric(werte(0)) Then
                     AuswahlID = CInt(werte(0))
                 ElseIf Mehrfachauswahl Then
                     AuswahlString = String.Join(",", werte.Select(Function(w) "'" & w & "'"))
