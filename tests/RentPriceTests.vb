@@ -117,6 +117,36 @@ INSERT INTO T_PM_PREISHISTORIE (vertragsid, preistypid, preis, preisvon) VALUES
     End Sub
 
     <Fact>
+    Public Sub OperatingCostsShowTheHouseManagerAndStatusAndRentAreasMustBeNumeric()
+        db.DataSource.ExcecuteNonQuery("
+INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES (5, 'Lager', 'Mietvertrag', '000005-01', '2020-01-01', '2099-12-31');
+INSERT INTO t_pm_vertrag (vertragsid, betriebskosten_status) VALUES (5, 'Beeinsprucht');
+INSERT INTO T_OBJEKT_VERANTWORTLICHE (rkvid, kategorie, ident, str, plz, ort, klappe) VALUES ('000005', 'Hausverwaltung', 'HV Nord', 'Weg 1', '4020', 'Linz', '123');")
+        Using dis As New ModalDismisser()
+            Dim main = StartVertragMain(1)
+            Dim grid = Own(Of DataGridView)(main, "dgVertrag")
+            grid.CurrentCell = grid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CInt(r.Cells("colAutoID").Value) = 5).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+            Application.DoEvents()
+            Dim detail = main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
+            Assert.Equal({"HV Nord", "4020 Linz", "123", "Weg 1", "Beeinsprucht"},
+                         {"tbKostenFirma", "tbKostenOrt", "tbKostenTelnr", "tbKostenAdresse", "cmbKostenStatus"}.Select(Function(n) Find(Of Control)(detail, n).Text))
+
+            ' the rented area keeps the focus, marked, until it is a number or empty
+            Dim flaeche = Find(Of TextBox)(detail, "tbMieteltMV")
+            Dim fehler = CType(GetType(ucVertragDetail).GetProperty("ErrorProvider1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(detail), ErrorProvider)
+            Dim pruefen = Function(text As String)
+                              flaeche.Text = text
+                              Dim e As New ComponentModel.CancelEventArgs()
+                              GetType(Control).GetMethod("OnValidating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(flaeche, {e})
+                              Return e.Cancel & "|" & fehler.GetError(flaeche)
+                          End Function
+            Assert.Equal({"True|Mietfläche muss numerisch sein", "False|", "False|"}, {pruefen("zwölf"), pruefen("12,5"), pruefen("")})
+            Assert.Empty(dis.Messages)
+            main.ContainerForm.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ThePlanAndOperatingCostAndInsuranceLinksAddFilesUnderTheirCategoryAndKey()
         db.DataSource.ExcecuteNonQuery("
 INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES (4, 'Halle', 'Mietvertrag', '000004-01', '2020-01-01', '2099-12-31');
