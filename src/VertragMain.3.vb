@@ -477,6 +477,7 @@ Partial Public Class VertragMain
                 ' An id unchanged since before the dialog means no contract was saved. In that
                 ' case nothing is marked and the document is not attached.
                 If existingVertragsID = m_LastSelected_DokID Then Return
+                m_Detail.ComboReload = True
                 ReloadDatenWithoutRowChangeSupress()
                 MarkierungAusgewaehlteZeile()
                 ' IndexOfKey gives -1 if the image is missing, and an ImageIndex of -1 shows no

@@ -135,6 +135,7 @@ INSERT INTO sec_policy (groupid, policyname, projectkey, allowread, allowwrite, 
             Assert.Equal(id, CInt(Own(Of DataGridView)(main, "dgVertrag").SelectedRows(0).Cells("colAutoID").Value))
             Assert.StartsWith("Mietvertrag über die Lagerhalle Linz, 15.03.2024", Teil(Of TextBox)(det, "tbBemerkung").Text)
             Assert.Equal(#3/15/2024#, Teil(Of DateTimePicker)(det, "dtpVertrag").Value.Date)
+            Assert.Equal("Miete", Teil(Of ComboBox)(det, "cbTyp").Text)
             For Each feld In {"cbBezeichnung", "dtpLaufzeitVon", "dtpLaufzeitBis", "dtpVertrag"}
                 Assert.Equal("KI analysiert", det.ContentChangedProvider.GetError(Teil(Of Control)(det, feld)))
             Next
