@@ -7,6 +7,7 @@ bash stubs/db.sh garlaren >/dev/null
 dotnet build -nologo -v q tests/GarlaRen.Tests.vbproj
 dotnet build -nologo -v q stubs/Host/Host.vbproj
 RUNNER=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+rm -f tests/bin/results.xml
 set +e
 timeout 1500 xvfb-run -a -s "-screen 0 1600x1000x24" mono "$RUNNER" tests/bin/Debug/GarlaRen.Tests.dll -parallel none -noshadow -xml tests/bin/results.xml
 rc=$?
