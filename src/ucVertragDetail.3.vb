@@ -139,6 +139,7 @@ Partial Public Class ucVertragDetail
         FLiegZuweisung.StartPosition = FormStartPosition.CenterParent
         FLiegZuweisung.ShowDialog()
         ' SaveVertrag is raised after the dialog closes, whatever its result.
+        ComboReload = True
         RaiseEvent SaveVertrag(Me, Nothing)
     End Sub
 
@@ -155,6 +156,7 @@ Partial Public Class ucVertragDetail
                 Dblayer.UpdateRKVID(m_ds, "", m_VertragID)
 
                 MsgBox("Zuweisungen gelöscht")
+                ComboReload = True
                 RaiseEvent SaveVertrag(Me, Nothing)
             Else
                 MsgBox("Es gibt noch Liegenschaftszuweisungen von Dokumenten/Verträgen", MsgBoxStyle.Exclamation)

@@ -43,6 +43,7 @@ INSERT INTO t_pm_vertrag (vertragsid, leistungsempfaenger) VALUES (1, 'Amtshaus,
             Assert.Equal("2-01", row("rkvid"))
             Assert.Equal("Schule, Turnsaal", row("leistungsempfaenger"))
             Assert.Equal("Schule", Own(Of DataGridView)(main, "dgVertrag").Rows(0).Cells("colLiegenschaftszuweisung").Value)
+            Assert.Equal("Schule, Turnsaal", Find(Of ComboBox)(detail, "cbLeistungsempfaenger").Text)
 
             ' With the setting RKVView.Costumer = IMMO_STP the text is object type, property, street and house number.
             db.DataSource.ExcecuteNonQuery("UPDATE T_OBJEKT SET objekttyp = 'Sporthalle', strasse = 'Schulgasse', hausnr = '5' WHERE liegid = 2")
