@@ -153,7 +153,7 @@ Public Class Dblayer
             "from t_liegenschaft l left join t_objekt o on o.liegid = l.liegid order by l.wirtschaftskoerper, o.objid")
     End Function
     ''' <summary>
-    ''' Adds a contract by the current user: dates only when active, rkvid "-1" for none; from WI or with a HID it is
+    ''' Adds a contract by the current user: dates only when active, no property for rkvid "-1" or ""; from WI or with a HID it is
     ''' assigned to that element (T_PM_DOC_ASSIGN), so that GetVertraege lists it there.
     ''' </summary>
     Public Shared Function InsertVertrag(ds As TORTERIODataSource, status As String, bezeichnung As String, laufzeitVon As Date, laufzeitBis As Date, typ As String, laufzeitVonAktiv As Boolean, laufzeitBisAktiv As Boolean, assignHID As String, fromWI As Boolean, rkvid As String) As Boolean
