@@ -210,24 +210,6 @@ INSERT INTO t_doc_ext (bezeichnung, name, ext, key_type, key_value, categoryid, 
         dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
     End Sub
 
-    ''' <summary>Answers each FDoc by adding the file once (through its file dialog) and closing it with OK once it lists one more document.</summary>
-    Private Shared Function FDocAddsFile(datei As String) As Action(Of Form)
-        Dim vorher As New Dictionary(Of Form, Integer)
-        Return Sub(f)
-                   If TypeOf f Is FDoc Then
-                       Dim n = Find(Of DataGridView)(f, "dgDocs").Rows.Count
-                       If Not vorher.ContainsKey(f) Then
-                           vorher(f) = n
-                           f.BeginInvoke(Sub() Find(Of Button)(f, "cmdAdd").PerformClick())
-                       ElseIf n = vorher(f) + 1 Then
-                           f.DialogResult = DialogResult.OK
-                       End If
-                   Else
-                       ModalDismisser.PickFile(f, datei)
-                   End If
-               End Sub
-    End Function
-
     <Fact>
     Public Sub GeneralAddStoresAContractFileInTheDatabaseUnderTheContractsKey()
         db.DataSource.ExcecuteNonQuery("DELETE FROM t_pm_doc; DELETE FROM t_pm_vertrag; DELETE FROM t_doc_ext; DELETE FROM t_pm_doc_zuw;

@@ -156,18 +156,8 @@ INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (4, 'AZ-4');")
         IO.Directory.CreateDirectory(ordner)
         IO.File.WriteAllText(datei, "Plan")
         Environment.SetEnvironmentVariable("RKVView.Documents.DocServerPath", IO.Path.Combine(ordner, "server"))
-        Dim geklickt As New HashSet(Of Form)
         Try
-            ' Each FDoc window: add the file once through its file dialog, then close with OK.
-            Using dis As New ModalDismisser With {.OnDialog = Sub(f)
-                                                                 If Not TypeOf f Is TORTERIO.BLL.DRARALIO.FDoc Then
-                                                                     ModalDismisser.PickFile(f, datei)
-                                                                 ElseIf geklickt.Add(f) Then
-                                                                     f.BeginInvoke(Sub() Find(Of Button)(f, "cmdAdd").PerformClick())
-                                                                 ElseIf Find(Of DataGridView)(f, "dgDocs").Rows.Count = 1 Then
-                                                                     f.DialogResult = DialogResult.OK
-                                                                 End If
-                                                             End Sub}
+            Using dis As New ModalDismisser With {.OnDialog = FDocAddsFile(datei)}
                 Dim main = StartVertragMain(1)
                 Dim grid = Own(Of DataGridView)(main, "dgVertrag")
                 grid.CurrentCell = grid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CInt(r.Cells("colAutoID").Value) = 4).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)

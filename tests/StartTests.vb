@@ -40,6 +40,24 @@ Friend Module HostStart
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Answers each FDoc by adding the file once (through its file dialog) and closing it with OK once it lists one more document.</summary>
+    Public Function FDocAddsFile(datei As String) As Action(Of Form)
+        Dim vorher As New Dictionary(Of Form, Integer)
+        Return Sub(f)
+                   If TypeOf f Is TORTERIO.BLL.DRARALIO.FDoc Then
+                       Dim n = Find(Of DataGridView)(f, "dgDocs").Rows.Count
+                       If Not vorher.ContainsKey(f) Then
+                           vorher(f) = n
+                           f.BeginInvoke(Sub() Find(Of Button)(f, "cmdAdd").PerformClick())
+                       ElseIf n = vorher(f) + 1 Then
+                           f.DialogResult = DialogResult.OK
+                       End If
+                   Else
+                       ModalDismisser.PickFile(f, datei)
+                   End If
+               End Sub
+    End Function
+
     Public Function ListedIds(main As VertragMain) As List(Of Integer)
         Dim grid = Own(Of DataGridView)(main, "dgVertrag")
         Return grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CInt(r.Cells("colAutoID").Value)).OrderBy(Function(i) i).ToList()
