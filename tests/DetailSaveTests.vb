@@ -20,10 +20,7 @@ INSERT INTO T_PM_VERTRAG_AUFTRAG (autoid, vertragsid, auftrag, email, erinnerung
 INSERT INTO t_pm_pruefkz VALUES ('G', 'Geprüft');")
         Using dis As New ModalDismisser()
             Dim main = StartVertragMain(1)
-            Dim grid = Own(Of DataGridView)(main, "dgVertrag")
-            grid.CurrentCell = grid.Rows(0).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
-            Application.DoEvents()
-            Dim detail = main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
+            Dim detail = OpenContract(main)
             Dim cmdSave = Find(Of Button)(detail, "cmdSave")
             Assert.False(cmdSave.Enabled)
 
@@ -81,10 +78,7 @@ INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis,
 INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');")
         Using dis As New ModalDismisser()
             Dim main = StartVertragMain(1)
-            Dim grid = Own(Of DataGridView)(main, "dgVertrag")
-            grid.CurrentCell = grid.Rows(0).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
-            Application.DoEvents()
-            Dim detail = main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
+            Dim detail = OpenContract(main)
             detail.Controls.Find("tbAZ", True).Single().Text = "AZ-neu"
             detail.Controls.Find("tbAuftragswertNetto", True).Single().Text = ""
             Dim cmdSave = detail.Controls.Find("cmdSave", True).OfType(Of Button)().Single()

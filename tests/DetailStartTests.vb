@@ -1,6 +1,4 @@
 Imports GarlaRen
-Imports TORTERIO.DRARALIO
-Imports TORTERIO.PlugInLib
 
 ''' <summary>The detail panel (ucVertragDetail) of VertragMain, started as the host starts it: selecting a contract shows it on the tabs.</summary>
 Public Class DetailStartTests
@@ -34,32 +32,17 @@ INSERT INTO t_pm_doc_zuw (docid, vertragsid, categoryid, wid) VALUES (2, 1, 1350
 INSERT INTO T_KONTO (bereich, subbereich, elementname, unterscheidung, wert) VALUES ('Prozessdokumente', 'Versicherungsevidenz', 'Praemie', 1, 250);")
     End Sub
 
-    ''' <summary>Selects the contract's row as a click on it does (the current cell moves there).</summary>
-    Private Shared Sub SelectContract(grid As DataGridView, id As Integer)
-        Dim row = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CInt(r.Cells("colAutoID").Value) = id)
-        grid.CurrentCell = row.Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
-        Application.DoEvents()
-    End Sub
-
-    ''' <summary>VertragMain in the form, as the host starts it, on the contracts of Insert; returns its detail panel.</summary>
-    Private Function Start(frm As Form) As ucVertragDetail
-        If CInt(db.DataSource.RunQuery("select count(*) from t_pm_doc").Rows(0)(0)) = 0 Then Insert()
-        DRARALIOSecurityProvider.Login(1)
-        PlugInManager.Instance = New PlugInManager With {.SecurityProvider = New DRARALIOSecurityProvider()}
-        PlugInManager.Instance.PlugIns(GetType(VertragMain).FullName) = New PlugInInfo With {.TabName = "Prozessdokumente"}
-        frm.Controls.Add(New VertragMain With {.PlugInManager = PlugInManager.Instance, .ContainerForm = frm, .Dock = DockStyle.Fill})
-        frm.Show()
-        Application.DoEvents()
-        Return frm.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
+    ''' <summary>VertragMain as the host starts it, on the contracts of Insert.</summary>
+    Private Function Start() As VertragMain
+        If CInt(db.Scalar("select count(*) from t_pm_doc")) = 0 Then Insert()
+        Return StartVertragMain(1)
     End Function
 
     <Fact>
     Public Sub SelectingAContractShowsItOnTheDetailTabs()
-        Using dis As New ModalDismisser(), frm As New Form With {.Width = 1500, .Height = 900}
-            Dim detail = Start(frm)
-            Dim grid = frm.Controls.Find("dgVertrag", True).OfType(Of TORTERIO.ADGV.AdvancedDataGridView)().Single()
-
-            SelectContract(grid, 1)
+        Using dis As New ModalDismisser()
+            Dim main = Start()
+            Dim detail = OpenContract(main, 1)
             Assert.Equal("AZ-1", Find(Of TextBox)(detail, "tbAZ").Text)
             Assert.Equal("Max Muster;", Find(Of TextBox)(detail, "txtBearbeiter").Text)
             Assert.Equal("jährlich prüfen", Find(Of TextBox)(detail, "tbBemerkung").Text)
@@ -74,7 +57,7 @@ INSERT INTO T_KONTO (bereich, subbereich, elementname, unterscheidung, wert) VAL
             Assert.Equal("Hochbau", Find(Of TextBox)(detail, "tbVerwaltendeAbt").Text)
             Assert.False(Find(Of TabControl)(detail, "TaBControl1").TabPages.ContainsKey("TabMiete"))
 
-            SelectContract(grid, 2)
+            OpenContract(main, 2)
             Assert.Equal("AZ-2", Find(Of TextBox)(detail, "tbAZ").Text)
             Assert.Equal("", Find(Of TextBox)(detail, "tbFirma").Text)
             Assert.Equal("120", Find(Of TextBox)(detail, "tbMieteltMV").Text)
@@ -85,25 +68,28 @@ INSERT INTO T_KONTO (bereich, subbereich, elementname, unterscheidung, wert) VAL
             Assert.Equal(0, Find(Of DataGridView)(detail, "dgOption").Rows.Count)
             Assert.False(Find(Of Button)(detail, "cmdSave").Enabled)
 
-            SelectContract(grid, 1)
+            OpenContract(main, 1)
             Assert.Equal("Reinigung GmbH", Find(Of TextBox)(detail, "tbFirma").Text)
             Assert.Equal("", Find(Of TextBox)(detail, "tbOrtMiete").Text)
             Assert.Empty(dis.Messages)
+            main.ContainerForm.Close()
         End Using
     End Sub
 
     <Fact>
     Public Sub ReloadingWithUnsavedChangesAsksFirst()
-        Using dis As New ModalDismisser() With {.Answer = DialogResult.No}, frm As New Form With {.Width = 1500, .Height = 900}
-            Dim detail = Start(frm)
+        Using dis As New ModalDismisser() With {.Answer = DialogResult.No}
+            Dim main = Start()
+            Dim detail = main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
             Find(Of TextBox)(detail, "tbAZUebersicht").Text = "AZ-neu"
             Assert.True(Find(Of Button)(detail, "cmdSave").Enabled)
-            Dim reload = frm.Controls.Find("PictureBox1", True).Single()
+            Dim reload = Own(Of PictureBox)(main, "PictureBox1")
             GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(reload, {EventArgs.Empty})
             Application.DoEvents()
             Assert.Contains("nicht gespeichert", dis.Messages.Single())
             Assert.False(Find(Of Button)(detail, "cmdSave").Enabled)
             Assert.Equal("AZ-1", Find(Of TextBox)(detail, "tbAZ").Text)
+            main.ContainerForm.Close()
         End Using
     End Sub
 

@@ -11,13 +11,6 @@ Public Class DocumentTests
         db = fixture
     End Sub
 
-    Private Function ShowContract(main As VertragMain) As ucVertragDetail
-        Dim grid = Own(Of DataGridView)(main, "dgVertrag")
-        grid.CurrentCell = grid.Rows(0).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
-        Application.DoEvents()
-        Return main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
-    End Function
-
     <Fact>
     Public Sub AddDokumentStoresTheFileUnderTheContractsPropertyAndReloadsTheGrid()
         db.DataSource.ExcecuteNonQuery("DELETE FROM t_pm_doc; DELETE FROM t_pm_vertrag; DELETE FROM t_doc_ext; DELETE FROM t_pm_doc_zuw;
@@ -33,7 +26,7 @@ INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid) VALUES
         Try
             Using dis As New ModalDismisser With {.OnDialog = FDocAddsFile(datei)}
                 Dim main = StartVertragMain(1)
-                Dim detail = ShowContract(main)
+                Dim detail = OpenContract(main)
                 Assert.Equal("Verträge (1)", Find(Of TabPage)(detail, "TabVertraege").Text)
                 Assert.Equal("Dokumente (0)", Find(Of TabPage)(detail, "TabDokumente").Text)
                 Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabDokumente")
@@ -72,7 +65,7 @@ INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');
 INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid) VALUES ('Plan', 'PMDocNr', '000002-01', 1350, 10);")
         Using dis As New ModalDismisser With {.Answer = DialogResult.Yes}
             Dim main = StartVertragMain(1)
-            Dim detail = ShowContract(main)
+            Dim detail = OpenContract(main)
             Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabDokumente")
             Application.DoEvents()
             Find(Of Button)(detail, "cmdDokuFensterDokument").PerformClick()
@@ -103,7 +96,7 @@ INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');
 INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid, schlagwoerter, schlagwoerter2) VALUES ('Plan', 'PMDocNr', '000001-01', 1350, 10, 'Plan;', 'Plan;'), ('Leer', 'PMDocNr', '000001-01', 1350, 10, NULL, NULL);")
         Using dis As New ModalDismisser With {.Answer = DialogResult.Yes}
             Dim main = StartVertragMain(1)
-            Dim detail = ShowContract(main)
+            Dim detail = OpenContract(main)
             Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabDokumente")
             Application.DoEvents()
             Dim menu = Function(n As String) CType(GetType(ucVertragDetail).GetProperty(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(detail), ToolStripMenuItem)
@@ -130,7 +123,7 @@ INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');
 INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid) VALUES ('Plan', 'PMDocNr', 'PMDoc-1', 1350, 10);")
         Using dis As New ModalDismisser With {.Answer = DialogResult.Yes}
             Dim main = StartVertragMain(1)
-            Dim detail = ShowContract(main)
+            Dim detail = OpenContract(main)
             Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabDokumente")
             Application.DoEvents()
             ClickCell(Find(Of DataGridView)(detail, "dgDokumente"), 0, "colVerschieben")
@@ -155,7 +148,7 @@ INSERT INTO t_doc_ext (bezeichnung, name, key_type, key_value, categoryid, wid, 
         Try
             Using dis As New ModalDismisser()
                 Dim main = StartVertragMain(1)
-                Dim detail = ShowContract(main)
+                Dim detail = OpenContract(main)
                 Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabDokumente")
                 Application.DoEvents()
                 Find(Of RadioButton)(detail, "radGrpSchlagwort").Checked = True
@@ -187,7 +180,7 @@ INSERT INTO t_doc_ext (bezeichnung, name, ext, key_type, key_value, categoryid, 
         IO.Directory.CreateDirectory(ziel)
         Using dis As New ModalDismisser With {.Answer = DialogResult.Yes, .OnDialog = Sub(f) PickFolder(f, ziel)}
             Dim main = StartVertragMain(1)
-            Dim detail = ShowContract(main)
+            Dim detail = OpenContract(main)
             Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabDokumente")
             Application.DoEvents()
             Dim grid = Find(Of DataGridView)(detail, "dgDokumente")
@@ -222,7 +215,7 @@ INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');")
         Try
             Using dis As New ModalDismisser With {.OnDialog = FDocAddsFile(datei)}
                 Dim main = StartVertragMain(1)
-                Dim detail = ShowContract(main)
+                Dim detail = OpenContract(main)
                 Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabVertraege")
                 Application.DoEvents()
                 Find(Of Button)(detail, "cmdAddVertragAllg").PerformClick()

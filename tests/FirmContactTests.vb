@@ -27,10 +27,7 @@ INSERT INTO t_pm_ansprechpartner (autoid, firmenid, ansprechperson, email) VALUE
 INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES (1, 'Reinigung', 'Dienstleistung', '000001-01', '2020-01-01', '2099-12-31');
 INSERT INTO t_pm_vertrag (vertragsid, auftragnehmerid) VALUES (1, 1);")
         Dim main = StartVertragMain(1)
-        Dim grid = Own(Of DataGridView)(main, "dgVertrag")
-        grid.CurrentCell = grid.Rows(0).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
-        Application.DoEvents()
-        Return main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
+        Return OpenContract(main)
     End Function
 
     <Fact>

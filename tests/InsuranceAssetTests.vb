@@ -17,10 +17,7 @@ DELETE FROM t_pm_doc; DELETE FROM t_pm_vertrag;
 INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES (1, 'Kfz', 'Dienstleistung', '000001-01', '2020-01-01', '2099-12-31');
 INSERT INTO t_pm_vertrag (vertragsid) VALUES (1);")
         Dim main = StartVertragMain(1)
-        Dim grid = Own(Of DataGridView)(main, "dgVertrag")
-        grid.CurrentCell = grid.Rows(0).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
-        Application.DoEvents()
-        Return main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
+        Return OpenContract(main)
     End Function
 
     Friend Shared Sub Show(c As Control)
@@ -160,10 +157,7 @@ INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis)
 INSERT INTO t_pm_vertrag (vertragsid) VALUES (1);")
         Using dis As New ModalDismisser()
             Dim main = StartVertragMain(2)
-            Dim grid = Own(Of DataGridView)(main, "dgVertrag")
-            grid.CurrentCell = grid.Rows(0).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
-            Application.DoEvents()
-            Dim detail = main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
+            Dim detail = OpenContract(main)
             Dim speichern = detail.Controls.Find("cmdSaveVersicherung", True).OfType(Of Button)().Single()
             InsuranceAssetTests.Show(speichern)
             detail.Controls.Find("tbVersicherungPolizze", True).Single().Text = "P-4711"
@@ -198,10 +192,7 @@ INSERT INTO torterio_dox.sec_assign (xid, id1, id2) VALUES (10, '11111111-1111-1
 INSERT INTO T_PM_DOC_ASSIGN (doc_id, hid) VALUES (1, '000001'), (1, '000001.01');")
         Using dis As New ModalDismisser()
             Dim main = StartVertragMain(1)
-            Dim grid = Own(Of DataGridView)(main, "dgVertrag")
-            grid.CurrentCell = grid.Rows(0).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
-            Application.DoEvents()
-            Dim detail = main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
+            Dim detail = OpenContract(main)
             Dim anlagen = detail.Controls.Find("dgAnlagenzuw", True).OfType(Of DataGridView)().Single()
             Assert.Equal({"Haus", "Haus-Lift"}, anlagen.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("colFullname").Value.ToString()).OrderBy(Function(s) s))
             Dim zeile = anlagen.Rows.Cast(Of DataGridViewRow)().Single(Function(r) r.Cells("colhid").Value.ToString() = "000001.01").Index

@@ -12,10 +12,7 @@ Public Class OptionObligationTests
     End Sub
 
     Private Function Detail(main As VertragMain, tab As String) As ucVertragDetail
-        Dim grid = Own(Of DataGridView)(main, "dgVertrag")
-        grid.CurrentCell = grid.Rows(0).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
-        Application.DoEvents()
-        Dim d = main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
+        Dim d = OpenContract(main)
         Find(Of TabControl)(d, "TaBControl1").SelectedTab = Find(Of TabPage)(d, tab)
         Application.DoEvents()
         Return d

@@ -18,10 +18,7 @@ INSERT INTO T_OBJEKT (liegid, objid, objektbez) VALUES (1, '01', 'Hauptgebäude'
 INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES (1, 'Reinigung', 'Dienstleistung', '1-01', '2020-01-01', '2099-12-31');
 INSERT INTO t_pm_vertrag (vertragsid, leistungsempfaenger) VALUES (1, 'Amtshaus, Hauptgebäude'); INSERT INTO t_pm_doc_zusatz (vertragsid) VALUES (1);" & sql)
         main = StartVertragMain(user)
-        Dim grid = Own(Of DataGridView)(main, "dgVertrag")
-        grid.CurrentCell = grid.Rows(0).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
-        Application.DoEvents()
-        Return main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
+        Return OpenContract(main)
     End Function
 
     <Fact>

@@ -31,10 +31,7 @@ INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');")
                                f.Close()
                            End Sub
             Dim main = StartVertragMain(1)
-            Dim grid = Own(Of DataGridView)(main, "dgVertrag")
-            grid.CurrentCell = grid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CInt(r.Cells("colAutoID").Value) = 1).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
-            Application.DoEvents()
-            Dim detail = main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
+            Dim detail = OpenContract(main, 1)
             Assert.Equal(5, Find(Of TableLayoutPanel)(detail, "TableLayoutPanel19").Controls.OfType(Of ucPreishistorie)().Count())
 
             Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabBetriebskosten")
@@ -60,10 +57,7 @@ INSERT INTO T_PM_DOC_INDEX_VALUES (index_uid, index_basisjahr, index_jahr, index
   ('981f8b90-b86b-454b-ad69-74573c478ab9', '2020', 2021, 3, 100), ('981f8b90-b86b-454b-ad69-74573c478ab9', '2020', 2024, 6, 110);")
         Using dis As New ModalDismisser()
             Dim main = StartVertragMain(1)
-            Dim grid = Own(Of DataGridView)(main, "dgVertrag")
-            grid.CurrentCell = grid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CInt(r.Cells("colAutoID").Value) = 2).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
-            Application.DoEvents()
-            Dim detail = main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
+            Dim detail = OpenContract(main, 2)
             Dim cmdBerechnung = Find(Of Button)(detail, "cmdBerechnung")
             Dim tab As Control = cmdBerechnung
             While Not TypeOf tab Is TabPage
@@ -101,10 +95,7 @@ INSERT INTO T_PM_PREISHISTORIE (vertragsid, preistypid, preis, preisvon) VALUES
                                f.Close()
                            End Sub
             Dim main = StartVertragMain(1)
-            Dim grid = Own(Of DataGridView)(main, "dgVertrag")
-            grid.CurrentCell = grid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CInt(r.Cells("colAutoID").Value) = 3).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
-            Application.DoEvents()
-            Dim detail = main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
+            Dim detail = OpenContract(main, 3)
             Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabBetriebskosten")
             Dim heiz = Find(Of ucPreishistorie)(detail, "ucPreis" & PM_PreisTypID.Heizkosten.ToString("N"))
             Assert.Equal(FormatNumber(90, 2), Find(Of TextBox)(heiz, "tbAktWert").Text)
@@ -124,10 +115,7 @@ INSERT INTO t_pm_vertrag (vertragsid, betriebskosten_status) VALUES (5, 'Beeinsp
 INSERT INTO T_OBJEKT_VERANTWORTLICHE (rkvid, kategorie, ident, str, plz, ort, klappe) VALUES ('000005', 'Hausverwaltung', 'HV Nord', 'Weg 1', '4020', 'Linz', '123');")
         Using dis As New ModalDismisser()
             Dim main = StartVertragMain(1)
-            Dim grid = Own(Of DataGridView)(main, "dgVertrag")
-            grid.CurrentCell = grid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CInt(r.Cells("colAutoID").Value) = 5).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
-            Application.DoEvents()
-            Dim detail = main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
+            Dim detail = OpenContract(main, 5)
             Assert.Equal({"HV Nord", "4020 Linz", "123", "Weg 1", "Beeinsprucht"},
                          {"tbKostenFirma", "tbKostenOrt", "tbKostenTelnr", "tbKostenAdresse", "cmbKostenStatus"}.Select(Function(n) Find(Of Control)(detail, n).Text))
 
@@ -159,10 +147,7 @@ INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (4, 'AZ-4');")
         Try
             Using dis As New ModalDismisser With {.OnDialog = FDocAddsFile(datei)}
                 Dim main = StartVertragMain(1)
-                Dim grid = Own(Of DataGridView)(main, "dgVertrag")
-                grid.CurrentCell = grid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CInt(r.Cells("colAutoID").Value) = 4).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
-                Application.DoEvents()
-                Dim detail = main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
+                Dim detail = OpenContract(main, 4)
                 ' LinkLabel1/LinkLabel4 (operating costs, one shown per policy) and LinkLabel3 (insurance).
                 For Each name In {"LinkLabel1", "LinkLabel4", "LinkLabel3"}
                     Dim link = Find(Of LinkLabel)(detail, name)

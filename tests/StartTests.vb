@@ -29,6 +29,15 @@ Friend Module HostStart
                                                                    End Function)
     End Function
 
+    ''' <summary>Selects the contract's row (without an id the first row) as a click on it does; returns the detail panel.</summary>
+    Public Function OpenContract(main As VertragMain, Optional id As Integer = -1) As ucVertragDetail
+        Dim grid = Own(Of DataGridView)(main, "dgVertrag")
+        Dim row = If(id < 0, grid.Rows(0), grid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CInt(r.Cells("colAutoID").Value) = id))
+        grid.CurrentCell = row.Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+        Application.DoEvents()
+        Return main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
+    End Function
+
     Public Function Find(Of T As Control)(parent As Control, name As String) As T
         Return parent.Controls.Find(name, True).OfType(Of T)().First()
     End Function
