@@ -142,8 +142,7 @@ INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');
 INSERT INTO t_doc_ext (bezeichnung, name, key_type, key_value, categoryid, wid, schlagwoerter, data) VALUES ('Plan', 'Plan.txt', 'PMDocNr', 'PMDoc-1', 1350, 10, 'Bau;Miete;', convert_to('Inhalt', 'UTF8'));")
         Dim ziel = IO.Path.Combine(IO.Path.GetTempPath(), "garlaren-open-" & Guid.NewGuid().ToString("N"))
         Dim opener = ziel & ".sh"
-        IO.File.WriteAllText(opener, "#!/bin/sh" & vbLf & "cp ""$1"" " & ziel & vbLf)
-        Process.Start("chmod", "+x " & opener).WaitForExit()
+        WriteScript(opener, "cp ""$1"" " & ziel)
         Environment.SetEnvironmentVariable("GARLAREN_DOC_OPENER", opener)
         Try
             Using dis As New ModalDismisser()

@@ -92,8 +92,7 @@ INSERT INTO t_pm_vertrag (vertragsid, auftragnehmerid) VALUES (1, 1);")
             Dim bin = Path.Combine(Path.GetTempPath(), "garlaren_" & Guid.NewGuid().ToString("N"))
             Directory.CreateDirectory(bin)
             For Each address In {"anna@example.org", "c@example.org"}
-                File.WriteAllText(Path.Combine(bin, "mailto:" & address), "#!/bin/sh" & vbLf & "touch '" & Path.Combine(bin, address) & "'" & vbLf)
-                Process.Start("chmod", "+x '" & Path.Combine(bin, "mailto:" & address) & "'").WaitForExit()
+                WriteScript(Path.Combine(bin, "mailto:" & address), "touch '" & Path.Combine(bin, address) & "'")
             Next
             Dim oldPath = Environment.GetEnvironmentVariable("PATH")
             Environment.SetEnvironmentVariable("PATH", bin & ":" & oldPath)

@@ -107,8 +107,7 @@ INSERT INTO t_pm_vertrag (vertragsid) VALUES (1);")
         Dim skript = IO.Path.Combine(ordner, "kundmachung.sh")
         Dim marke = IO.Path.Combine(ordner, "marker")
         IO.Directory.CreateDirectory(ordner)
-        IO.File.WriteAllText(skript, "#!/bin/sh" & vbLf & "echo geoeffnet > '" & marke & "'" & vbLf)
-        Process.Start("chmod", "+x " & skript).WaitForExit()
+        WriteScript(skript, "echo geoeffnet > '" & marke & "'")
         Try
             Using dis As New ModalDismisser()
                 Dim detail = ShowContract()
@@ -120,10 +119,7 @@ INSERT INTO t_pm_vertrag (vertragsid) VALUES (1);")
                 klick.Invoke(pic, {EventArgs.Empty})
                 url.Text = skript
                 klick.Invoke(pic, {EventArgs.Empty})
-                Dim bis = Now.AddSeconds(10)
-                While Not IO.File.Exists(marke) AndAlso Now < bis
-                    Threading.Thread.Sleep(100)
-                End While
+                Threading.SpinWait.SpinUntil(Function() IO.File.Exists(marke), 10000)
                 Assert.Equal("geoeffnet", IO.File.ReadAllText(marke).Trim())
                 Assert.Empty(dis.Messages)
                 detail.FindForm().Close()

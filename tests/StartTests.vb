@@ -67,6 +67,12 @@ Friend Module HostStart
                End Sub
     End Function
 
+    ''' <summary>Writes a runnable shell script (for the programs a job starts) at path.</summary>
+    Public Sub WriteScript(path As String, body As String)
+        IO.File.WriteAllText(path, "#!/bin/sh" & vbLf & body & vbLf)
+        Process.Start("chmod", "+x '" & path & "'").WaitForExit()
+    End Sub
+
     Public Function ListedIds(main As VertragMain) As List(Of Integer)
         Dim grid = Own(Of DataGridView)(main, "dgVertrag")
         Return grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CInt(r.Cells("colAutoID").Value)).OrderBy(Function(i) i).ToList()
