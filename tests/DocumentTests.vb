@@ -11,12 +11,16 @@ Public Class DocumentTests
         db = fixture
     End Sub
 
+    ''' <summary>Contract 1 (Reinigung, a service contract on property rkvid) and no documents but those of docs.</summary>
+    Private Sub Vertrag(docs As String, Optional rkvid As String = "000001-01")
+        db.DataSource.ExcecuteNonQuery("DELETE FROM t_pm_doc; DELETE FROM t_pm_vertrag; DELETE FROM t_doc_ext; DELETE FROM t_pm_doc_zuw; " &
+            "INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES (1, 'Reinigung', 'Dienstleistung', @r, '2020-01-01', '2099-12-31'); " &
+            "INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1'); " & docs, New Dictionary(Of String, Object) From {{"r", rkvid}})
+    End Sub
+
     <Fact>
     Public Sub AddDokumentStoresTheFileUnderTheContractsPropertyAndReloadsTheGrid()
-        db.DataSource.ExcecuteNonQuery("DELETE FROM t_pm_doc; DELETE FROM t_pm_vertrag; DELETE FROM t_doc_ext; DELETE FROM t_pm_doc_zuw;
-INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES (1, 'Reinigung', 'Dienstleistung', '000001-01', '2020-01-01', '2099-12-31');
-INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');
-INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid) VALUES ('Altvertrag', 'PMDocNr', '000001-01', 1360, 11);")
+        Vertrag("INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid) VALUES ('Altvertrag', 'PMDocNr', '000001-01', 1360, 11);")
         Dim ordner = IO.Path.Combine(IO.Path.GetTempPath(), "garlaren-doc-" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(ordner)
         Dim datei = IO.Path.Combine(ordner, "Angebot.pdf")
@@ -29,8 +33,7 @@ INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid) VALUES
                 Dim detail = OpenContract(main)
                 Assert.Equal("Verträge (1)", Find(Of TabPage)(detail, "TabVertraege").Text)
                 Assert.Equal("Dokumente (0)", Find(Of TabPage)(detail, "TabDokumente").Text)
-                Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabDokumente")
-                Application.DoEvents()
+                ShowTab(detail, "TabDokumente")
                 Find(Of Button)(detail, "cmdAddDokument").PerformClick()
                 Application.DoEvents()
 
@@ -43,8 +46,7 @@ INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid) VALUES
                 Assert.Equal("Angebot", Find(Of DataGridView)(detail, "dgDokumente").Rows(0).Cells("colBezeichnung").Value)
                 Assert.Equal("Anzahl: 1", Find(Of Label)(detail, "lbAnzahl").Text)
 
-                Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabVertraege")
-                Application.DoEvents()
+                ShowTab(detail, "TabVertraege")
                 Find(Of Button)(detail, "cmdAddVertrag").PerformClick()
                 Application.DoEvents()
                 Assert.Equal("Verträge (2)", Find(Of TabPage)(detail, "TabVertraege").Text)
@@ -59,15 +61,11 @@ INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid) VALUES
 
     <Fact>
     Public Sub DocumentWindowAssignsAnExistingDocumentAndUnassignRemovesOnlyTheAssignment()
-        db.DataSource.ExcecuteNonQuery("DELETE FROM t_pm_doc; DELETE FROM t_pm_vertrag; DELETE FROM t_doc_ext; DELETE FROM t_pm_doc_zuw;
-INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES (1, 'Reinigung', 'Dienstleistung', '000001-01', '2020-01-01', '2099-12-31');
-INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');
-INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid) VALUES ('Plan', 'PMDocNr', '000002-01', 1350, 10);")
+        Vertrag("INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid) VALUES ('Plan', 'PMDocNr', '000002-01', 1350, 10);")
         Using dis As New ModalDismisser With {.Answer = DialogResult.Yes}
             Dim main = StartVertragMain(1)
             Dim detail = OpenContract(main)
-            Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabDokumente")
-            Application.DoEvents()
+            ShowTab(detail, "TabDokumente")
             Find(Of Button)(detail, "cmdDokuFensterDokument").PerformClick()
             Application.DoEvents()
             Dim fenster = Application.OpenForms.OfType(Of FDocUebersicht)().Single()
@@ -90,15 +88,11 @@ INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid) VALUES
 
     <Fact>
     Public Sub DocumentTypeMenuAddsTheContractTypeOnceAndRemovesIt()
-        db.DataSource.ExcecuteNonQuery("DELETE FROM t_pm_doc; DELETE FROM t_pm_vertrag; DELETE FROM t_doc_ext; DELETE FROM t_pm_doc_zuw;
-INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES (1, 'Reinigung', 'Dienstleistung', '000001-01', '2020-01-01', '2099-12-31');
-INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');
-INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid, schlagwoerter, schlagwoerter2) VALUES ('Plan', 'PMDocNr', '000001-01', 1350, 10, 'Plan;', 'Plan;'), ('Leer', 'PMDocNr', '000001-01', 1350, 10, NULL, NULL);")
+        Vertrag("INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid, schlagwoerter, schlagwoerter2) VALUES ('Plan', 'PMDocNr', '000001-01', 1350, 10, 'Plan;', 'Plan;'), ('Leer', 'PMDocNr', '000001-01', 1350, 10, NULL, NULL);")
         Using dis As New ModalDismisser With {.Answer = DialogResult.Yes}
             Dim main = StartVertragMain(1)
             Dim detail = OpenContract(main)
-            Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabDokumente")
-            Application.DoEvents()
+            ShowTab(detail, "TabDokumente")
             Dim menu = Function(n As String) CType(GetType(ucVertragDetail).GetProperty(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(detail), ToolStripMenuItem)
             Dim arten = Function(spalte As String) String.Join("|", db.DataSource.RunQuery("select coalesce(" & spalte & ", '') from t_doc_ext order by bezeichnung").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()))
             ' the document type (schlagwoerter2) and its twin, the keyword (schlagwoerter)
@@ -117,15 +111,11 @@ INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid, schlag
 
     <Fact>
     Public Sub MoveTakesADocumentToTheContractFilesTab()
-        db.DataSource.ExcecuteNonQuery("DELETE FROM t_pm_doc; DELETE FROM t_pm_vertrag; DELETE FROM t_doc_ext; DELETE FROM t_pm_doc_zuw;
-INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES (1, 'Reinigung', 'Dienstleistung', '000001-01', '2020-01-01', '2099-12-31');
-INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');
-INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid) VALUES ('Plan', 'PMDocNr', 'PMDoc-1', 1350, 10);")
+        Vertrag("INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid) VALUES ('Plan', 'PMDocNr', 'PMDoc-1', 1350, 10);")
         Using dis As New ModalDismisser With {.Answer = DialogResult.Yes}
             Dim main = StartVertragMain(1)
             Dim detail = OpenContract(main)
-            Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabDokumente")
-            Application.DoEvents()
+            ShowTab(detail, "TabDokumente")
             ClickCell(Find(Of DataGridView)(detail, "dgDokumente"), 0, "colVerschieben")
             Assert.Equal("1360/11", db.DataSource.RunQuery("select categoryid || '/' || wid from t_doc_ext").Rows(0)(0))
             Assert.Equal("Dokumente (0)", Find(Of TabPage)(detail, "TabDokumente").Text)
@@ -136,10 +126,7 @@ INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid) VALUES
 
     <Fact>
     Public Sub TreeViewGroupsByKeywordAndDoubleClickOpensTheDocument()
-        db.DataSource.ExcecuteNonQuery("DELETE FROM t_pm_doc; DELETE FROM t_pm_vertrag; DELETE FROM t_doc_ext; DELETE FROM t_pm_doc_zuw;
-INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES (1, 'Reinigung', 'Dienstleistung', '000001-01', '2020-01-01', '2099-12-31');
-INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');
-INSERT INTO t_doc_ext (bezeichnung, name, key_type, key_value, categoryid, wid, schlagwoerter, data) VALUES ('Plan', 'Plan.txt', 'PMDocNr', 'PMDoc-1', 1350, 10, 'Bau;Miete;', convert_to('Inhalt', 'UTF8'));")
+        Vertrag("INSERT INTO t_doc_ext (bezeichnung, name, key_type, key_value, categoryid, wid, schlagwoerter, data) VALUES ('Plan', 'Plan.txt', 'PMDocNr', 'PMDoc-1', 1350, 10, 'Bau;Miete;', convert_to('Inhalt', 'UTF8'));")
         Dim ziel = IO.Path.Combine(IO.Path.GetTempPath(), "garlaren-open-" & Guid.NewGuid().ToString("N"))
         Dim opener = ziel & ".sh"
         WriteScript(opener, "cp ""$1"" " & ziel)
@@ -148,8 +135,7 @@ INSERT INTO t_doc_ext (bezeichnung, name, key_type, key_value, categoryid, wid, 
             Using dis As New ModalDismisser()
                 Dim main = StartVertragMain(1)
                 Dim detail = OpenContract(main)
-                Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabDokumente")
-                Application.DoEvents()
+                ShowTab(detail, "TabDokumente")
                 Find(Of RadioButton)(detail, "radGrpSchlagwort").Checked = True
                 Dim trv = Find(Of TreeView)(detail, "trv")
                 Assert.Equal({"Bau", "Miete", "keine Zuweisung"}, trv.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
@@ -170,18 +156,14 @@ INSERT INTO t_doc_ext (bezeichnung, name, key_type, key_value, categoryid, wid, 
 
     <Fact>
     Public Sub DateHeaderSortsOnTheDateAndDownloadWritesTheDocumentIntoThePickedFolder()
-        db.DataSource.ExcecuteNonQuery("DELETE FROM t_pm_doc; DELETE FROM t_pm_vertrag; DELETE FROM t_doc_ext; DELETE FROM t_pm_doc_zuw;
-INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES (1, 'Reinigung', 'Dienstleistung', '000001-01', '2020-01-01', '2099-12-31');
-INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');
-INSERT INTO t_doc_ext (bezeichnung, name, ext, key_type, key_value, categoryid, wid, datum_vertrag, data) VALUES
+        Vertrag("INSERT INTO t_doc_ext (bezeichnung, name, ext, key_type, key_value, categoryid, wid, datum_vertrag, data) VALUES
  ('Alt', 'Alt.txt', 'txt', 'PMDocNr', 'PMDoc-1', 1350, 10, '2020-01-15', convert_to('A', 'UTF8')), ('Neu', 'Neu.txt', 'txt', 'PMDocNr', 'PMDoc-1', 1350, 10, '2021-02-01', convert_to('N', 'UTF8'));")
         Dim ziel = IO.Path.Combine(IO.Path.GetTempPath(), "garlaren_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(ziel)
         Using dis As New ModalDismisser With {.Answer = DialogResult.Yes, .OnDialog = Sub(f) PickFolder(f, ziel)}
             Dim main = StartVertragMain(1)
             Dim detail = OpenContract(main)
-            Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabDokumente")
-            Application.DoEvents()
+            ShowTab(detail, "TabDokumente")
             Dim grid = Find(Of DataGridView)(detail, "dgDokumente")
             Assert.Equal("Neu", grid.Rows(0).Cells("colBezeichnung").Value)
             ' ascending by date (DTVertragSort), where the text 01.02.2021 would come before 15.01.2020
@@ -204,9 +186,7 @@ INSERT INTO t_doc_ext (bezeichnung, name, ext, key_type, key_value, categoryid, 
 
     <Fact>
     Public Sub GeneralAddStoresAContractFileInTheDatabaseUnderTheContractsKey()
-        db.DataSource.ExcecuteNonQuery("DELETE FROM t_pm_doc; DELETE FROM t_pm_vertrag; DELETE FROM t_doc_ext; DELETE FROM t_pm_doc_zuw;
-INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES (1, 'Reinigung', 'Dienstleistung', '', '2020-01-01', '2099-12-31');
-INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');")
+        Vertrag("", "")
         Dim datei = IO.Path.Combine(IO.Path.GetTempPath(), "garlaren-doc-" & Guid.NewGuid().ToString("N"), "Vertrag.txt")
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(datei))
         IO.File.WriteAllText(datei, "Vertragstext")
@@ -215,14 +195,12 @@ INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');")
             Using dis As New ModalDismisser With {.OnDialog = FDocAddsFile(datei)}
                 Dim main = StartVertragMain(1)
                 Dim detail = OpenContract(main)
-                Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabVertraege")
-                Application.DoEvents()
+                ShowTab(detail, "TabVertraege")
                 Find(Of Button)(detail, "cmdAddVertragAllg").PerformClick()
                 Application.DoEvents()
                 Assert.Empty(dis.Messages)
                 Assert.Equal("Verträge (1)", Find(Of TabPage)(detail, "TabVertraege").Text)
-                Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabDokumente")
-                Application.DoEvents()
+                ShowTab(detail, "TabDokumente")
                 Find(Of Button)(detail, "cmdDocAddAllg").PerformClick()
                 Application.DoEvents()
                 Assert.Empty(dis.Messages)

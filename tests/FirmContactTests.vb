@@ -12,9 +12,7 @@ Public Class FirmContactTests
     End Sub
 
     Private Shared Sub ShowContractorTab(detail As ucVertragDetail)
-        Dim tabs = Find(Of TabControl)(detail, "TaBControl1")
-        tabs.SelectedTab = tabs.TabPages("TabAuftragnehmer")
-        Application.DoEvents()
+        ShowTab(detail, "TabAuftragnehmer")
         Assert.True(Find(Of Button)(detail, "cmdDeleteFirma").Visible)
     End Sub
 
@@ -61,8 +59,7 @@ INSERT INTO t_pm_vertrag (vertragsid, auftragnehmerid) VALUES (1, 1);")
             Assert.Equal(2, contacts.Rows.Count)
             contacts.Rows(0).Cells("colFunktion").Value = "Leitung"
             contacts.BindingContext(contacts.DataSource).EndCurrentEdit()
-            Dim tabs = Find(Of TabControl)(detail, "TaBControl1")
-            tabs.SelectedTab = tabs.TabPages("TabAuftraggeber")
+            ShowTab(detail, "TabAuftraggeber")
             dis.OnDialog = Sub(f)
                                Dim auswahl = CType(f, TORTERIO.BLL.FAuswahl)
                                auswahl.Suche.Text = "Nord"
@@ -131,8 +128,7 @@ INSERT INTO t_pm_vertrag (vertragsid, auftragnehmerid) VALUES (1, 1);")
             Find(Of Button)(detail, "cmdAuswahl").PerformClick()
             Assert.Equal("Putz KG", Find(Of TextBox)(detail, "tbFirma").Text)
             db.DataSource.ExcecuteNonQuery("INSERT INTO t_pm_ansprechpartner (firmenid, ansprechperson) VALUES (2, 'Dora')")
-            Dim tabs = Find(Of TabControl)(detail, "TaBControl1")
-            tabs.SelectedTab = tabs.TabPages("TabAuftraggeber")
+            ShowTab(detail, "TabAuftraggeber")
             Find(Of Button)(detail, "cmdReloadAuftraggeber").PerformClick()
             Assert.Equal("Dora", Find(Of DataGridView)(detail, "dgAnsprechpartner").Rows(0).Cells("colAnsprechperson").Value)
             ShowContractorTab(detail)

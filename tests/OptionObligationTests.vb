@@ -13,8 +13,7 @@ Public Class OptionObligationTests
 
     Private Function Detail(main As VertragMain, tab As String) As ucVertragDetail
         Dim d = OpenContract(main)
-        Find(Of TabControl)(d, "TaBControl1").SelectedTab = Find(Of TabPage)(d, tab)
-        Application.DoEvents()
+        ShowTab(d, tab)
         Return d
     End Function
 

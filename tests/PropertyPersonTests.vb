@@ -99,9 +99,7 @@ INSERT INTO sec_policy (groupid, policyname, projectkey, allowread, allowwrite, 
         Using dis As New ModalDismisser()
             Dim main As VertragMain = Nothing
             Dim detail = Start("", main)
-            Dim tabs = Find(Of TabControl)(detail, "TaBControl1")
-            tabs.SelectedTab = Find(Of TabPage)(detail, "TabLiegzuw")
-            Application.DoEvents()
+            ShowTab(detail, "TabLiegzuw")
             Find(Of ComboBox)(detail, "cmbZusaetzlicheLiegenschaft").SelectedValue = 2
             Dim add = Find(Of Button)(detail, "cmdAddLiegenschaft")
             add.PerformClick()

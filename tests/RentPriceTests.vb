@@ -34,7 +34,7 @@ INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');")
             Dim detail = OpenContract(main, 1)
             Assert.Equal(5, Find(Of TableLayoutPanel)(detail, "TableLayoutPanel19").Controls.OfType(Of ucPreishistorie)().Count())
 
-            Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabBetriebskosten")
+            ShowTab(detail, "TabBetriebskosten")
             Find(Of Button)(detail, "btnAddPreishistorie").PerformClick()
             Dim row = Find(Of TableLayoutPanel)(detail, "tlpCustomPreishistorien").Controls.OfType(Of ucPreishistorie)().Single()
             Find(Of Button)(row, "btnPreishistorie").PerformClick()
@@ -96,7 +96,7 @@ INSERT INTO T_PM_PREISHISTORIE (vertragsid, preistypid, preis, preisvon) VALUES
                            End Sub
             Dim main = StartVertragMain(1)
             Dim detail = OpenContract(main, 3)
-            Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, "TabBetriebskosten")
+            ShowTab(detail, "TabBetriebskosten")
             Dim heiz = Find(Of ucPreishistorie)(detail, "ucPreis" & PM_PreisTypID.Heizkosten.ToString("N"))
             Assert.Equal(FormatNumber(90, 2), Find(Of TextBox)(heiz, "tbAktWert").Text)
             Find(Of Button)(heiz, "btnPreishistorie").PerformClick()

@@ -38,6 +38,11 @@ Friend Module HostStart
         Return main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
     End Function
 
+    Public Sub ShowTab(detail As ucVertragDetail, tab As String)
+        Find(Of TabControl)(detail, "TaBControl1").SelectedTab = Find(Of TabPage)(detail, tab)
+        Application.DoEvents()
+    End Sub
+
     Public Function Find(Of T As Control)(parent As Control, name As String) As T
         Return parent.Controls.Find(name, True).OfType(Of T)().First()
     End Function
