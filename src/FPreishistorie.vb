@@ -198,6 +198,8 @@ Public Class FPreishistorie
     Private Sub cmdSave_Click(sender As Object, e As EventArgs) Handles cmdSave.Click
         Dim dr As DataRow
         Dim iCountdates As Integer = 0
+        ' The row being edited is taken over too, as the user left it.
+        dgPreishistorie.BindingContext(m_dt).EndCurrentEdit()
 
         For Each dr In CType(dgPreishistorie.DataSource, DataTable).Rows
 

@@ -60,7 +60,7 @@ Partial Class ucPreishistorie
         '
         'tbAnmerkung
         '
-        Me.tbAnmerkung.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.tbAnmerkung.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.tbAnmerkung.Location = New System.Drawing.Point(263, 2)
         Me.tbAnmerkung.Name = "tbAnmerkung"
         Me.tbAnmerkung.ReadOnly = True

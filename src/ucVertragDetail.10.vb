@@ -137,6 +137,8 @@ Partial Public Class ucVertragDetail
                 tbUnterzeichnung.Text = ""
                 tbKuendigungsverzicht.Text = ""
                 cbIndex.SelectedValue = -1
+                ' Under Mono the first call moves a list at another position to its first entry.
+                cbIndex.SelectedIndex = -1
                 NumUpdSteigerung.Value = 0.0
                 tbIndexueberpruefung.Text = ""
                 tbFaszikelnummer.Text = ""
@@ -162,6 +164,7 @@ Partial Public Class ucVertragDetail
                     nUpDownJahr.Minimum = dr.Item("index") + 1
                 Else
                     cbIndex.SelectedValue = -1
+                    cbIndex.SelectedIndex = -1
                 End If
                 If Not IsDBNull(dr.Item("steigerung")) AndAlso dr.Item("steigerung") <> String.Empty Then
                     ' The increase may be stored with a percent sign. For example, "3%" becomes 3.

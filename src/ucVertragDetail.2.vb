@@ -221,6 +221,9 @@ Partial Public Class ucVertragDetail
             Else
                 Me.cbLeistungsempfaengerUebersicht.SelectedValue = -1
             End If
+            ' Under Mono a value not in the list leaves the previous text or the first entry's.
+            Me.cbLeistungsempfaenger.Text = dr("leistungsempfaenger").ToString
+            Me.cbLeistungsempfaengerUebersicht.Text = Me.cbLeistungsempfaenger.Text
 
             Me.cbTyp.SelectedValue = dr("typ").ToString
             Me.cbTypUebersicht.SelectedValue = dr("typ").ToString

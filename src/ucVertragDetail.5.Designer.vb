@@ -792,6 +792,7 @@ Partial Class ucVertragDetail
         Me.FlowLayoutPanel18.Name = "FlowLayoutPanel18"
         Me.FlowLayoutPanel18.Size = New System.Drawing.Size(370, 30)
         Me.FlowLayoutPanel18.TabIndex = 16
+        Me.TableLayoutPanel10.SetColumnSpan(Me.FlowLayoutPanel18, 2)
         '
         'cbIndex
         '
@@ -977,6 +978,7 @@ Partial Class ucVertragDetail
         Me.TabBetriebskosten.Location = New System.Drawing.Point(4, 22)
         Me.TabBetriebskosten.Name = "TabBetriebskosten"
         Me.TabBetriebskosten.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabBetriebskosten.AutoScroll = True
         Me.TabBetriebskosten.Size = New System.Drawing.Size(1546, 308)
         Me.TabBetriebskosten.TabIndex = 13
         Me.TabBetriebskosten.Text = "Betriebskosten"
@@ -987,7 +989,7 @@ Partial Class ucVertragDetail
         Me.tlpCustomPreishistorien.ColumnCount = 2
         Me.tlpCustomPreishistorien.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 150.0!))
         Me.tlpCustomPreishistorien.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
-        Me.tlpCustomPreishistorien.Location = New System.Drawing.Point(9, 180)
+        Me.tlpCustomPreishistorien.Location = New System.Drawing.Point(9, 212)
         Me.tlpCustomPreishistorien.Name = "tlpCustomPreishistorien"
         Me.tlpCustomPreishistorien.RowCount = 1
         Me.tlpCustomPreishistorien.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 197.0!))
@@ -996,7 +998,7 @@ Partial Class ucVertragDetail
         '
         'btnAddPreishistorie
         '
-        Me.btnAddPreishistorie.Location = New System.Drawing.Point(9, 151)
+        Me.btnAddPreishistorie.Location = New System.Drawing.Point(9, 183)
         Me.btnAddPreishistorie.Name = "btnAddPreishistorie"
         Me.btnAddPreishistorie.Size = New System.Drawing.Size(99, 23)
         Me.btnAddPreishistorie.TabIndex = 0
@@ -1030,8 +1032,8 @@ Partial Class ucVertragDetail
         Me.TableLayoutPanel12.RowCount = 3
         Me.TableLayoutPanel12.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 25.0!))
         Me.TableLayoutPanel12.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 30.0!))
-        Me.TableLayoutPanel12.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 25.0!))
-        Me.TableLayoutPanel12.Size = New System.Drawing.Size(1447, 55)
+        Me.TableLayoutPanel12.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 32.0!))
+        Me.TableLayoutPanel12.Size = New System.Drawing.Size(1447, 87)
         Me.TableLayoutPanel12.TabIndex = 1
         '
         'dtpBetriebskostenDatum

@@ -146,9 +146,8 @@ cbLeistungsempfaengerUebersicht.TextChanged, tbVersicherungKategorie.TextChanged
             If Not IsNothing(Me.tbAuftragswertNetto.Text) AndAlso sender Is (Me.tbAuftragswertNetto) Then Me.tbAuftragswertNettoUebersicht.Text = Me.tbAuftragswertNetto.Text
             If Not IsNothing(Me.cbTyp.Text) AndAlso sender Is (Me.cbTyp) Then Me.cbTypUebersicht.Text = Me.cbTyp.Text
             If Not IsNothing(Me.cbTypUebersicht.Text) AndAlso sender Is cbTypUebersicht Then
-                ' The selection is cleared before the text is assigned, so the detail combo takes
-                ' the overview text and does not stay tied to the previously selected item.
-                Me.cbTyp.SelectedItem = Nothing
+                ' Only the text is copied: clearing the selection of a combo whose list the overview
+                ' shares moves both, under Mono, to the first entry.
                 Me.cbTyp.Text = Me.cbTypUebersicht.Text
             End If
             ' A DropDownList combo accepts only list items, so in that style the two combos are
@@ -169,17 +168,14 @@ cbLeistungsempfaengerUebersicht.TextChanged, tbVersicherungKategorie.TextChanged
             End If
             If Not IsNothing(Me.cbBezeichnung.Text) AndAlso sender Is (Me.cbBezeichnung) Then Me.cbBezeichnungUebersicht.Text = Me.cbBezeichnung.Text
             If Not IsNothing(Me.cbBezeichnungUebersicht.Text) AndAlso sender Is cbBezeichnungUebersicht Then
-                Me.cbBezeichnung.SelectedItem = Nothing
                 Me.cbBezeichnung.Text = Me.cbBezeichnungUebersicht.Text
             End If
             If Not IsNothing(Me.cbLeistungsempfaenger.Text) AndAlso sender Is (Me.cbLeistungsempfaenger) Then Me.cbLeistungsempfaengerUebersicht.Text = Me.cbLeistungsempfaenger.Text
             If Not IsNothing(Me.cbLeistungsempfaengerUebersicht.Text) AndAlso sender Is cbLeistungsempfaengerUebersicht Then
-                Me.cbLeistungsempfaenger.SelectedItem = Nothing
                 Me.cbLeistungsempfaenger.Text = Me.cbLeistungsempfaengerUebersicht.Text
             End If
             If Not IsNothing(Me.cbVertragsart.Text) AndAlso sender Is (Me.cbVertragsart) Then Me.cbVertragsartUebersicht.Text = Me.cbVertragsart.Text
             If Not IsNothing(Me.cbVertragsartUebersicht.Text) AndAlso sender Is cbVertragsartUebersicht Then
-                Me.cbVertragsart.SelectedItem = Nothing
                 Me.cbVertragsart.Text = Me.cbVertragsartUebersicht.Text
             End If
             ' Any edit enables saving. Changes made while events are suppressed never reach this

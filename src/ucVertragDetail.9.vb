@@ -297,13 +297,18 @@ Partial Class ucVertragDetail
             'nur bei bestandsvertrag und ähnlichem Einblenden
             If Not TaBControl1.TabPages.Contains(TabMiete) Then
                 ' m_TabMieteIndex must not exceed the current page count, or Insert throws.
+                Dim tp As TabPage = TaBControl1.SelectedTab
                 TaBControl1.TabPages.Insert(m_TabMieteIndex, TabMiete)
+                ' Mono keeps the selected index, not the page, and leaves that page shown.
+                TaBControl1.SelectedTab = tp
             End If
         Else
             If TaBControl1.TabPages.Contains(TabMiete) Then
                 ' Saves the tab's position before removing it, so the Insert above puts it back in
                 ' the same place.
                 m_TabMieteIndex = TaBControl1.TabPages.IndexOf(TabMiete)
+                ' Windows selects the first page when the selected one is removed; Mono leaves none shown.
+                If TaBControl1.SelectedTab Is TabMiete Then TaBControl1.SelectedIndex = 0
                 TaBControl1.TabPages.Remove(TabMiete)
             End If
         End If

@@ -819,7 +819,9 @@ Partial Public Class ucVertragDetail
     Private Sub SetPreishistorie(tlp As TableLayoutPanel, zeile As Integer, preisTypID As Guid, titel As String, showAnmerkung As Boolean)
         Dim alt = tlp.GetControlFromPosition(1, zeile)
         If alt IsNot Nothing Then tlp.Controls.Remove(alt) : alt.Dispose()
-        tlp.Controls.Add(New ucPreishistorie(m_ds, m_VertragID, preisTypID, showAnmerkung, titel, titel, Not m_SecPolicy.AllowWrite) With {.Name = "ucPreis" & preisTypID.ToString("N")}, 1, zeile)
+        Dim neu As New ucPreishistorie(m_ds, m_VertragID, preisTypID, showAnmerkung, titel, titel, Not m_SecPolicy.AllowWrite) With {.Name = "ucPreis" & preisTypID.ToString("N")}
+        tlp.Controls.Add(neu, 1, zeile)
+        tlp.SetColumnSpan(neu, tlp.ColumnCount - 1)
     End Sub
 
     Private Sub AddCustomPreishistorien()
@@ -831,7 +833,7 @@ Partial Public Class ucVertragDetail
         For i = 0 To dt.Rows.Count - 1
             Dim name As String = dt.Rows(i)("Name").ToString()
             tlpCustomPreishistorien.RowStyles.Add(New RowStyle(SizeType.AutoSize))
-            tlpCustomPreishistorien.Controls.Add(New Label With {.Text = name, .AutoSize = True, .Anchor = AnchorStyles.Left}, 0, i)
+            tlpCustomPreishistorien.Controls.Add(New Label With {.Text = name, .AutoSize = True, .Margin = New Padding(3, 6, 3, 3)}, 0, i)
             tlpCustomPreishistorien.Controls.Add(New ucPreishistorie(m_ds, m_VertragID, CType(dt.Rows(i)("PreisTypID"), Guid), True, name, name, Not m_SecPolicy.AllowWrite), 1, i)
         Next
         tlpCustomPreishistorien.ResumeLayout()

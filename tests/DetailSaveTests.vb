@@ -93,3 +93,40 @@ INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (1, 'AZ-1');")
     End Sub
 
 End Class
+
+''' <summary>Under Mono, typing in the overview's boxes whose lists the data tab's twins share.</summary>
+Public Class DetailOverviewTests
+    Implements IClassFixture(Of DatabaseFixture)
+
+    Private ReadOnly db As DatabaseFixture
+
+    Public Sub New(fixture As DatabaseFixture)
+        db = fixture
+    End Sub
+
+    <Fact>
+    Public Sub TextTypedInTheOverviewStaysInBothBoxesAndIsSaved()
+        db.DataSource.ExcecuteNonQuery("
+INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis, auftragswert, auftragswertnetto) VALUES
+  (11, 'Reinigung', 'Reinigung', '000001-01', '2020-01-01', '2099-12-31', 1200, 1000), (12, 'Halle', 'Miete', '000001-01', '2020-01-01', '2099-12-31', 600, 500);
+INSERT INTO t_pm_vertrag (vertragsid, vertragsart, leistungsempfaenger) VALUES (11, 'B', 'Schule'), (12, 'A', 'Amtshaus');")
+        Using dis As New ModalDismisser()
+            Dim main = StartVertragMain(1)
+            Dim detail = OpenContract(main, 11)
+            ' each box's list is shared with its twin on the data tab; the contract's value is not the first entry
+            Dim namen = {"cbTyp", "cbBezeichnung", "cbVertragsart", "cbLeistungsempfaenger"}
+            For Each name In namen
+                Find(Of ComboBox)(detail, name & "Uebersicht").Text &= "X"
+            Next
+            Assert.Equal({"ReinigungX", "ReinigungX", "BX", "SchuleX"}, namen.Select(Function(n) Find(Of ComboBox)(detail, n & "Uebersicht").Text))
+            Assert.Equal({"ReinigungX", "ReinigungX", "BX", "SchuleX"}, namen.Select(Function(n) Find(Of ComboBox)(detail, n).Text))
+            Find(Of Button)(detail, "cmdSave").PerformClick()
+            Application.DoEvents()
+
+            Dim row = db.DataSource.RunQuery("select d.typ, d.bezeichnung, v.vertragsart, v.leistungsempfaenger from t_pm_doc d join t_pm_vertrag v on v.vertragsid = d.autoid where d.autoid = 11").Rows(0)
+            Assert.Equal({"ReinigungX", "ReinigungX", "BX", "SchuleX"}, row.ItemArray)
+            main.ContainerForm.Close()
+        End Using
+    End Sub
+
+End Class

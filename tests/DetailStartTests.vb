@@ -93,4 +93,25 @@ INSERT INTO T_KONTO (bereich, subbereich, elementname, unterscheidung, wert) VAL
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SwitchingBetweenRentAndOtherContractsShowsOnlyTheSelectedPage()
+        Using New ModalDismisser()
+            Dim main = Start()
+            Dim detail = OpenContract(main, 2)
+            Dim tabs = Find(Of TabControl)(detail, "TaBControl1")
+            Dim gezeigt As New List(Of String)
+            ' the rent tab (removed for contract 1) selected, then a later tab
+            For Each seite In {Find(Of TabPage)(detail, "TabMiete"), Find(Of TabPage)(detail, "TabBetriebskosten")}
+                tabs.SelectedTab = seite
+                For Each id In {1, 2}
+                    OpenContract(main, id)
+                    Assert.Equal({tabs.SelectedTab}, tabs.TabPages.Cast(Of TabPage)().Where(Function(p) p.Visible))
+                    gezeigt.Add(tabs.SelectedTab.Name)
+                Next
+            Next
+            Assert.Equal({"tabUebersicht", "tabUebersicht", "TabBetriebskosten", "TabBetriebskosten"}, gezeigt)
+            main.ContainerForm.Close()
+        End Using
+    End Sub
+
 End Class

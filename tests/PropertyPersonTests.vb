@@ -181,4 +181,24 @@ INSERT INTO t_pm_bearbeiter VALUES ('AA', '300'), ('MM', '100');", main)
         End Using
     End Sub
 
+    <Fact>
+    Public Sub OnceNoContractHasAServiceRecipientNoneIsShownOrSaved()
+        Using dis As New ModalDismisser()
+            Dim main As VertragMain = Nothing
+            Dim detail = Start("INSERT INTO t_pm_doc (autoid, bezeichnung, typ, laufzeitvon, laufzeitbis) VALUES (2, 'Winterdienst', 'Dienstleistung', '2020-01-01', '2099-12-31');
+INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (2, 'AZ-2');", main)
+            Find(Of Button)(detail, "cmdLiegDel").PerformClick()
+            Application.DoEvents()
+            OpenContract(main, 2)
+            Assert.Equal({"", ""}, {"cbLeistungsempfaenger", "cbLeistungsempfaengerUebersicht"}.Select(Function(n) Find(Of ComboBox)(detail, n).Text))
+            Find(Of TextBox)(detail, "tbAZ").Text = "AZ-neu"
+            Find(Of Button)(detail, "cmdSave").PerformClick()
+            Application.DoEvents()
+
+            Assert.Equal("AZ-neu", db.Scalar("select az from t_pm_vertrag where vertragsid = 2"))
+            Assert.Equal("", db.Scalar("select coalesce(leistungsempfaenger, '') from t_pm_vertrag where vertragsid = 2"))
+            main.ContainerForm.Close()
+        End Using
+    End Sub
+
 End Class

@@ -102,7 +102,7 @@ INSERT INTO T_PM_PREISHISTORIE (vertragsid, preistypid, preis, preisvon) VALUES
             Find(Of Button)(heiz, "btnPreishistorie").PerformClick()
 
             Assert.StartsWith("In der Spalte ""gültig bis""", dis.Messages(0))
-            Assert.Equal(0, db.DataSource.RunQuery("select * from T_PM_PREISHISTORIE where anmerkung is not null").Rows.Count)
+            Assert.Equal(0, db.DataSource.RunQuery("select * from T_PM_PREISHISTORIE where vertragsid = 3 and anmerkung is not null").Rows.Count)
             main.ContainerForm.Close()
         End Using
     End Sub
@@ -172,6 +172,85 @@ INSERT INTO t_pm_vertrag (vertragsid, az) VALUES (4, 'AZ-4');")
             Environment.SetEnvironmentVariable("RKVView.Documents.DocServerPath", Nothing)
             IO.Directory.Delete(ordner, True)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub AContractWithoutIndexOpenedAfterOneWithIndexShowsNoIndex()
+        db.DataSource.ExcecuteNonQuery("
+INSERT INTO T_PM_DOC_INDEX_VALUES (index_uid, index_basisjahr, index_jahr, index_monat, index_value) VALUES
+  ('981f8b90-b86b-454b-ad69-74573c478ab9', '2010', 2011, 1, 100), ('981f8b90-b86b-454b-ad69-74573c478ab9', '2022', 2023, 1, 100);
+INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES
+  (6, 'Büro', 'Mietvertrag', '000006-01', '2020-01-01', '2099-12-31'), (7, 'Halle', 'Mietvertrag', '000007-01', '2020-01-01', '2099-12-31');
+INSERT INTO t_pm_vertrag (vertragsid) VALUES (6), (7);
+INSERT INTO t_pm_doc_zusatz (vertragsid, index, anpassungsjahr, anpassungsmonat) VALUES (6, '2022', 2024, 4);")
+        Using dis As New ModalDismisser()
+            Dim main = StartVertragMain(1)
+            Dim detail = OpenContract(main, 6)
+            Assert.Equal("2022", CStr(Find(Of ComboBox)(detail, "cbIndex").SelectedValue))
+            OpenContract(main, 7)
+
+            Assert.Empty(dis.Messages)
+            Assert.Equal(-1, Find(Of ComboBox)(detail, "cbIndex").SelectedIndex)
+            Assert.Equal(1950D, Find(Of NumericUpDown)(detail, "nUpDownJahr").Value)
+            main.ContainerForm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheBaseMonthAndThePriceHistoryRowsLieInsideTheirPanels()
+        db.DataSource.ExcecuteNonQuery("
+INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES (8, 'Keller', 'Mietvertrag', '000008-01', '2020-01-01', '2099-12-31');
+INSERT INTO t_pm_vertrag (vertragsid) VALUES (8);
+INSERT INTO T_PM_PREISTYP VALUES ('11111111-1111-1111-1111-111111111111', 'Reinigung', 1);")
+        Using New ModalDismisser()
+            Dim main = StartVertragMain(1)
+            Dim detail = OpenContract(main, 8)
+            Dim innen = Sub(c As Control) Assert.True(c.Parent.ClientRectangle.Contains(c.Bounds), c.Name & " " & c.Bounds.ToString())
+            ShowTab(detail, "TabMieteZusatz")
+            innen(Find(Of NumericUpDown)(detail, "nUpDownMonat"))
+            ShowTab(detail, "TabBetriebskosten")
+            Dim heiz = Find(Of ucPreishistorie)(detail, "ucPreis" & PM_PreisTypID.Heizkosten.ToString("N"))
+            innen(heiz)
+            ' the remark box lies beside the history button, not over it
+            Assert.True(Find(Of TextBox)(heiz, "tbAnmerkung").Left >= Find(Of Button)(heiz, "btnPreishistorie").Right)
+            Dim eigene = Find(Of TableLayoutPanel)(detail, "tlpCustomPreishistorien")
+            Dim titel = eigene.Controls.OfType(Of Label)().Single(Function(l) l.Text = "Reinigung")
+            Assert.True(titel.Top < eigene.GetControlFromPosition(1, eigene.GetRow(titel)).Bottom)
+            main.ContainerForm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub APriceHistoryIsSavedAsTheUserLeftTheGrid()
+        db.DataSource.ExcecuteNonQuery("
+INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES (9, 'Depot', 'Mietvertrag', '000009-01', '2020-01-01', '2099-12-31');
+INSERT INTO t_pm_vertrag (vertragsid) VALUES (9);
+INSERT INTO T_PM_PREISHISTORIE (vertragsid, preistypid, preis, preisvon, preisbis) VALUES (9, '6C8FB599-F942-4B8E-873D-77B835B45715', 80, '2023-01-01', '2023-12-31');")
+        Using dis As New ModalDismisser()
+            dis.OnDialog = Sub(f)
+                               ' "gültig bis" emptied, then a remark typed into the same row and Speichern clicked
+                               Dim dg = Find(Of DataGridView)(f, "dgPreishistorie")
+                               For Each zelle In {({"colBis", ""}), ({"colAnmerkung", "neu verhandelt"})}
+                                   dg.CurrentCell = dg.Rows(0).Cells(zelle(0))
+                                   dg.BeginEdit(True)
+                                   dg.EditingControl.Text = zelle(1)
+                               Next
+                               Dim save = Find(Of Button)(f, "cmdSave")
+                               save.Focus()
+                               save.PerformClick()
+                               f.Close()
+                           End Sub
+            Dim main = StartVertragMain(1)
+            Dim detail = OpenContract(main, 9)
+            ShowTab(detail, "TabBetriebskosten")
+            Find(Of Button)(Find(Of ucPreishistorie)(detail, "ucPreis" & PM_PreisTypID.Heizkosten.ToString("N")), "btnPreishistorie").PerformClick()
+
+            Assert.Equal({"Speichern erfolgreich"}, dis.Messages)
+            Dim row = db.DataSource.RunQuery("select preisbis, anmerkung from T_PM_PREISHISTORIE where vertragsid = 9").Rows(0)
+            Assert.True(IsDBNull(row("preisbis")))
+            Assert.Equal("neu verhandelt", row("anmerkung"))
+            main.ContainerForm.Close()
+        End Using
     End Sub
 
 End Class

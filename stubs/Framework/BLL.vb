@@ -114,12 +114,21 @@ Namespace TORTERIO.BLL
                                              Optional mode As DataGridViewAutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None, Optional [readOnly] As Boolean = False,
                                              Optional visible As Boolean = True, Optional format As String = "",
                                              Optional alignment As DataGridViewContentAlignment = DataGridViewContentAlignment.NotSet)
-            Dim col As New DataGridViewTextBoxColumn With {.Name = name, .HeaderText = header, .DataPropertyName = field, .Width = width, .ValueType = GetType(Date),
+            Dim col As New DataGridViewTextBoxColumn With {.CellTemplate = New DatumCell(), .Name = name, .HeaderText = header, .DataPropertyName = field, .Width = width, .ValueType = GetType(Date),
                 .AutoSizeMode = CType(mode, DataGridViewAutoSizeColumnMode), .ReadOnly = [readOnly], .Visible = visible}
             If format <> "" Then col.DefaultCellStyle.Format = format
             If alignment <> DataGridViewContentAlignment.NotSet Then col.DefaultCellStyle.Alignment = alignment
             dg.Columns.Add(col)
         End Sub
+
+        ''' <summary>A date cell that holds no date once emptied, as .NET's grid parses it (Mono's gives 01.01.0001).</summary>
+        Private Class DatumCell
+            Inherits DataGridViewTextBoxCell
+            Public Overrides Function ParseFormattedValue(formattedValue As Object, cellStyle As DataGridViewCellStyle, formattedValueTypeConverter As ComponentModel.TypeConverter, valueTypeConverter As ComponentModel.TypeConverter) As Object
+                If String.IsNullOrEmpty(TryCast(formattedValue, String)) Then Return DBNull.Value
+                Return MyBase.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter)
+            End Function
+        End Class
 
         Public Shared Sub AddCmbBoxColumnToDG(dg As DataGridView, name As String, header As String, field As String, width As Integer,
                                               dataSource As Object, displayMember As String, valueMember As String,
