@@ -464,12 +464,12 @@ Partial Public Class VertragMain
                     ' All filters are reset before the search, because hidden or filtered rows
                     ' could not be found in dgVertrag.Rows.
                     For i = 0 To cmbCheckBearbeiter.Items.Count - 1
-                        cmbCheckBearbeiter.CheckBoxItems.Item(i).Checked = False
+                        cmbCheckBearbeiter.CheckBoxItems.Item(i + 1).Checked = False
                     Next
                     ' This throws if cbTyp has no items, and the navigation message is then shown.
                     cbTyp.SelectedIndex = 0
                     For i = 0 To cmbCheck.Items.Count - 1
-                        cmbCheck.CheckBoxItems.Item(i).Checked = True
+                        cmbCheck.CheckBoxItems.Item(i + 1).Checked = True
                     Next
 
                     dgVertrag.ClearSelection()

@@ -782,8 +782,8 @@ Partial Public Class ucVertragDetail
     End Sub
 
     ''' <summary>
-    ''' Returns True when the caller must not go on (the user cancelled). With unsaved changes the user
-    ''' is asked to save them; ask allows cancelling.
+    ''' Returns True when the caller must not go on (the user cancelled, or the save did not go
+    ''' through). With unsaved changes the user is asked to save them; ask allows cancelling.
     ''' </summary>
     Public Function AskSaveChanges(ask As Boolean) As Boolean
         If Not (cmdSave.Enabled OrElse cmdSaveVersicherung.Enabled) Then Return False
@@ -796,7 +796,7 @@ Partial Public Class ucVertragDetail
             Case Else
                 ButtonsAktivSchalten(False)
         End Select
-        Return False
+        Return cmdSave.Enabled OrElse cmdSaveVersicherung.Enabled
     End Function
 
     Public Sub ClearAllNotifications()

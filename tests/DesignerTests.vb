@@ -19,7 +19,9 @@ Public Class DesignerTests
             Assert.Equal(30, tree.ImageList.Images.Count)
             Dim main As New VertragMain()
             Dim pic = CType(main.Controls.Find("PictureBox2", True).Single(), PictureBox)
-            Assert.NotNull(pic.BackgroundImage)
+            ' the placeholders can be seen: the filter and reload pictures, the tree's images
+            Dim reload = CType(main.Controls.Find("PictureBox1", True).Single(), PictureBox).Image
+            Assert.All({pic.BackgroundImage, reload, tree.ImageList.Images(0)}, Sub(i) Assert.Equal(255, CType(i, Drawing.Bitmap).GetPixel(8, 8).A))
             Assert.NotNull(main.Controls.Find("dgVertrag", True).SingleOrDefault())
             main.Dispose()
         End Using

@@ -94,6 +94,25 @@ INSERT INTO T_KONTO (bereich, subbereich, elementname, unterscheidung, wert) VAL
     End Sub
 
     <Fact>
+    Public Sub AFailedSaveBeforeTheReloadKeepsTheTypedValues()
+        Using dis As New ModalDismisser() With {.Answer = DialogResult.Yes}
+            Dim main = Start()
+            Dim detail = OpenContract(main, 1)
+            Find(Of TextBox)(detail, "tbAZUebersicht").Text = "AZ-neu"
+            Find(Of TextBox)(detail, "tbAuftragswertNetto").Text = "abc"
+            Dim reload = Own(Of PictureBox)(main, "PictureBox1")
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(reload, {EventArgs.Empty})
+            Application.DoEvents()
+
+            Assert.StartsWith("Fehler beim Speichern", dis.Messages.Last())
+            Assert.Equal("AZ-neu", Find(Of TextBox)(detail, "tbAZ").Text)
+            Assert.True(Find(Of Button)(detail, "cmdSave").Enabled)
+            Assert.Equal("AZ-1", db.Scalar("select az from t_pm_vertrag where vertragsid = 1"))
+            main.ContainerForm.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SwitchingBetweenRentAndOtherContractsShowsOnlyTheSelectedPage()
         Using New ModalDismisser()
             Dim main = Start()

@@ -85,6 +85,7 @@ INSERT INTO t_pm_vertrag (vertragsid) VALUES (1), (2), (3), (4);")
             box.Text = "Bauhof"
             Warte(Function() Own(Of Label)(main, "lblFilter").Text = "Anzahl: 1")
             Assert.Equal({2}, ListedIds(main))
+            AssertSummen(main, 1, 600, 500)
             box.Text = ""
             Warte(Function() Own(Of Label)(main, "lblFilter").Text = "Anzahl: 3")
 
@@ -161,6 +162,25 @@ INSERT INTO t_pm_vertrag (vertragsid) VALUES (1), (2), (3), (4);")
             Own(Of Button)(main, "Button1").ContextMenuStrip.Items("cmnuMangeFilter").PerformClick()
             Assert.Equal("Soll der Filter ""Nur Miete"" gelöscht werden?", dis.Messages.Last())
             Assert.Equal(0, db.DataSource.RunQuery("select * from t_pm_filterschema").Rows.Count)
+            main.ContainerForm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheSessionValueFindsAContractBehindTheLastEditorAndStatusEntries()
+        Using dis As New ModalDismisser()
+            Dim main = StartVertragMain(1)
+            Dim editoren = Own(Of CheckBoxComboBox)(main, "cmbCheckBearbeiter").CheckBoxItems
+            Dim letzter = editoren.Last()
+            letzter.Checked = True
+            Dim anderer = If(letzter.Text = "MAIA", 2, 1)
+            Assert.DoesNotContain(anderer, ListedIds(main))
+            SessionService.SetValue("ProzessDokumente_ShowVertrag", anderer & ";")
+
+            Assert.Empty(dis.Messages)
+            Assert.Equal(anderer, CInt(main.SelectedRow("autoid")))
+            Assert.False(letzter.Checked)
+            Assert.True(Own(Of CheckBoxComboBox)(main, "cmbCheck").CheckBoxItems.Last().Checked)
             main.ContainerForm.Close()
         End Using
     End Sub

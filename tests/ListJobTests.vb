@@ -68,7 +68,7 @@ Public Class ListJobTests
     Public Sub DocumentsOfTheTickedContractsGoIntoOneSubfolderPerContract()
         Dim ids = {Vertrag("Reinigung"), Vertrag("Wartung"), Vertrag("Bewachung")}
         db.DataSource.ExcecuteNonQuery("insert into t_doc_ext (name, ext, key_value, categoryid, wid, data) values " &
-            "('Vertrag', 'pdf', 'PMDoc-" & ids(0) & "', 1350, 10, 'A'), ('Angebot.pdf', 'pdf', 'PMDoc-" & ids(0) & "', 1360, 11, 'B'), " &
+            "('Vertrag', 'pdf', 'PMDoc-" & ids(0) & "', 1350, 10, 'A'), ('Angebot.pdf', 'pdf', 'PMDOC-" & ids(0) & "', 1360, 11, 'B'), " &
             "('Vertrag', 'pdf', 'PMDoc-" & ids(1) & "', 1350, 10, 'C'), ('Vertrag', 'pdf', 'PMDoc-" & ids(2) & "', 1350, 10, 'D')")
         Dim ordner = NeuerOrdner()
         ' The folder picker (Mono's FolderBrowserDialog form): its dialog gets the folder, then OK is pressed.

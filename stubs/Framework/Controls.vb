@@ -181,6 +181,7 @@ Namespace TORTERIO.ADGV
             Set(value As String)
                 m_SearchFilter = value
                 ApplyFilters()
+                RaiseEvent FilterStringChanged(Me, EventArgs.Empty)
             End Set
         End Property
 

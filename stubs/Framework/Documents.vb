@@ -84,6 +84,8 @@ Namespace TORTERIO.BLL.Documents
             Dim n = 0
             For Each r As DataRow In dt.Rows
                 Dim ordner = If(unterordner AndAlso r("key_value").ToString() <> "", IO.Path.Combine(ziel, sauber(r("key_value").ToString())), ziel)
+                ' Keys are one key whatever their case (PMDOC-5, PMDoc-5), as on the host's file system.
+                ordner = If(IO.Directory.GetDirectories(ziel).FirstOrDefault(Function(d) String.Equals(d, ordner, StringComparison.OrdinalIgnoreCase)), ordner)
                 Dim name = sauber({r("name").ToString(), r("bezeichnung").ToString(), "Dokument " & r("docid").ToString()}.First(Function(x) x.Trim() <> ""))
                 Dim ext = r("ext").ToString().TrimStart("."c)
                 If ext <> "" AndAlso Not name.EndsWith("." & ext, StringComparison.OrdinalIgnoreCase) Then name &= "." & ext
