@@ -305,7 +305,7 @@ Public Class Dblayer
             New Dictionary(Of String, Object) From {{"uid", indexUID}})
     End Function
     Public Shared Function GetIndexValues(ds As TORTERIODataSource, indexUID As String, basisjahr As String, jahr As Integer, monat As Integer) As DataTable
-        Return ds.RunQuery("select * from T_PM_DOC_INDEX_VALUES where index_uid = @uid and index_basisjahr = @bj and index_jahr = @j and index_monat = @m",
+        Return ds.RunQuery("select * from T_PM_DOC_INDEX_VALUES where index_uid = @uid and index_basisjahr = @bj and index_jahr = @j and index_monat = @m and index_value is not null",
             New Dictionary(Of String, Object) From {{"uid", New Guid(indexUID)}, {"bj", basisjahr}, {"j", jahr}, {"m", monat}})
     End Function
     Public Shared Function GetLastIndexValues(ds As TORTERIODataSource, indexUID As String, basisjahr As String) As DataTable
@@ -315,7 +315,7 @@ Public Class Dblayer
     Public Shared Function GetSchwellenwerte(ds As TORTERIODataSource, index As Integer, anpassungsjahr As Integer, anpassungsmonat As Integer, steigerung As Double) As DataTable
         ' The consumer price index at the adjustment month, raised and lowered by the agreed percentage.
         Return ds.RunQuery("select round(index_value * (100 + @s) / 100, 2) as Plus, round(index_value * (100 - @s) / 100, 2) as Minus " &
-            "from T_PM_DOC_INDEX_VALUES where index_uid = @uid and index_basisjahr = @bj and index_jahr = @j and index_monat = @m",
+            "from T_PM_DOC_INDEX_VALUES where index_uid = @uid and index_basisjahr = @bj and index_jahr = @j and index_monat = @m and index_value is not null",
             New Dictionary(Of String, Object) From {{"s", CDec(steigerung)}, {"uid", VertragMain.VPI_UID}, {"bj", index.ToString()}, {"j", anpassungsjahr}, {"m", anpassungsmonat}})
     End Function
     Public Shared Function GetAuftraegeByVertragsId(ds As TORTERIODataSource, vertragID As Integer) As DataTable

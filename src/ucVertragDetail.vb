@@ -736,6 +736,7 @@ Partial Public Class ucVertragDetail
             txtBearbeiter.Visible = perPNR
             cmdBearbeiter.Visible = perPNR
             cbBearbeiter.Visible = Not perPNR
+            lbident.Visible = Not perPNR
             tbBemerkung.Text = row("bemerkung").ToString
             cbVertragsPruefKennzeichen.SelectedValue = row("pruefkz").ToString
             cbKostenstelle.SelectedValue = row("kostenstelle").ToString

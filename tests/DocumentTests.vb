@@ -41,10 +41,14 @@ Public Class DocumentTests
                 Assert.Equal(1, db.DataSource.RunQuery("select count(*) from t_doc_schlagwortdef where schlagwort = 'Vertragstyp:Dienstleistung;'").Rows(0)(0))
                 Assert.Equal("Dokumente (1)", Find(Of TabPage)(detail, "TabDokumente").Text)
                 Dim r = db.DataSource.RunQuery("select key_value, categoryid, wid, schlagwoerter, path from t_doc_ext where bezeichnung = 'Angebot' order by docid").Rows(0)
-                Assert.Equal({"000001-01", "1350", "10", "Vertragstyp:Dienstleistung"}, {r(0).ToString(), r(1).ToString(), r(2).ToString(), r(3).ToString()})
+                Assert.Equal({"000001-01", "1350", "10", "Vertragstyp:Dienstleistung;"}, {r(0).ToString(), r(1).ToString(), r(2).ToString(), r(3).ToString()})
                 Assert.Equal("%PDF-1.4", IO.File.ReadAllText(r("path").ToString()))
                 Assert.Equal("Angebot", Find(Of DataGridView)(detail, "dgDokumente").Rows(0).Cells("colBezeichnung").Value)
                 Assert.Equal("Anzahl: 1", Find(Of Label)(detail, "lbAnzahl").Text)
+                ' the automatic keyword is removed like one added by the menu
+                dis.Answer = DialogResult.Yes
+                CType(GetType(ucVertragDetail).GetProperty("cmnuSchlagwortentfernen", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(detail), ToolStripMenuItem).PerformClick()
+                Assert.Equal("", db.Scalar("select schlagwoerter from t_doc_ext where bezeichnung = 'Angebot'"))
 
                 ShowTab(detail, "TabVertraege")
                 Find(Of Button)(detail, "cmdAddVertrag").PerformClick()

@@ -40,6 +40,10 @@ INSERT INTO t_pm_vertrag (vertragsid) VALUES (1);")
                                CType(g.DataSource, DataTable).Rows.Add(DBNull.Value, "Haftpflicht")
                                Find(Of Button)(f, "btnOK").PerformClick()
                            End Sub
+            ' no risk type to choose yet
+            Find(Of Button)(detail, "cmdAddVersTyp").PerformClick()
+            Assert.Equal({"Bitte wählen Sie einen Typen aus."}, dis.Messages)
+            Assert.Equal(0, db.DataSource.RunQuery("select * from T_PM_DOC_VERSICHERUNG_KATEGORIE").Rows.Count)
             Dim pic = Find(Of PictureBox)(detail, "picVersicherungsTyp")
             GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pic, {EventArgs.Empty})
             Application.DoEvents()

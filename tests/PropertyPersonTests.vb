@@ -139,6 +139,9 @@ INSERT INTO sec_policy (groupid, policyname, projectkey, allowread, allowwrite, 
             Dim main As VertragMain = Nothing
             Dim detail = Start("INSERT INTO T_FMS_Person (pnr, ident, name) VALUES ('100', 'MUST', 'Muster Max'), ('200', 'HUB', 'Huber Eva');
 INSERT INTO t_pm_bearbeiter VALUES ('AA', '300'), ('MM', '100');", main)
+            ' editors are chosen by personnel number: the text box shows, the combo and its ident label don't
+            InsuranceAssetTests.Show(Find(Of TextBox)(detail, "txtBearbeiter"))
+            Assert.Equal({True, False, False}, {"txtBearbeiter", "cbBearbeiter", "lbident"}.Select(Function(n) Find(Of Control)(detail, n).Visible))
             dis.OnDialog = Sub(f)
                                Find(Of CheckedListBox)(f, "lstPersonen").SetItemChecked(0, True)
                                f.DialogResult = DialogResult.OK

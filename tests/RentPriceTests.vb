@@ -253,4 +253,60 @@ INSERT INTO T_PM_PREISHISTORIE (vertragsid, preistypid, preis, preisvon, preisbi
         End Using
     End Sub
 
+    <Fact>
+    Public Sub OperatingCostStatusDateAndRemarkAloneCanBeSaved()
+        db.DataSource.ExcecuteNonQuery("
+INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES (10, 'Werkstatt', 'Mietvertrag', '000010-01', '2020-01-01', '2099-12-31');
+INSERT INTO t_pm_vertrag (vertragsid) VALUES (10);")
+        Using dis As New ModalDismisser()
+            Dim main = StartVertragMain(1)
+            Dim detail = OpenContract(main, 10)
+            Dim cmdSave = Find(Of Button)(detail, "cmdSave")
+            Dim datum = Find(Of DateTimePicker)(detail, "dtpBetriebskostenDatum")
+            For Each aendern As Action In {Sub()
+                                               Dim status = Find(Of ComboBox)(detail, "cmbKostenStatus")
+                                               status.SelectedIndex = status.FindStringExact("Erledigt")
+                                           End Sub,
+                                           Sub()
+                                               datum.Checked = True
+                                               datum.Value = #3/1/2025#
+                                           End Sub,
+                                           Sub() Find(Of TextBox)(detail, "tbBetreibskostenAnmerkung").Text = "abgerechnet"}
+                OpenContract(main, 10)
+                ShowTab(detail, "TabBetriebskosten")
+                Assert.False(cmdSave.Enabled)
+                aendern()
+                Assert.True(cmdSave.Enabled)
+                cmdSave.PerformClick()
+                Application.DoEvents()
+            Next
+
+            Dim row = db.DataSource.RunQuery("select betriebskosten_status, betriebskostendatum, betriebskostenanmerkung from t_pm_vertrag where vertragsid = 10").Rows(0)
+            Assert.Equal({"Erledigt", "2025-03-01", "abgerechnet"}, {row(0).ToString(), CDate(row(1)).ToString("yyyy-MM-dd"), row(2).ToString()})
+            main.ContainerForm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheIndexCalculationForAMonthWithoutValueShowsNoBaseIndex()
+        db.DataSource.ExcecuteNonQuery("
+INSERT INTO T_PM_DOC_INDEX_VALUES (index_uid, index_basisjahr, index_jahr, index_monat, index_value) VALUES
+  ('981f8b90-b86b-454b-ad69-74573c478ab9', '2030', 2030, 1, 100), ('981f8b90-b86b-454b-ad69-74573c478ab9', '2030', 2031, 2, NULL);
+INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis, auftragswert, auftragswertnetto) VALUES (11, 'Archiv', 'Mietvertrag', '000011-01', '2020-01-01', '2099-12-31', 1200, 1000);
+INSERT INTO t_pm_vertrag (vertragsid) VALUES (11);")
+        Using dis As New ModalDismisser()
+            Dim main = StartVertragMain(1)
+            Dim detail = OpenContract(main, 11)
+            ShowTab(detail, "TabMieteZusatz")
+            Find(Of ComboBox)(detail, "cbIndex").SelectedValue = "2030"
+            Find(Of NumericUpDown)(detail, "nUpDownJahr").Value = 2031
+            Find(Of NumericUpDown)(detail, "nUpDownMonat").Value = 2
+            Find(Of Button)(detail, "cmdBerechnung").PerformClick()
+
+            Assert.Empty(dis.Messages)
+            Assert.StartsWith("Basisindex: 0 ", Find(Of Label)(detail, "lbIndexWerte").Text)
+            main.ContainerForm.Close()
+        End Using
+    End Sub
+
 End Class

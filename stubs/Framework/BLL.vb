@@ -508,12 +508,16 @@ Namespace TORTERIO.BLL
         Public Property Bereich As String
         Public Property SubBereich As String
         Public Property DisplayName As String
-        Public Property SelValue As String
 
-        Protected Overrides Sub OnSelectedValueChanged(e As EventArgs)
-            MyBase.OnSelectedValueChanged(e)
-            SelValue = If(SelectedValue Is Nothing, "-1", SelectedValue.ToString())
-        End Sub
+        ''' <summary>The selected lookup value; "-1" when none is selected (an empty list too).</summary>
+        Public Property SelValue As String
+            Get
+                Return If(SelectedValue Is Nothing, "-1", SelectedValue.ToString())
+            End Get
+            Set(value As String)
+                If DataSource IsNot Nothing Then SelectedValue = value
+            End Set
+        End Property
 
         Public Sub LoadDaten(ds As TORTERIODataSource, withEmpty As Boolean)
             ' The lookup values (T_LOOKUP_VALUES) of Bereich/SubBereich; the empty entry has the value "-1".

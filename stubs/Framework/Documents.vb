@@ -128,6 +128,7 @@ Namespace TORTERIO.BLL.DRARALIO
         Public Property DocServerTimeOut As Integer
         Public Property DocServerUse As Boolean
         Public Property UseDatabaseForDocuments As Boolean
+        ''' <summary>A keyword every added document gets; stored ";"-terminated like each entry of a keyword list.</summary>
         Public Property AddSchlagwort As String
         Public Property ShowAddLink As Boolean
         Public Property ShowEntfernenColumn As Boolean
@@ -163,7 +164,8 @@ Namespace TORTERIO.BLL.DRARALIO
                 If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
                 Dim datei = dlg.FileName
                 Dim doc As New Documents.Document With {.Name = IO.Path.GetFileName(datei), .Bezeichnung = IO.Path.GetFileNameWithoutExtension(datei),
-                    .Ext = IO.Path.GetExtension(datei).TrimStart("."c), .Key = m_Key, .Category = m_Cat, .Word = m_Wid, .Schlagwoerter = AddSchlagwort}
+                    .Ext = IO.Path.GetExtension(datei).TrimStart("."c), .Key = m_Key, .Category = m_Cat, .Word = m_Wid,
+                    .Schlagwoerter = If(AddSchlagwort = "", AddSchlagwort, AddSchlagwort.TrimEnd(";"c) & ";")}
                 Dim ziel As String = Nothing
                 If UseDatabaseForDocuments Then
                     doc.Data = IO.File.ReadAllBytes(datei)
