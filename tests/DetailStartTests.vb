@@ -83,8 +83,7 @@ INSERT INTO T_KONTO (bereich, subbereich, elementname, unterscheidung, wert) VAL
             Dim detail = main.Controls.Find("ucVertragDetail", True).OfType(Of ucVertragDetail)().Single()
             Find(Of TextBox)(detail, "tbAZUebersicht").Text = "AZ-neu"
             Assert.True(Find(Of Button)(detail, "cmdSave").Enabled)
-            Dim reload = Own(Of PictureBox)(main, "PictureBox1")
-            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(reload, {EventArgs.Empty})
+            ClickControl(Own(Of PictureBox)(main, "PictureBox1"))
             Application.DoEvents()
             Assert.Contains("nicht gespeichert", dis.Messages.Single())
             Assert.False(Find(Of Button)(detail, "cmdSave").Enabled)
@@ -100,8 +99,7 @@ INSERT INTO T_KONTO (bereich, subbereich, elementname, unterscheidung, wert) VAL
             Dim detail = OpenContract(main, 1)
             Find(Of TextBox)(detail, "tbAZUebersicht").Text = "AZ-neu"
             Find(Of TextBox)(detail, "tbAuftragswertNetto").Text = "abc"
-            Dim reload = Own(Of PictureBox)(main, "PictureBox1")
-            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(reload, {EventArgs.Empty})
+            ClickControl(Own(Of PictureBox)(main, "PictureBox1"))
             Application.DoEvents()
 
             Assert.StartsWith("Fehler beim Speichern", dis.Messages.Last())

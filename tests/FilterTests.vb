@@ -55,7 +55,7 @@ INSERT INTO t_pm_vertrag (vertragsid) VALUES (1), (2), (3), (4);")
                                    Own(Of CheckBox)(f, "chkEnable").Checked = aktiv
                                    Own(Of Button)(f, "OK_Button").PerformClick()
                                End Sub
-                Klick(datum)
+                ClickControl(datum)
                 Assert.Equal(If(aktiv, {3}, {1, 2, 3, 4}), ListedIds(main))
                 Assert.Equal(If(aktiv, Drawing.Color.LightGreen, Drawing.Color.Transparent), datum.BackColor)
             Next
@@ -68,7 +68,7 @@ INSERT INTO t_pm_vertrag (vertragsid) VALUES (1), (2), (3), (4);")
                                    Own(Of Button)(f, "OK_Button").PerformClick()
                                Next
                            End Sub
-            Klick(Own(Of PictureBox)(main, "PictureBox3"))
+            ClickControl(Own(Of PictureBox)(main, "PictureBox3"))
             Assert.Equal({"Die Eingaben müssen Numerisch sein"}, dis.Messages)
             Assert.Equal({2}, ListedIds(main))
             AssertSummen(main, 1, 600, 500)
@@ -202,10 +202,6 @@ INSERT INTO t_pm_vertrag (vertragsid) VALUES (1), (2), (3), (4);")
     Private Shared Function Spalten(main As VertragMain) As List(Of String)
         Return Own(Of DataGridView)(main, "dgVertrag").Columns.Cast(Of DataGridViewColumn)().OrderBy(Function(c) c.DisplayIndex).Select(Function(c) c.Name).ToList()
     End Function
-
-    Private Shared Sub Klick(c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
 
     Private Shared Sub Warte(bedingung As Func(Of Boolean))
         Dim bis = Now.AddSeconds(5)

@@ -161,7 +161,7 @@ Public Class ListJobTests
             Dim detail = Alle(main).OfType(Of ucVertragDetail)().Single()
             Dim tab = Alle(detail).OfType(Of TabControl)().First().TabPages(0)
             tab.ImageIndex = 0
-            GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Own(Of PictureBox)(main, "PictureBox1"), {EventArgs.Empty})
+            ClickControl(Own(Of PictureBox)(main, "PictureBox1"))
             Assert.Equal({id, neu}, ListedIds(main))
             Assert.Contains("Putz GmbH", Alle(detail).OfType(Of ComboBox)().Single(Function(c) c.Name = "cbAuftragnehmer").Items.Cast(Of DataRowView)().Select(Function(r) r("Firmenname").ToString()))
             Assert.Equal(-1, tab.ImageIndex)

@@ -47,6 +47,11 @@ Friend Module HostStart
         Return parent.Controls.Find(name, True).OfType(Of T)().First()
     End Function
 
+    ''' <summary>A click on a control, as a user's click raises it.</summary>
+    Public Sub ClickControl(c As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
     ''' <summary>A click on a grid cell's content, as a user's click raises it.</summary>
     Public Sub ClickCell(grid As DataGridView, row As Integer, col As String)
         GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
