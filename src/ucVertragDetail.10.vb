@@ -231,6 +231,7 @@ Partial Public Class ucVertragDetail
             Else
                 lbSchwellenwerte.Text = "kein gültiger Wert"
                 m_SchwellenwertPlus = 0
+                m_SchwellenwertMinus = 0
             End If
         End If
     End Sub

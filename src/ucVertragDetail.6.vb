@@ -135,7 +135,8 @@ tbMobilGeber.TextChanged,
 cbVerfahrensartUebersicht.TextChanged,
 cbVerfahrensartUebersicht.SelectedValueChanged,
 cbTypUebersicht.TextChanged,
-cbLeistungsempfaengerUebersicht.TextChanged, tbVersicherungKategorie.TextChanged, tbVersicherungArt.TextChanged, tbVersicherungPolizze.TextChanged, tbVersicherungssumme.TextChanged, tbPraemie.TextChanged, tbGesamtbetrag.TextChanged, tbKFZSteuer.TextChanged, tbPraemienzahler.TextChanged, tbVerwaltendeAbt.TextChanged, tbVersicherungsnehmer.TextChanged, tbMarkler.TextChanged, tbKennzeichen.TextChanged, tbVersichertesObjekt.TextChanged, tbInventarnummer.TextChanged, tbHubraum.TextChanged, tbKW.TextChanged, tbBonus.TextChanged, tbFahrzeugart.TextChanged, tbFahrgestellnummer.TextChanged, tbType.TextChanged, tbZusatzinformation.TextChanged, cbKostenstelle.SelectedValueChanged, cmbKostenStatus.SelectedIndexChanged, dtpBetriebskostenDatum.ValueChanged, tbBetreibskostenAnmerkung.TextChanged
+cbLeistungsempfaengerUebersicht.TextChanged, tbVersicherungKategorie.TextChanged, tbVersicherungArt.TextChanged, tbVersicherungPolizze.TextChanged, tbVersicherungssumme.TextChanged, tbPraemie.TextChanged, tbGesamtbetrag.TextChanged, tbKFZSteuer.TextChanged, tbPraemienzahler.TextChanged, tbVerwaltendeAbt.TextChanged, tbVersicherungsnehmer.TextChanged, tbMarkler.TextChanged, tbKennzeichen.TextChanged, tbVersichertesObjekt.TextChanged, tbInventarnummer.TextChanged, tbHubraum.TextChanged, tbKW.TextChanged, tbBonus.TextChanged, tbFahrzeugart.TextChanged, tbFahrgestellnummer.TextChanged, tbType.TextChanged, tbZusatzinformation.TextChanged, cbKostenstelle.SelectedValueChanged, cmbKostenStatus.SelectedIndexChanged, dtpBetriebskostenDatum.ValueChanged, tbBetreibskostenAnmerkung.TextChanged,
+cbKuendigungWannText.SelectedIndexChanged, cbgeKuendigtZum.SelectedIndexChanged, tbAnteileGB.TextChanged, tbAnzahlParkplatz.TextChanged, tbAranr.TextChanged, tbAranrGeber.TextChanged, tbBankgarantieAnmerkung.TextChanged, tbBemerkung.TextChanged, tbEmail.TextChanged, tbEmailGeber.TextChanged, tbFaszikelnummer.TextChanged, tbFaxnr.TextChanged, tbFirma.TextChanged, tbFirmaGeber.TextChanged, tbFirmenbuchnr.TextChanged, tbGekuendigtVon.TextChanged, tbIndexregelung.TextChanged, tbIndexueberpruefung.TextChanged, tbInstandhaltung.TextChanged, tbKostenParkplatz.TextChanged, tbKuendigungsverzicht.TextChanged, tbKuendingungsfrist.TextChanged, tbMobil.TextChanged, tbMonatManuelleUeberpruefung.TextChanged, tbNrExtern.TextChanged, tbOrgeinheit.TextChanged, tbOrt.TextChanged, tbOrtMiete.TextChanged, tbPLZ.TextChanged, tbProjektleiter.TextChanged, tbReferenznr.TextChanged, tbSparte.TextChanged, tbStrasse.TextChanged, tbStrasseGeber.TextChanged, tbTelefonnr.TextChanged, tbUIDNr.TextChanged, tbUidnrGeber.TextChanged, tbUnterzeichnung.TextChanged, tbUrl.TextChanged, tbVertriebsweg.TextChanged, tbZahlunsmodalitaet.TextChanged, tbbkAkonto.TextChanged, cbBeendigungsgrund.TextChanged, cbLiefertermin.TextChanged, cbVertragsPruefKennzeichen.TextChanged, cbVertragsbereich.TextChanged, cbWiederkehrendeZahlung.TextChanged, cbZustaendigePerson.TextChanged
         ' Writing to the paired control raises its change event, which comes back into this same
         ' handler. Turning events off first stops the two controls from updating each other in a
         ' loop.
@@ -188,7 +189,8 @@ cbLeistungsempfaengerUebersicht.TextChanged, tbVersicherungKategorie.TextChanged
 
     Private Sub dtpLaufzeitVon_ValueChanged(sender As Object, e As EventArgs) Handles dtpLaufzeitVon.ValueChanged, dtpLaufzeitBis.ValueChanged, dtpMindestlaufzeit.ValueChanged, dtpVertrag.ValueChanged, dtpVertragUebersicht.ValueChanged, dtpBaukostenzuschuss.ValueChanged,
 dtpKuevVM.ValueChanged, dtpKuevM.ValueChanged, dtpKuendigungsdatum.ValueChanged,
-dtpLaufzeitVonUebersicht.ValueChanged, dtpLaufzeitBisUebersicht.ValueChanged, dtpMindestlaufzeitUebersicht.ValueChanged
+dtpLaufzeitVonUebersicht.ValueChanged, dtpLaufzeitBisUebersicht.ValueChanged, dtpMindestlaufzeitUebersicht.ValueChanged,
+dtpAbmeldung.ValueChanged, dtpAnmeldung.ValueChanged, dtpBankgarantieBis.ValueChanged, dtpBankgarantieVon.ValueChanged, dtpErinnerung.ValueChanged, dtpErstzulassung.ValueChanged, dtpKuendigungAm.ValueChanged, dtpLiefertermin.ValueChanged, dtpNeuausschreibung.ValueChanged, dtpPreisanpassung.ValueChanged, dtpUmmeldung.ValueChanged, dtpZuschlag.ValueChanged, NumUpdDownKuendigungWann.ValueChanged, NumUpdSteigerung.ValueChanged, nUpDownJahr.ValueChanged, nUpDownMonat.ValueChanged, nudBankgarantieHoehe.ValueChanged
         If Me.m_EnableEvents Then
             Me.m_EnableEvents = False
             ' synch controls
@@ -266,7 +268,8 @@ dtpLaufzeitVonUebersicht.ValueChanged, dtpLaufzeitBisUebersicht.ValueChanged, dt
     End Sub
 
     Private Sub chkInBearbeitung_CheckedChanged(sender As Object, e As EventArgs) Handles chkInBearbeitung.CheckedChanged, chkVertragGekuendigt.CheckedChanged,
-chkBefristet.CheckedChanged
+chkBefristet.CheckedChanged,
+chkLaufzeitEnde.CheckedChanged, chkSaleAndLeaseBack.CheckedChanged, chkUeberpruefung.CheckedChanged
         ' Only the fixed-term checkbox has an overview counterpart. The cancellation checkbox only
         ' enables saving.
         If sender Is chkBefristet Then
@@ -286,7 +289,8 @@ chkBefristet.CheckedChanged
     ''' before a value changes.
     ''' </summary>
     Private Sub dtp_MouseUp(sender As Object, e As MouseEventArgs) Handles dtpBaukostenzuschuss.MouseDown,
-dtpKuevVM.MouseDown, dtpKuevM.MouseDown
+dtpKuevVM.MouseDown, dtpKuevM.MouseDown,
+dtpAbmeldung.MouseDown, dtpAnmeldung.MouseDown, dtpBankgarantieBis.MouseDown, dtpBankgarantieVon.MouseDown, dtpBetriebskostenDatum.MouseDown, dtpErinnerung.MouseDown, dtpErstzulassung.MouseDown, dtpKuendigungAm.MouseDown, dtpKuendigungsdatum.MouseDown, dtpLaufzeitBis.MouseDown, dtpLaufzeitVon.MouseDown, dtpLiefertermin.MouseDown, dtpMindestlaufzeit.MouseDown, dtpNeuausschreibung.MouseDown, dtpPreisanpassung.MouseDown, dtpUmmeldung.MouseDown, dtpVertrag.MouseDown, dtpZuschlag.MouseDown
         Call ButtonsAktivSchalten(True)
 
     End Sub

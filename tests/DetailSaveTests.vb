@@ -130,3 +130,48 @@ INSERT INTO t_pm_vertrag (vertragsid, vertragsart, leistungsempfaenger) VALUES (
     End Sub
 
 End Class
+
+''' <summary>A change to one saved field alone, of each kind of control, enables Speichern and is stored.</summary>
+Public Class DetailChangeTests
+    Implements IClassFixture(Of DatabaseFixture)
+
+    Private ReadOnly db As DatabaseFixture
+
+    Public Sub New(fixture As DatabaseFixture)
+        db = fixture
+    End Sub
+
+    <Fact>
+    Public Sub AChangeToOneFieldOfEachKindAloneEnablesSaveAndIsStored()
+        db.DataSource.ExcecuteNonQuery("
+INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis, auftragswert, auftragswertnetto) VALUES (1, 'Büro', 'Mietvertrag', '000001-01', '2020-01-01', '2099-12-31', 1200, 1000);
+INSERT INTO t_pm_vertrag (vertragsid) VALUES (1);")
+        Using dis As New ModalDismisser()
+            Dim main = StartVertragMain(1)
+            Dim detail = OpenContract(main, 1)
+            Dim cmdSave = Find(Of Button)(detail, "cmdSave")
+            For Each aendern As Action In {Sub() Find(Of TextBox)(detail, "tbBemerkung").Text = "x1",
+                                           Sub() Find(Of ComboBox)(detail, "cbVertragsbereich").Text = "Hochbau",
+                                           Sub() Find(Of ComboBox)(detail, "cbgeKuendigtZum").SelectedItem = "Quartalsende",
+                                           Sub() Find(Of CheckBox)(detail, "chkUeberpruefung").Checked = True,
+                                           Sub()
+                                               Dim erinnerung = Find(Of DateTimePicker)(detail, "dtpErinnerung")
+                                               erinnerung.Checked = True
+                                               erinnerung.Value = #3/1/2031#
+                                           End Sub,
+                                           Sub() Find(Of NumericUpDown)(detail, "NumUpdSteigerung").Value = 4}
+                OpenContract(main, 1)
+                Assert.False(cmdSave.Enabled)
+                aendern()
+                Assert.True(cmdSave.Enabled)
+                cmdSave.PerformClick()
+                Application.DoEvents()
+            Next
+
+            Dim row = db.DataSource.RunQuery("select d.bemerkung, v.vertragsbereich, v.kuendigungwannzum, z.ueberpruefung, d.erinnerungsdatum, z.steigerung from t_pm_doc d join t_pm_vertrag v on v.vertragsid = d.autoid join t_pm_doc_zusatz z on z.vertragsid = d.autoid where d.autoid = 1").Rows(0)
+            Assert.Equal({"x1", "Hochbau", "Quartalsende", "1", "2031-03-01", "4"}, {row(0).ToString(), row(1).ToString(), row(2).ToString(), row(3).ToString(), CDate(row(4)).ToString("yyyy-MM-dd"), row(5).ToString()})
+            main.ContainerForm.Close()
+        End Using
+    End Sub
+
+End Class

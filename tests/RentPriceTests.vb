@@ -288,10 +288,10 @@ INSERT INTO t_pm_vertrag (vertragsid) VALUES (10);")
     End Sub
 
     <Fact>
-    Public Sub TheIndexCalculationForAMonthWithoutValueShowsNoBaseIndex()
+    Public Sub TheIndexCalculationForAMonthWithoutValueShowsNoBaseIndexAndStoresNoThresholds()
         db.DataSource.ExcecuteNonQuery("
 INSERT INTO T_PM_DOC_INDEX_VALUES (index_uid, index_basisjahr, index_jahr, index_monat, index_value) VALUES
-  ('981f8b90-b86b-454b-ad69-74573c478ab9', '2030', 2030, 1, 100), ('981f8b90-b86b-454b-ad69-74573c478ab9', '2030', 2031, 2, NULL);
+  ('981f8b90-b86b-454b-ad69-74573c478ab9', '2030', 2030, 1, 100), ('981f8b90-b86b-454b-ad69-74573c478ab9', '2030', 2031, 2, NULL), ('981f8b90-b86b-454b-ad69-74573c478ab9', '2030', 2032, 1, 100);
 INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis, auftragswert, auftragswertnetto) VALUES (11, 'Archiv', 'Mietvertrag', '000011-01', '2020-01-01', '2099-12-31', 1200, 1000);
 INSERT INTO t_pm_vertrag (vertragsid) VALUES (11);")
         Using dis As New ModalDismisser()
@@ -299,12 +299,22 @@ INSERT INTO t_pm_vertrag (vertragsid) VALUES (11);")
             Dim detail = OpenContract(main, 11)
             ShowTab(detail, "TabMieteZusatz")
             Find(Of ComboBox)(detail, "cbIndex").SelectedValue = "2030"
+            Find(Of NumericUpDown)(detail, "NumUpdSteigerung").Value = 5
+            Find(Of NumericUpDown)(detail, "nUpDownJahr").Value = 2032
+            Find(Of NumericUpDown)(detail, "nUpDownMonat").Value = 1
+            Find(Of Button)(detail, "cmdBerechnung").PerformClick()
+            Assert.Equal("Schwellenwert - 95    Schwellenwert + 105", Find(Of Label)(detail, "lbSchwellenwerte").Text)
             Find(Of NumericUpDown)(detail, "nUpDownJahr").Value = 2031
             Find(Of NumericUpDown)(detail, "nUpDownMonat").Value = 2
             Find(Of Button)(detail, "cmdBerechnung").PerformClick()
 
-            Assert.Empty(dis.Messages)
             Assert.StartsWith("Basisindex: 0 ", Find(Of Label)(detail, "lbIndexWerte").Text)
+            Assert.Equal("kein gültiger Wert", Find(Of Label)(detail, "lbSchwellenwerte").Text)
+            Find(Of Button)(detail, "cmdSave").PerformClick()
+            Application.DoEvents()
+            Assert.Equal({"Speicherung erfolgreich. "}, dis.Messages)
+            Dim z = db.DataSource.RunQuery("select schwellenwertminus, schwellenwertplus from t_pm_doc_zusatz where vertragsid = 11").Rows(0)
+            Assert.Equal({0.0, 0.0}, {CDbl(z(0)), CDbl(z(1))})
             main.ContainerForm.Close()
         End Using
     End Sub
