@@ -8,6 +8,7 @@ cd "$(dirname "$0")/.."
 DB="${1:-garlaren}"
 if ! pg_lsclusters -h 2>/dev/null | grep -q "^15 *main .*online"; then
   pg_lsclusters -h | grep -q "^15 *main" || pg_createcluster 15 main >/dev/null
+  rm -f /var/run/postgresql/.s.PGSQL.5432.lock  # left by a postmaster that is gone (its pid may now be another process's)
   pg_ctlcluster 15 main start
 fi
 for i in $(seq 1 30); do pg_isready -q -h 127.0.0.1 && break; sleep 1; done
