@@ -239,11 +239,9 @@ Public Class FVerwaltungIndex
             sbOut = ""
             m_ds = ds
 
-            ' Every index value of every type is deleted before the workbook is read. If the
-            ' import fails part-way, only the rows inserted so far remain.
-            strSql = "delete from t_pm_doc_index_values"
-
-            m_ds.ExcecuteNonQuery(strSql)
+            ' The values of the index type that the workbook fills are deleted once the workbook is
+            ' open. If the import fails part-way, only the rows inserted so far remain.
+            strSql = "delete from t_pm_doc_index_values where index_uid = '981f8b90-b86b-454b-ad69-74573c478ab9'"
 
             strFilePath = ""
 
@@ -253,6 +251,7 @@ Public Class FVerwaltungIndex
             xl.Visible = True
 
             Dim xlMappe = xl.Workbooks.Open(strFilePath)
+            m_ds.ExcecuteNonQuery(strSql)
 
             ' Each call reads the sheet named "VPI " plus that base year.
             ImportDaten(xlMappe, "1966")

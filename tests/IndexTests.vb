@@ -51,7 +51,7 @@ Public Class IndexTests
                 verwaltung.ContextMenuStrip.Items("cmnuIndexverwaltung").PerformClick()
             Next
             main.ContainerForm.Close()
-            Assert.Equal({"Speichern erfolgreich", "Speichern erfolgreich", "Wollen Sie den VPI wirklich übernehmen"}, dis.Messages)
+            Assert.Equal({"Speichern erfolgreich", "Speichern erfolgreich", "Wollen Sie den VPI wirklich übernehmen", "Wollen Sie den VPI wirklich übernehmen"}, dis.Messages.Where(Function(m) Not m.StartsWith("Fehler beim Import")))
         End Using
         Directory.Delete(drives, True)
         If failure IsNot Nothing Then Throw New Exception(failure.ToString())
@@ -97,9 +97,18 @@ Public Class IndexTests
         Find(Of Button)(f, "cmdSave").PerformClick()
         Assert.Equal(0L, CLng(db.Scalar("select count(*) from T_PM_EVENTS where aborted is null")))
 
+        ' Without the workbook the stored values stay; with it, only the workbook's index type is replaced.
+        db.DataSource.ExcecuteNonQuery("insert into T_PM_DOC_INDEX_VALUES (index_uid, index_basisjahr, index_jahr, index_monat, index_value) values ('0c7f0a52-1d0e-4c3b-9a55-2f2b8e7f1a01', '2010', 2020, 1, 99)")
+        Dim mappe = Path.Combine(Environment.GetEnvironmentVariable("GARLAREN_DRIVES"), "D", "Firma", "Kunde", "VPI Statistiken.xlsx")
+        File.Move(mappe, mappe & ".weg")
         m_Dis.Answer = DialogResult.Yes
         Find(Of Button)(f, "cmdImportIndex").PerformClick()
+        Assert.StartsWith("Fehler beim Import", m_Dis.Messages.Last())
+        Assert.Equal(101.5D, CDec(db.Scalar("select index_value from T_PM_DOC_INDEX_VALUES where index_jahr=2021 and index_monat=2")))
+        File.Move(mappe & ".weg", mappe)
+        Find(Of Button)(f, "cmdImportIndex").PerformClick()
         m_Dis.Answer = DialogResult.OK
+        Assert.Equal(99D, CDec(db.Scalar("select index_value from T_PM_DOC_INDEX_VALUES where index_uid='0c7f0a52-1d0e-4c3b-9a55-2f2b8e7f1a01'")))
         Assert.Equal(8L * 14, CLng(db.Scalar("select count(*) from T_PM_DOC_INDEX_VALUES where index_uid='981f8b90-b86b-454b-ad69-74573c478ab9'")))
         Assert.Equal(102.2D, CDec(db.Scalar("select index_value from T_PM_DOC_INDEX_VALUES where index_basisjahr='2015' and index_jahr=2020 and index_monat=2")))
     End Sub
