@@ -213,13 +213,13 @@ Partial Public Class ucVertragDetail
                             m_ds.ExcecuteNonQuery(strSQL)
                             SpeichernDaten()
                         ElseIf drV("unterscheidung") = "Zuweisung" Then
-                            ' Checks that the document is not already assigned under 1360/11.
+                            ' Checks that the document is not already assigned to this contract under 1360/11.
                             ' Moving it anyway would leave two assignments of the same document in
                             ' that category.
-                            Dim strSql As String = "select * from t_pm_doc_zuw where  categoryid=" & 1360 & " and wid=" & 11 & " and docid=" & CInt(drV("docid"))
+                            Dim strSql As String = "select * from t_pm_doc_zuw where  categoryid=" & 1360 & " and wid=" & 11 & " and docid=" & CInt(drV("docid")) & " and vertragsid=" & m_VertragID
                             Dim dt As DataTable = m_ds.RunQuery(strSql)
                             If dt.Rows.Count = 0 Then
-                                strSql = "update t_pm_doc_zuw  set categoryid=" & 1360 & ",wid=" & 11 & " where docid=" & CInt(dr.Cells("colDocID").Value)
+                                strSql = "update t_pm_doc_zuw  set categoryid=" & 1360 & ",wid=" & 11 & " where docid=" & CInt(dr.Cells("colDocID").Value) & " and vertragsid=" & m_VertragID & " and categoryid=1350 and wid=10"
                                 m_ds.ExcecuteNonQuery(strSql)
                                 SpeichernDaten()
                             Else

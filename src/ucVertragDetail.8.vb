@@ -342,10 +342,10 @@ Partial Public Class ucVertragDetail
                     ElseIf drv("unterscheidung") = "Zuweisung" Then
 
                         'checken, ob das Dokument nicht schon zugewiesen wurde
-                        Dim sqlcounter As String = "select * from t_pm_doc_zuw where " & " categoryid=" & 1350 & " and wid=" & 10 & " and docid=" & CInt(drv("docid"))
+                        Dim sqlcounter As String = "select * from t_pm_doc_zuw where " & " categoryid=" & 1350 & " and wid=" & 10 & " and docid=" & CInt(drv("docid")) & " and vertragsid=" & m_VertragID
                         Dim dtcounter As DataTable = m_ds.RunQuery(sqlcounter)
                         If dtcounter.Rows.Count = 0 Then
-                            Dim sql As String = "update t_pm_doc_zuw set " & " categoryid=" & 1350 & ",wid=" & 10 & " where docid=" & CInt(dgvRow.Cells("colDocID").Value)
+                            Dim sql As String = "update t_pm_doc_zuw set " & " categoryid=" & 1350 & ",wid=" & 10 & " where docid=" & CInt(dgvRow.Cells("colDocID").Value) & " and vertragsid=" & m_VertragID & " and categoryid=1360 and wid=11"
                             m_ds.ExcecuteNonQuery(sql)
                             SpeichernDaten()
                         Else

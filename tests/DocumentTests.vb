@@ -124,6 +124,17 @@ Public Class DocumentTests
             Assert.Equal("1360/11", db.DataSource.RunQuery("select categoryid || '/' || wid from t_doc_ext").Rows(0)(0))
             Assert.Equal("Dokumente (0)", Find(Of TabPage)(detail, "TabDokumente").Text)
             Assert.Equal("Verträge (1)", Find(Of TabPage)(detail, "TabVertraege").Text)
+            ' An assignment moves to the other tab and back; the document's assignments to contract 2 stay.
+            db.DataSource.ExcecuteNonQuery("INSERT INTO t_doc_ext (docid, bezeichnung, key_type, key_value, categoryid, wid) VALUES (50, 'Gutachten', 'PMDocNr', 'PMDoc-2', 1350, 10); " &
+                "INSERT INTO t_pm_doc_zuw (docid, vertragsid, categoryid, wid) VALUES (50, 1, 1350, 10), (50, 2, 1350, 10), (50, 2, 1360, 11);")
+            Dim zuw = Function() String.Join(" ", db.DataSource.RunQuery("select vertragsid || ':' || categoryid || '/' || wid from t_pm_doc_zuw order by vertragsid, categoryid").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()))
+            detail.LoadTabDokumenteAndVertrag()
+            ClickCell(Find(Of DataGridView)(detail, "dgDokumente"), 0, "colVerschieben")
+            Assert.Equal("1:1360/11 2:1350/10 2:1360/11", zuw())
+            ShowTab(detail, "TabVertraege")
+            Dim vertraege = Find(Of DataGridView)(detail, "dgVertrag")
+            ClickCell(vertraege, vertraege.Rows.Cast(Of DataGridViewRow)().First(Function(r) r.Cells("colBezeichnung").Value = "Gutachten").Index, "colVerschieben")
+            Assert.Equal("1:1350/10 2:1350/10 2:1360/11", zuw())
             main.ContainerForm.Close()
         End Using
     End Sub
