@@ -74,11 +74,10 @@ Partial Public Class ucVertragDetail
                     Dim strSql As String
                     If doc.Schlagwoerter2.ToString.Contains("Vertragstyp:") Then
                         ' Strips the contract type from schlagwoerter2 directly in SQL. The third
-                        ' SUBSTRING argument is the position of the next ';' counted from the
-                        ' start of the field. For "Vertragstyp:Miete;" at position 1, that
-                        ' position is 18, so SUBSTRING returns the whole token including ';' and
-                        ' REPLACE removes every copy of it.
-                        strSql = "update t_doc_ext set schlagwoerter2 = replace(schlagwoerter2,SUBSTRING(schlagwoerter2,charindex('Vertragstyp:',Schlagwoerter2),CHARINDEX(';',Schlagwoerter2,charindex('Vertragstyp:',Schlagwoerter2))),'') where docid=" & CInt(strDocId)
+                        ' SUBSTRING argument is the token's length up to and including the next ';'.
+                        ' For "Plan;Vertragstyp:Miete;" the token starts at 6 and that ';' is at 23,
+                        ' so SUBSTRING returns "Vertragstyp:Miete;" and REPLACE removes every copy of it.
+                        strSql = "update t_doc_ext set schlagwoerter2 = replace(schlagwoerter2,SUBSTRING(schlagwoerter2,charindex('Vertragstyp:',Schlagwoerter2),CHARINDEX(';',Schlagwoerter2,charindex('Vertragstyp:',Schlagwoerter2)) - charindex('Vertragstyp:',Schlagwoerter2) + 1),'') where docid=" & CInt(strDocId)
                         m_ds.ExcecuteNonQuery(strSql)
                     End If
                 Next

@@ -92,7 +92,8 @@ Public Class DocumentTests
 
     <Fact>
     Public Sub DocumentTypeMenuAddsTheContractTypeOnceAndRemovesIt()
-        Vertrag("INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid, schlagwoerter, schlagwoerter2) VALUES ('Plan', 'PMDocNr', '000001-01', 1350, 10, 'Plan;', 'Plan;'), ('Leer', 'PMDocNr', '000001-01', 1350, 10, NULL, NULL);")
+        Vertrag("INSERT INTO t_doc_ext (bezeichnung, key_type, key_value, categoryid, wid, schlagwoerter, schlagwoerter2) VALUES ('Plan', 'PMDocNr', '000001-01', 1350, 10, 'Plan;', 'Plan;'), ('Leer', 'PMDocNr', '000001-01', 1350, 10, NULL, NULL), " &
+            "('Zusatz', 'PMDocNr', '000001-01', 1350, 10, 'Plan;Vertragstyp:Dienstleistung;Alt;', 'Plan;Vertragstyp:Dienstleistung;Alt;');")
         Using dis As New ModalDismisser With {.Answer = DialogResult.Yes}
             Dim main = StartVertragMain(1)
             Dim detail = OpenContract(main)
@@ -103,10 +104,10 @@ Public Class DocumentTests
             For Each t In {("cmnuDokumentenart", "cmnuDokumentenartEntfernen", "schlagwoerter2", "colSchlagwort2"), ("cmnuSchlagwort", "cmnuSchlagwortentfernen", "schlagwoerter", "colSchlagwort")}
                 menu(t.Item1).PerformClick()
                 menu(t.Item1).PerformClick()
-                Assert.Equal("Vertragstyp:Dienstleistung;|Plan;Vertragstyp:Dienstleistung;", arten(t.Item3))
+                Assert.Equal("Vertragstyp:Dienstleistung;|Plan;Vertragstyp:Dienstleistung;|Plan;Vertragstyp:Dienstleistung;Alt;", arten(t.Item3))
                 Assert.Equal("Plan;Vertragstyp:Dienstleistung;", Find(Of DataGridView)(detail, "dgDokumente").Rows.Cast(Of DataGridViewRow)().Single(Function(r) r.Cells("colBezeichnung").Value = "Plan").Cells(t.Item4).Value)
                 menu(t.Item2).PerformClick()
-                Assert.Equal("|Plan;", arten(t.Item3))
+                Assert.Equal("|Plan;|Plan;Alt;", arten(t.Item3))
             Next
             Assert.Equal(6, dis.Messages.Where(Function(m) m.StartsWith("Vertragstyp wurde")).Count())
             main.ContainerForm.Close()
