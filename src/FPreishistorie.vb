@@ -117,9 +117,12 @@ Public Class FPreishistorie
                     If MsgBox("Wollen Sie den Eintrag wirklich löschen?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                         Dim dr As DataRowView = Me.dgPreishistorie.Rows.Item(e.RowIndex).DataBoundItem
                         ' Deletes go straight to the database by "autoid" and do not wait for
-                        ' Speichern.
+                        ' Speichern. Unsaved edits are saved first, as the reload drops them.
+                        If cmdSave.Enabled Then cmdSave_Click(cmdSave, EventArgs.Empty)
+                        If cmdSave.Enabled Then Exit Sub
                         Dblayer.DeletePreisHistorie(m_ds, CInt(dr("autoid")))
                         LoadDaten()
+                        m_DialogResult = Windows.Forms.DialogResult.OK
 
                     End If
                 End If
@@ -173,7 +176,7 @@ Public Class FPreishistorie
             If Me.cmdSave.Enabled = True Then
                 If MsgBox("Wollen Sie ohne zu speichern schließen?", MsgBoxStyle.Information + MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     ' The dialog result comes from m_DialogResult. It stays Cancel unless an entry
-                    ' was added or a save succeeded.
+                    ' was added or deleted or a save succeeded.
                     Me.DialogResult = m_DialogResult
                     e.Cancel = False
                 Else
@@ -223,10 +226,10 @@ Public Class FPreishistorie
             If Not tbPreis.Text = String.Empty AndAlso IsNumeric(tbPreis.Text) Then
 
                 ' IsNumeric and CDbl both use the current culture, so under a German culture
-                ' "12,50" becomes 12.5.
+                ' "12,50" becomes 12.5. Unsaved edits are saved first, as the reload drops them.
+                If cmdSave.Enabled Then cmdSave_Click(cmdSave, EventArgs.Empty)
+                If cmdSave.Enabled Then Exit Sub
                 Dblayer.InsertPreishistorie(m_ds, m_VertragID, CDbl(tbPreis.Text), dtpDatumVon.Value, m_PreisTypID)
-                ' Reloading replaces m_dt with fresh data, so unsaved edits are no longer in the
-                ' grid.
                 Me.LoadDaten()
                 ' The insert is already stored, so the caller is told about the change even
                 ' without pressing Speichern.

@@ -226,7 +226,8 @@ INSERT INTO T_PM_PREISTYP VALUES ('11111111-1111-1111-1111-111111111111', 'Reini
 INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES (9, 'Depot', 'Mietvertrag', '000009-01', '2020-01-01', '2099-12-31');
 INSERT INTO t_pm_vertrag (vertragsid) VALUES (9);
 INSERT INTO T_PM_PREISHISTORIE (vertragsid, preistypid, preis, preisvon, preisbis) VALUES (9, '6C8FB599-F942-4B8E-873D-77B835B45715', 80, '2023-01-01', '2023-12-31');")
-        Using dis As New ModalDismisser()
+        Dim bisLeer As Boolean
+        Using dis As New ModalDismisser With {.Answer = DialogResult.Yes}
             dis.OnDialog = Sub(f)
                                ' "gültig bis" emptied, then a remark typed into the same row and Speichern clicked
                                Dim dg = Find(Of DataGridView)(f, "dgPreishistorie")
@@ -238,17 +239,34 @@ INSERT INTO T_PM_PREISHISTORIE (vertragsid, preistypid, preis, preisvon, preisbi
                                Dim save = Find(Of Button)(f, "cmdSave")
                                save.Focus()
                                save.PerformClick()
+                               bisLeer = IsDBNull(db.Scalar("select preisbis from T_PM_PREISHISTORIE where vertragsid = 9"))
+                               ' an edit left unsaved before an entry is added is saved, not dropped
+                               dg.Rows(0).Cells("colAnmerkung").Value = "zweite Runde"
+                               Find(Of TextBox)(f, "tbPreis").Text = "95"
+                               Find(Of Button)(f, "cmdAdd").PerformClick()
                                f.Close()
                            End Sub
             Dim main = StartVertragMain(1)
             Dim detail = OpenContract(main, 9)
             ShowTab(detail, "TabBetriebskosten")
-            Find(Of Button)(Find(Of ucPreishistorie)(detail, "ucPreis" & PM_PreisTypID.Heizkosten.ToString("N")), "btnPreishistorie").PerformClick()
+            Dim preis = Find(Of Button)(Find(Of ucPreishistorie)(detail, "ucPreis" & PM_PreisTypID.Heizkosten.ToString("N")), "btnPreishistorie")
+            preis.PerformClick()
 
-            Assert.Equal({"Speichern erfolgreich"}, dis.Messages)
-            Dim row = db.DataSource.RunQuery("select preisbis, anmerkung from T_PM_PREISHISTORIE where vertragsid = 9").Rows(0)
-            Assert.True(IsDBNull(row("preisbis")))
-            Assert.Equal("neu verhandelt", row("anmerkung"))
+            Assert.Equal({"Speichern erfolgreich", "Speichern erfolgreich"}, dis.Messages)
+            Assert.True(bisLeer)
+            Assert.Equal("zweite Runde", db.Scalar("select anmerkung from T_PM_PREISHISTORIE where vertragsid = 9 and preis = 80"))
+            ' a delete alone tells the caller that the history changed
+            Dim ergebnis = DialogResult.None
+            dis.OnDialog = Sub(f)
+                               If TypeOf f IsNot FPreishistorie Then f.DialogResult = DialogResult.Yes : Return
+                               Dim dg = Find(Of DataGridView)(f, "dgPreishistorie")
+                               ClickCell(dg, dg.Rows.Cast(Of DataGridViewRow)().First(Function(r) CDbl(r.Cells("colWert").Value) = 95).Index, "colDelete")
+                               f.Close()
+                               ergebnis = f.DialogResult
+                           End Sub
+            preis.PerformClick()
+            Assert.Equal(DialogResult.OK, ergebnis)
+            Assert.Equal(1L, CLng(db.Scalar("select count(*) from T_PM_PREISHISTORIE where vertragsid = 9")))
             main.ContainerForm.Close()
         End Using
     End Sub
