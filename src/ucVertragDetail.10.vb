@@ -179,9 +179,9 @@ Partial Public Class ucVertragDetail
                 If Not IsDBNull(dr.Item("anpassungsjahr")) Then
                     nUpDownJahr.Value = CDec(dr.Item("anpassungsjahr"))
 
-                    ' Thresholds are computed only when year, increase and index are all present.
-                    ' Otherwise the label keeps its previous text.
-                    If dr.Item("steigerung").ToString <> String.Empty AndAlso dr.Item("index").ToString <> String.Empty Then
+                    ' Thresholds are computed only when year, month, increase and index are all
+                    ' present. Otherwise the label keeps its previous text.
+                    If dr.Item("steigerung").ToString <> String.Empty AndAlso dr.Item("index").ToString <> String.Empty AndAlso Not IsDBNull(dr.Item("Anpassungsmonat")) Then
                         SchwellenwertBerechnung(dr.Item("Steigerung").ToString.Replace("%", ""), dr.Item("index"), dr.Item("Anpassungsjahr"), dr.Item("Anpassungsmonat"))
                     End If
                 Else
