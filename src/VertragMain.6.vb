@@ -42,8 +42,10 @@ Partial Public Class VertragMain
             ' Benutzungsart / Nutzungsbezeichnung
             query = "select distinct artNutzung as art from _Grundstuecke01"
             dt = ds.RunQuery(query)
-            i = 0
+            ' An art that is stored already keeps its number; new ones follow the highest stored number.
+            i = ds.RunQuery("select coalesce(max(cast(BENUETZARTNR as integer)) + 1, 0) from LDB_TBLBenuetzArt").Rows(0)(0)
             For Each row As DataRow In dt.Rows
+                If ds.RunQuery("select 1 from LDB_TBLBenuetzArt where BENUETZARTBEZ = @bez", New Dictionary(Of String, Object) From {{"bez", row("art")}}).Rows.Count > 0 Then Continue For
                 Dim im As New TORTERIO.BLL.InsertUpateManager(ds, "LDB_TBLBenuetzArt")
                 Dim art = Strings.Right("00" & i, 2)
                 im.AddDataParameter("BENUETZARTNR", art)
@@ -172,7 +174,7 @@ Partial Public Class VertragMain
     End Sub
 
     ''' <summary>
-    ''' The returned value is the one from InsertEZ. An exception yields False.
+    ''' The returned value is the one from InsertEZ. An exception goes to the caller.
     ''' </summary>
     Public Shared Function SaveGRST(ByVal ds As TORTERIODataSource, ByVal KGNummer As String, _
                              ByVal GSTNR As String, _
@@ -188,7 +190,7 @@ Partial Public Class VertragMain
 
             Return ok
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Function
@@ -215,8 +217,8 @@ Partial Public Class VertragMain
     End Function
 
     ''' <summary>
-    ''' Returns True only when a new EZ row was written. An existing row or an exception yields
-    ''' False.
+    ''' Returns True only when a new EZ row was written, False for an existing row. An exception
+    ''' goes to the caller.
     ''' </summary>
     Public Shared Function InsertEZ(ByVal ds As TORTERIODataSource, ByVal gbnr As String, ByVal eznr As String, ByVal bezeichnung As String) As Boolean
         Try
@@ -234,7 +236,7 @@ Partial Public Class VertragMain
                 Return False
             End If
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Function

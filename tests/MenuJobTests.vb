@@ -139,3 +139,36 @@ Public Class MenuJobTests
     End Function
 
 End Class
+
+''' <summary>The hidden land-register rebuild (Button2) from the staging table _Grundstuecke01.</summary>
+Public Class RebuildTests
+    Implements IClassFixture(Of DatabaseFixture)
+
+    Private ReadOnly db As DatabaseFixture
+
+    Public Sub New(fixture As DatabaseFixture)
+        db = fixture
+    End Sub
+
+    <Fact>
+    Public Sub TheRebuildCanRunAgainAndKeepsTheStoredUsageTypes()
+        db.DataSource.ExcecuteNonQuery("
+INSERT INTO LDB_TBLBenuetzArt (BENUETZARTNR, BENUETZARTBEZ, BENUETZARTKURZBEZ, STATUS) VALUES ('01', 'Gärten', 'Gärten', 'AKT');
+INSERT INTO _Grundstuecke01 (kgname, kgnummer, grstnr, name2, artNutzung, Nutzung, nutzflaeche, wirtschaftseinheit, Hauptwidmung, Unterwidmung) VALUES
+  ('Urfahr', '45204', '7/1', 'Hofweg 1', 'Bauflächen', 'Gebäude', 500, 'Hof Süd', 'Bauland', ''),
+  ('Urfahr', '45204', '7/2', 'Hofweg 3', 'Gärten', 'Garten', 120, 'Hof Süd', 'Grünland', '');")
+        Using dis As New ModalDismisser()
+            Dim main = StartVertragMain(1)
+            For lauf = 1 To 2
+                ClickControl(Find(Of Button)(main, "Button2"))
+                Assert.Equal("Durch", dis.Messages.Last())
+            Next
+            main.ContainerForm.Close()
+            Assert.Equal({"Durch", "Durch"}, dis.Messages)
+        End Using
+        Assert.Equal("01 Gärten;02 Bauflächen", db.Scalar("select string_agg(BENUETZARTNR || ' ' || BENUETZARTBEZ, ';' order by BENUETZARTNR) from LDB_TBLBenuetzArt"))
+        Assert.Equal("7/1 02;7/2 01", db.Scalar("select string_agg(x, ';' order by x) from (select distinct a.gstnr || ' ' || a.benuetzartnr as x from T_LIEG_ZUW_GRST z " &
+            "join LDB_TBLBenuetzAbschn a on a.kgnr = z.kgnr and a.eznr = z.eznr and a.gstnr = z.gstnr join t_liegenschaft l on l.liegid = z.liegid where l.wirtschaftskoerper = 'Hof Süd') s"))
+    End Sub
+
+End Class
