@@ -412,8 +412,8 @@ Partial Public Class VertragMain
             ShowWait.ShowDialog()
 
             ' IsCanceled is set only if the token was cancelled before the delegate started. A
-            ' cancel during AnalyzeDocument lets the task finish, and its result is still used.
-            If runningTaskProcess.IsCanceled Then
+            ' cancel during AnalyzeDocument lets the task finish, and its result is not used.
+            If runningTaskProcess.IsCanceled OrElse cts.IsCancellationRequested Then
 
                 TORTERIO.LogHandler.ShowError(GetType(VertragMain), "Vorgang wurde erfolgreich abgebrochen")
                 Return
@@ -554,7 +554,7 @@ Partial Public Class VertragMain
             End If
 
         Catch ex As Exception
-            MessageBox.Show("Ehhh")
+            TORTERIO.LogHandler.ShowError(GetType(VertragMain), "Fehler beim Hinzufügen mit KI" & vbNewLine & ex.Message, ex)
 
         End Try
 

@@ -117,7 +117,7 @@ Partial Public Class VertragMain
             End If
 
         Catch ex As Exception
-
+            TORTERIO.LogHandler.ShowError(GetType(VertragMain), "Fehler beim Öffnen des Berichts" & vbNewLine & ex.Message, ex)
         End Try
 
     End Sub
