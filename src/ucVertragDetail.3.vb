@@ -495,7 +495,7 @@ Partial Public Class ucVertragDetail
             cmdAddFirma.Visible = True
             cmdDeleteFirma.Visible = False
         End If
-        cmdAddFirma.Visible = True
+        cmdAddFirma.Visible = m_SecPolicy.AllowWrite
         cmdLiegZuweisung.Visible = False
         lbLiegzuweisung.Visible = False
         cmdLiegDel.Visible = False
