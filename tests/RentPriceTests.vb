@@ -183,9 +183,9 @@ INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis)
   (6, 'Büro', 'Mietvertrag', '000006-01', '2020-01-01', '2099-12-31'), (7, 'Halle', 'Mietvertrag', '000007-01', '2020-01-01', '2099-12-31');
 INSERT INTO t_pm_vertrag (vertragsid) VALUES (6), (7);
 INSERT INTO t_pm_doc_zusatz (vertragsid, index, anpassungsjahr, anpassungsmonat) VALUES (6, '2022', 2024, 4);
-INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES (8, 'Garage', 'Mietvertrag', '000008-01', '2020-01-01', '2099-12-31');
-INSERT INTO t_pm_vertrag (vertragsid) VALUES (8);
-INSERT INTO t_pm_doc_zusatz (vertragsid, index, steigerung, anpassungsjahr, monatueberpruefung) VALUES (8, '2022', '3', 2024, 5);")
+INSERT INTO t_pm_doc (autoid, bezeichnung, typ, rkvid, laufzeitvon, laufzeitbis) VALUES (12, 'Garage', 'Mietvertrag', '000012-01', '2020-01-01', '2099-12-31');
+INSERT INTO t_pm_vertrag (vertragsid) VALUES (12);
+INSERT INTO t_pm_doc_zusatz (vertragsid, index, steigerung, anpassungsjahr, monatueberpruefung) VALUES (12, '2022', '3', 2024, 5);")
         Using dis As New ModalDismisser()
             Dim main = StartVertragMain(1)
             Dim detail = OpenContract(main, 6)
@@ -196,7 +196,7 @@ INSERT INTO t_pm_doc_zusatz (vertragsid, index, steigerung, anpassungsjahr, mona
             Assert.Equal(-1, Find(Of ComboBox)(detail, "cbIndex").SelectedIndex)
             Assert.Equal(1950D, Find(Of NumericUpDown)(detail, "nUpDownJahr").Value)
             ' without an adjustment month the fields after it still load
-            OpenContract(main, 8)
+            OpenContract(main, 12)
             Assert.Empty(dis.Messages)
             Assert.Equal(5D, Find(Of NumericUpDown)(detail, "nUpDownMonatUeberpruefung").Value)
             main.ContainerForm.Close()
