@@ -194,7 +194,7 @@ Public Class FAddVertrag
     Private Sub cmdSave_Click(sender As System.Object, e As System.EventArgs) Handles cmdSave.Click
         Try
 
-            If Not cbBezeichnung.Text.ToString = String.Empty Then
+            If Not cbBezeichnung.Text.ToString.Trim = String.Empty Then
                 ErrorProvider1.SetError(cbBezeichnung, String.Empty)
                 cbBezeichnung.Text = cbBezeichnung.Text.ToString.TrimEnd(" "c)
                 ' Status is derived here, not read from cbStatus. For example, an end date of

@@ -178,7 +178,7 @@ Public Class FLiegZuweisung
 
                 ElseIf IsNumeric(Filter) AndAlso Not Column.DataType Is GetType(System.DateTime) Then
                     Dim _Filter As String = Filter.Replace(",", ".").TrimEnd(".").TrimStart(".")
-                    If CharCount(_Filter, ".") = 1 Then RowFilter &= Column.ColumnName & "=" & _Filter & " OR "
+                    If CharCount(_Filter, ".") <= 1 Then RowFilter &= Column.ColumnName & "=" & _Filter & " OR "
                 End If
             Next
 

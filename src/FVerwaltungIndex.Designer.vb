@@ -148,6 +148,7 @@ Partial Class FVerwaltungIndex
         Me.dgAusgabe.AllowUserToAddRows = False
         Me.dgAusgabe.AllowUserToDeleteRows = False
         DataGridViewCellStyle4.BackColor = System.Drawing.Color.Cornsilk
+        Me.dgAusgabe.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle4
         Me.dgAusgabe.AutoSizeRowsMode = System.Windows.Forms.DataGridViewAutoSizeRowsMode.AllCells
         Me.dgAusgabe.BackgroundColor = System.Drawing.Color.White
         Me.dgAusgabe.BorderStyle = System.Windows.Forms.BorderStyle.None
@@ -158,6 +159,7 @@ Partial Class FVerwaltungIndex
         DataGridViewCellStyle5.SelectionBackColor = System.Drawing.Color.FromArgb(CType(CType(252, Byte), Integer), CType(CType(185, Byte), Integer), CType(CType(151, Byte), Integer))
         DataGridViewCellStyle5.SelectionForeColor = System.Drawing.SystemColors.ControlText
         DataGridViewCellStyle5.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.dgAusgabe.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle5
         Me.dgAusgabe.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.TableLayoutPanel1.SetColumnSpan(Me.dgAusgabe, 4)
         DataGridViewCellStyle6.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
@@ -167,6 +169,7 @@ Partial Class FVerwaltungIndex
         DataGridViewCellStyle6.SelectionBackColor = System.Drawing.Color.Khaki
         DataGridViewCellStyle6.SelectionForeColor = System.Drawing.SystemColors.ControlText
         DataGridViewCellStyle6.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.dgAusgabe.DefaultCellStyle = DataGridViewCellStyle6
         Me.dgAusgabe.Dock = System.Windows.Forms.DockStyle.Fill
         Me.dgAusgabe.EnableHeadersVisualStyles = False
         Me.dgAusgabe.Location = New System.Drawing.Point(0, 140)
@@ -180,6 +183,7 @@ Partial Class FVerwaltungIndex
         DataGridViewCellStyle7.SelectionBackColor = System.Drawing.SystemColors.Highlight
         DataGridViewCellStyle7.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle7.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.dgAusgabe.RowHeadersDefaultCellStyle = DataGridViewCellStyle7
         Me.dgAusgabe.RowHeadersWidth = 25
         Me.dgAusgabe.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.CellSelect
         Me.dgAusgabe.ShowEditingIcon = False

@@ -335,6 +335,7 @@ Public Class FVerwaltungIndex
                 ' selects the years and data again.
                 LoadComboBasisJahreToIndexart()
             End If
+            frmAdd.Dispose()
         Catch ex As Exception
             ShowError(GetType(FVerwaltungIndex), "Fehler " & vbNewLine & ex.Message, ex)
         End Try
@@ -351,6 +352,7 @@ Public Class FVerwaltungIndex
             If frmAdd.DialogResult = Windows.Forms.DialogResult.OK Then
                 LoadComboIndexValues()
             End If
+            frmAdd.Dispose()
         Catch ex As Exception
             ShowError(GetType(FVerwaltungIndex), "Fehler " & vbNewLine & ex.Message, ex)
         End Try

@@ -179,7 +179,7 @@ Partial Public Class VertragMain
     Private Sub LoadComboBearbeiter()
 
         Try
-            Dim sql As String = "select distinct split.PNR as bearbeiter,case when fms.IDENT is null then bearbeiter else rtrim(fms.IDENT) end as IDENT
+            Dim sql As String = "select distinct split.PNR as bearbeiter,case when fms.IDENT is null then split.PNR else rtrim(fms.IDENT) end as IDENT
 from t_pm_doc doc
 cross apply dbo.spSplitString(doc.bearbeiter,';') as split
 left join T_FMS_Person fms on split.PNR = fms.PNR and fms.DVERNR='1'

@@ -147,7 +147,7 @@ Partial Public Class VertragMain
                         ' The scroll position is only set when the grid had a displayed scrolling
                         ' row before the click, meaning the index was not -1.
                         If Not m_FirstVisibleRowIndex = -1 Then
-                            dgVertrag.FirstDisplayedScrollingRowIndex = tbl.Rows.Count - 1
+                            dgVertrag.FirstDisplayedScrollingRowIndex = m_FirstVisibleRowIndex
                         End If
                         dgVertrag.Focus()
 
@@ -199,6 +199,7 @@ Partial Public Class VertragMain
         If Not FormatStyle = String.Empty Then
             col.DefaultCellStyle.Format = FormatStyle
         End If
+        col.DefaultCellStyle.Alignment = Alignemnt
         dg.Columns.Add(col)
     End Sub
     Public Shared Sub AddLinkColumnToDG(dg As DataGridView,

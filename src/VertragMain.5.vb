@@ -456,6 +456,7 @@ Partial Public Class VertragMain
         frm.StartPosition = FormStartPosition.CenterParent
         frm.Icon = System.Drawing.Icon.FromHandle(My.Resources.PlugInIcon.GetHicon)
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub cmnuMangeFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnuMangeFilter.Click

@@ -50,6 +50,7 @@ Public Class ucPreishistorie
             Else
                 LoadValues()
             End If
+            frm.Dispose()
         Catch ex As Exception
             LogHandler.ShowError(GetType(ucVertragDetail), "Fehler bei der Preishistorie" & ex.Message, ex)
         End Try

@@ -469,6 +469,7 @@ Partial Public Class ucVertragDetail
             If flookup.DialogResult = Windows.Forms.DialogResult.OK Then
                 CMBLoadCombo(ctrl)
             End If
+            flookup.Dispose()
         Catch ex As Exception
             LogHandler.ShowError(GetType(ucVertragDetail), "Fehler " & vbNewLine & ex.Message, ex)
         End Try

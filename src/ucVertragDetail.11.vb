@@ -102,9 +102,9 @@ Partial Public Class ucVertragDetail
                 dAktWert = CType(dtAktWert.Rows(0).Item("index_value"), Double)
             End If
 
-            ' The adjusted value is shown only for a numeric net value. Otherwise only the two
-            ' index values appear.
-            If IsNumeric(tbAuftragswertNetto.Text) Then
+            ' The adjusted value is shown only for a numeric net value and a base index. Otherwise
+            ' only the two index values appear.
+            If IsNumeric(tbAuftragswertNetto.Text) AndAlso dBasisWert <> 0 Then
                 lbIndexWerte.Text = "Basisindex: " & dBasisWert & "    aktueller Index: " & dAktWert & "    akt. Wert bereinigt(Index): " & FormatNumber((dAktWert / dBasisWert * CType(tbAuftragswertNetto.Text, Double)), 2)
             Else
                 lbIndexWerte.Text = "Basisindex: " & dBasisWert & "    aktueller Index: " & dAktWert

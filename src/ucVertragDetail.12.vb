@@ -26,6 +26,7 @@ Partial Public Class ucVertragDetail
             ' integer or a string.
             cbKostenstelle.SelectedValue = If(f.AuswahlString = "", CObj(CStr(If(f.AuswahlID = 0, -1, f.AuswahlID))), CObj(f.AuswahlString))
         End If
+        f.Dispose()
     End Sub
 
     Private Sub picKundmachung_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picKundmachung.Click
@@ -79,6 +80,7 @@ Partial Public Class ucVertragDetail
         Try
             Dim f As New FAddPreishistorie(Me.m_ds)
             f.ShowDialog()
+            f.Dispose()
             ' The list is reloaded whenever the dialog closes, whether or not an entry was added.
             AddCustomPreishistorien()
         Catch ex As Exception

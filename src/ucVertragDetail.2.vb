@@ -99,7 +99,7 @@ Partial Public Class ucVertragDetail
             End If
 
             ' Change events are switched off only from here on. The fields above are filled with
-            ' events as they were, and events come back on only after a load without exception.
+            ' events as they were, and events come back on at the end, after an exception too.
             m_EnableEvents = False
             If Not IsDBNull(dr("laufzeitvon")) Then
                 Me.dtpLaufzeitVon.Checked = True
@@ -453,6 +453,7 @@ Partial Public Class ucVertragDetail
             Me.m_EnableEvents = True
         Catch ex As Exception
             TORTERIO.LogHandler.ShowError(GetType(GarlaRen.ucVertragDetail), "Fehler beim Laden der Daten " + ex.Message, ex)
+            Me.m_EnableEvents = True
         End Try
     End Sub
     Private Sub LoadBearbeiter()

@@ -422,7 +422,7 @@ Partial Public Class ucVertragDetail
                 End If
             End If
         Catch ex As Exception
-
+            LogHandler.ShowError(GetType(ucVertragDetail), "Fehler bei den Optionen" & vbNewLine & ex.Message, ex)
         End Try
     End Sub
 

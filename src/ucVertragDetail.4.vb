@@ -113,6 +113,7 @@ Partial Public Class ucVertragDetail
                 ' alles machen
                 Me.LoadComboAuftragGeberNehmer(m_ds)
             End If
+            Auswahl.Dispose()
         Catch ex As Exception
             LogHandler.ShowError(GetType(ucVertragDetail), "Fehler beim Hinzufügen eines Auftraggeber.  " & vbCrLf & ex.Message, ex)
         End Try
@@ -416,10 +417,11 @@ Partial Public Class ucVertragDetail
             objFAddAnsprechpartner.StartPosition = FormStartPosition.CenterParent
             objFAddAnsprechpartner.Icon = System.Drawing.Icon.FromHandle(My.Resources.PlugInIcon.GetHicon)
             objFAddAnsprechpartner.ShowDialog()
+            objFAddAnsprechpartner.Dispose()
             ' The grid is reloaded whatever the dialog returned.
             LoadDGAuftragGeber()
         Catch ex As Exception
-
+            LogHandler.ShowError(GetType(ucVertragDetail), "Fehler beim Hinzufügen der Ansprechpartner" & vbNewLine & ex.Message, ex)
         End Try
     End Sub
 

@@ -1185,7 +1185,7 @@ Partial Class ucVertragDetail
         Me.TableLayoutPanel11.Controls.Add(Me.tbKostenFirma, 1, 1)
         Me.TableLayoutPanel11.Controls.Add(Me.tbKostenAdresse, 1, 2)
         Me.TableLayoutPanel11.Controls.Add(Me.tbKostenOrt, 3, 1)
-        Me.TableLayoutPanel11.Controls.Add(Me.tbKostenTelnr, 4, 2)
+        Me.TableLayoutPanel11.Controls.Add(Me.tbKostenTelnr, 3, 2)
         Me.TableLayoutPanel11.Location = New System.Drawing.Point(3, 6)
         Me.TableLayoutPanel11.Name = "TableLayoutPanel11"
         Me.TableLayoutPanel11.RowCount = 3

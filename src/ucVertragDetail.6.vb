@@ -322,6 +322,7 @@ dtpAbmeldung.MouseDown, dtpAnmeldung.MouseDown, dtpBankgarantieBis.MouseDown, dt
             If fAuftragnehmer.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                 LoadComboAuftragGeberNehmer(m_ds)
             End If
+            fAuftragnehmer.Dispose()
 
         Catch ex As Exception
             LogHandler.ShowError(GetType(ucVertragDetail), "Fehler beim Hinzufügen eines Auftragnehmer." & vbCrLf & ex.Message, ex)

@@ -41,12 +41,13 @@ Partial Public Class ucVertragDetail
             frm.StartPosition = FormStartPosition.CenterParent
             frm.Icon = Drawing.Icon.FromHandle(My.Resources.PlugInIcon.GetHicon)
             frm.ShowDialog()
+            frm.Dispose()
 
             ' The list is reloaded however the dialog was closed.
             LoadDGAuftragnehmer()
 
         Catch ex As Exception
-
+            LogHandler.ShowError(GetType(ucVertragDetail), "Fehler beim Hinzufügen der Ansprechpartner" & vbNewLine & ex.Message, ex)
         End Try
     End Sub
 
