@@ -165,6 +165,8 @@ Public Class FLiegZuweisung
     Private Sub FillList(Optional Filter As String = "", Optional CompareLike As Boolean = True)
 
         Dim RowFilter As String = ""
+        ' Without loaded data there is nothing to filter.
+        If m_dt Is Nothing Then Exit Sub
 
         If Not Filter = String.Empty AndAlso Not Filter = My.Resources.Resources.strFilterBox Then
             Dim SafeFilter As String = Filter.Replace("'", "''")
