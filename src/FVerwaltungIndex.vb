@@ -241,7 +241,7 @@ Public Class FVerwaltungIndex
 
             ' The values of the index type that the workbook fills are deleted once the workbook is
             ' open. If the import fails part-way, only the rows inserted so far remain.
-            strSql = "delete from t_pm_doc_index_values where index_uid = '981f8b90-b86b-454b-ad69-74573c478ab9'"
+            strSql = "delete from t_pm_doc_index_values where index_uid = @uid"
 
             strFilePath = ""
 
@@ -251,7 +251,7 @@ Public Class FVerwaltungIndex
             xl.Visible = True
 
             Dim xlMappe = xl.Workbooks.Open(strFilePath)
-            m_ds.ExcecuteNonQuery(strSql)
+            m_ds.ExcecuteNonQuery(strSql, New Dictionary(Of String, Object) From {{"uid", VertragMain.VPI_UID}})
 
             ' Each call reads the sheet named "VPI " plus that base year.
             ImportDaten(xlMappe, "1966")
@@ -300,7 +300,7 @@ Public Class FVerwaltungIndex
                         Exit For
                     End If
                     Dim insert As New InsertUpateManager(m_ds, "t_pm_doc_index_values")
-                    insert.AddDataParameter("index_uid", "981f8b90-b86b-454b-ad69-74573c478ab9")
+                    insert.AddDataParameter("index_uid", VertragMain.VPI_UID.ToString)
                     insert.AddDataParameter("index_basisjahr", Jahr)
                     insert.AddDataParameter("index_Jahr", arrValues(3, index))
                     ' Row 4 gives month 1 and row 15 gives month 12.

@@ -5,7 +5,7 @@ Imports TORTERIO.ADGV
 Imports TORTERIO.BLL
 Imports TORTERIO.CheckBoxComboBox
 
-''' <summary>The contract list's filters (J2) and its saved view, settings and named filters (J3).</summary>
+''' <summary>The contract list's filters and its saved view, settings and named filters.</summary>
 Public Class FilterTests
     Implements IClassFixture(Of DatabaseFixture)
 

@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports GarlaRen
 
-''' <summary>Contractor and client firms and their contacts in the detail panel (D5); ucAuftragnehmer created by a caller.</summary>
+''' <summary>Contractor and client firms and their contacts in the detail panel; ucAuftragnehmer created by a caller.</summary>
 Public Class FirmContactTests
     Implements IClassFixture(Of DatabaseFixture)
 

@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports GarlaRen
 
-''' <summary>Property assignment, additional properties and persons in the detail panel (issue 11).</summary>
+''' <summary>Property assignment, additional properties and persons in the detail panel.</summary>
 Public Class PropertyPersonTests
     Implements IClassFixture(Of DatabaseFixture)
 
