@@ -13,7 +13,7 @@ Public Class DataSourceTests
         db.DataSource.ExcecuteNonQuery("delete from t_pm_doc; delete from T_FMS_Person;
             insert into T_FMS_Person (PNR, DVERNR, IDENT) values ('12', '1', 'MAIER  '), ('34', '2', 'OTHER');
             insert into t_pm_doc (bezeichnung, bearbeiter) values ('a', '12;34'), ('b', ''), ('c', null)")
-        ' VertragMain.2.vb LoadComboBearbeiter
+        ' VertragMain.Loading.vb LoadComboBearbeiter
         Dim sql As String = "select distinct split.PNR as bearbeiter,case when fms.IDENT is null then bearbeiter else rtrim(fms.IDENT) end as IDENT
 from t_pm_doc doc
 cross apply dbo.spSplitString(doc.bearbeiter,';') as split
@@ -29,7 +29,7 @@ where bearbeiter is not null and len(bearbeiter) > 0 order by ident"
             insert into T_LIEGENSCHAFT (LIEGID, Wirtschaftskoerper) values (7, 'Haus Sieben');
             insert into T_FIRMENVERWALTUNG (firma, PLZ, Ort, Adresse, LiegID, geloescht) values
               ('Bau GmbH', '4020', 'Linz', 'Hauptplatz 1', 7, 0), ('Ohne Ort', '4020', null, 'Weg 2', null, null), ('Weg', '1', 'X', 'Y', null, 1)")
-        ' ucVertragDetail.4.vb cmdAuswahlGeber_Click
+        ' ucVertragDetail.ClientFirmAndSaveButton.vb cmdAuswahlGeber_Click
         Dim strSQL As String = "select firma.autoid,firma.gewerk,Lieg.Wirtschaftskoerper as liegenschaft,firma.firma ,firma.uidnummer, firma.PLZ + ' ' + firma.Ort + ', ' + firma.Adresse as anschrift" & vbCrLf
         strSQL &= " FROM [T_FIRMENVERWALTUNG] firma" & vbCrLf & vbTab & "  left Join [T_LIEGENSCHAFT] Lieg" & vbCrLf &
                   vbTab & "ON firma.LiegID = lieg.LIEGID where (geloescht is null or geloescht = 0) order by lieg.wirtschaftskoerper, firma.firma"
