@@ -21,7 +21,7 @@ Public Class FAddAnsprechpartner
                 ErrorProvider1.SetError(tbAnsprechpartner, "")
                 ' A False result keeps the dialog open and shows nothing; only a True result
                 ' confirms and closes.
-                If Dblayer.InsertAnsprechpartner(m_ds, m_FirmenID, tbAnsprechpartner.Text.ToString, tbEmail.Text.ToString, tbMobil.Text.ToString, tbAnmerkung.Text) Then
+                If Dblayer.InsertAnsprechpartner(m_ds, m_FirmenID, tbAnsprechpartner.Text, tbEmail.Text, tbMobil.Text, tbAnmerkung.Text) Then
                     MsgBox("Anlegen erfolgreich. ", MsgBoxStyle.Information)
                     Me.Close()
                 Else

@@ -59,9 +59,9 @@ Public Class FAddPreishistorie
     Private Sub btnHinzufügen_Click(sender As Object, e As EventArgs) Handles btnHinzufügen.Click
         Dim preishistoriename As String = tbPreishistorie.Text
 
-        If preishistoriename.ToString() <> "" Then
+        If preishistoriename <> "" Then
             Dim dr As DataRow = m_dtPreishistorien.NewRow()
-            dr("Name") = preishistoriename.ToString()
+            dr("Name") = preishistoriename
             If Not m_PreistypArten Is Nothing Then
                 If Not m_PreistypArten.Rows Is Nothing Then
                     If m_PreistypArten.Rows.Count > 0 Then
@@ -83,8 +83,7 @@ Public Class FAddPreishistorie
         If (e.RowIndex < 0) Then Exit Sub
 
         If dgPreishistorien.Columns(e.ColumnIndex).Name = dgPreishistorien.Columns("colDelete").Name Then
-            Dim result As MsgBoxResult = MsgBox("Wollen Sie den Preistyp wirklich löschen?", MsgBoxStyle.Information + MsgBoxStyle.YesNo)
-            If result = MsgBoxResult.Yes Then
+            If MsgBox("Wollen Sie den Preistyp wirklich löschen?", MsgBoxStyle.Information + MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 Dim dgr = dgPreishistorien.Rows(e.RowIndex)
                 Dim drv As DataRowView = DirectCast(dgr.DataBoundItem, DataRowView)
                 ' Deletes in the database straight away, and the reload replaces the table, so

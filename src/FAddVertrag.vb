@@ -171,21 +171,21 @@ Public Class FAddVertrag
         ' An unset field is Nothing, and VB compares Nothing as equal to String.Empty, so the
         ' block is skipped.
         If Me.p_Bezeichnung <> String.Empty Then
-            Dim tmpobj As Object = cbBezeichnung.DataSource
+            Dim dtBezeichnung As Object = cbBezeichnung.DataSource
             ' Late-bound on the DataTable behind the combo. The value goes in at position 0 so it
             ' can be selected even if no stored contract uses it yet. If it already exists, it is
             ' listed twice.
-            Dim newBez As DataRow = tmpobj.NewRow
+            Dim newBez As DataRow = dtBezeichnung.NewRow
             newBez("distinctwert") = p_Bezeichnung
-            tmpobj.Rows.InsertAt(newBez, 0)
+            dtBezeichnung.Rows.InsertAt(newBez, 0)
             cbBezeichnung.SelectedValue = p_Bezeichnung
         End If
 
         If Me.p_Typ <> String.Empty Then
-            Dim tmpobj As Object = cbTyp.DataSource
-            Dim newTyp As DataRow = tmpobj.NewRow
+            Dim dtTyp As Object = cbTyp.DataSource
+            Dim newTyp As DataRow = dtTyp.NewRow
             newTyp("distinctwert") = p_Typ
-            tmpobj.Rows.InsertAt(newTyp, 0)
+            dtTyp.Rows.InsertAt(newTyp, 0)
             cbTyp.SelectedValue = p_Typ
         End If
 
@@ -194,9 +194,9 @@ Public Class FAddVertrag
     Private Sub cmdSave_Click(sender As System.Object, e As System.EventArgs) Handles cmdSave.Click
         Try
 
-            If Not cbBezeichnung.Text.ToString.Trim = String.Empty Then
+            If Not cbBezeichnung.Text.Trim = String.Empty Then
                 ErrorProvider1.SetError(cbBezeichnung, String.Empty)
-                cbBezeichnung.Text = cbBezeichnung.Text.ToString.TrimEnd(" "c)
+                cbBezeichnung.Text = cbBezeichnung.Text.TrimEnd(" "c)
                 ' Status is derived here, not read from cbStatus. For example, an end date of
                 ' yesterday gives "A". An unchecked end date always gives "G".
                 Dim state As String = "G"
@@ -274,14 +274,14 @@ Public Class FAddVertrag
             End If
 
 
-            Dim dvAusw As New TORTERIO.BLL.FAuswahl(m_ds, "Auswahl Liegenschaft", My.Resources.PlugInIcon, "Liegenschaftsauswahl", dtWert, dtspal, "rkvid")
-            dvAusw.StartPosition = FormStartPosition.CenterParent
+            Dim auswahl As New TORTERIO.BLL.FAuswahl(m_ds, "Auswahl Liegenschaft", My.Resources.PlugInIcon, "Liegenschaftsauswahl", dtWert, dtspal, "rkvid")
+            auswahl.StartPosition = FormStartPosition.CenterParent
             ' A string result matches the rkvid values that the combo compares against.
-            dvAusw.RueckgabeNumericOrString = TORTERIO.BLL.EnumRueckgabeNumericOrString.String
-            dvAusw.ShowDialog()
+            auswahl.RueckgabeNumericOrString = TORTERIO.BLL.EnumRueckgabeNumericOrString.String
+            auswahl.ShowDialog()
             ' An empty result means nothing was chosen, so the current selection is kept.
-            If dvAusw.AuswahlString <> String.Empty Then
-                cbLiegenschaft.SelectedValue = dvAusw.AuswahlString
+            If auswahl.AuswahlString <> String.Empty Then
+                cbLiegenschaft.SelectedValue = auswahl.AuswahlString
 
             End If
 

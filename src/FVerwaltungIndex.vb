@@ -57,11 +57,11 @@ Public Class FVerwaltungIndex
 
     Private Sub LoadComboArt()
         Try
-            Dim dtAnreden = Dblayer.GetIndexArt(m_ds)
+            Dim dtIndexArten = Dblayer.GetIndexArt(m_ds)
 
             cmbIndexart.ValueMember = "index_uid"
             cmbIndexart.DisplayMember = "index_name_lang"
-            cmbIndexart.DataSource = dtAnreden
+            cmbIndexart.DataSource = dtIndexArten
         Catch ex As Exception
             ShowError(GetType(FVerwaltungIndex), "Fehler beim Befüllen der Combo(Indexart) " & vbNewLine & ex.Message, ex)
         End Try
@@ -83,11 +83,11 @@ Public Class FVerwaltungIndex
     End Function
     Private Sub LoadComboBasisJahreToIndexart()
         Try
-            Dim dtAnreden = Dblayer.GetJahreToIndexart(m_ds, CType(cmbIndexart.SelectedValue, Guid))
+            Dim dtBasisjahre = Dblayer.GetJahreToIndexart(m_ds, CType(cmbIndexart.SelectedValue, Guid))
 
             cmbBasisjahr.DisplayMember = "index_basisjahr"
             cmbBasisjahr.ValueMember = "index_basisjahr"
-            cmbBasisjahr.DataSource = dtAnreden
+            cmbBasisjahr.DataSource = dtBasisjahre
         Catch ex As Exception
             ShowError(GetType(FVerwaltungIndex), "Fehler beim Befüllen der Combo(JahrToIndexart) " & vbNewLine & ex.Message, ex)
         End Try
@@ -97,11 +97,11 @@ Public Class FVerwaltungIndex
 
     Private Sub LoadComboIndexValues()
         Try
-            Dim dtAnreden = Dblayer.GetDistinctJahreToIndex(m_ds, CType(cmbIndexart.SelectedValue, Guid), cmbBasisjahr.SelectedValue)
+            Dim dtJahre = Dblayer.GetDistinctJahreToIndex(m_ds, CType(cmbIndexart.SelectedValue, Guid), cmbBasisjahr.SelectedValue)
 
             cmbJahr.DisplayMember = "disjahre"
             cmbJahr.ValueMember = "disjahre"
-            cmbJahr.DataSource = dtAnreden
+            cmbJahr.DataSource = dtJahre
         Catch ex As Exception
             ShowError(GetType(FVerwaltungIndex), "Fehler beim Befüllen der Combo(Jahre) " & vbNewLine & ex.Message, ex)
         End Try
@@ -210,17 +210,14 @@ Public Class FVerwaltungIndex
         Speichern()
     End Sub
 
-    ''' <summary>
-    ''' Handles SelectedValueChanged, despite its name.
-    ''' </summary>
-    Private Sub cmbIndexart_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbIndexart.SelectedValueChanged
+    Private Sub cmbIndexart_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmbIndexart.SelectedValueChanged
 
         LoadComboBasisJahreToIndexart()
 
 
     End Sub
 
-    Private Sub cmbGrundlagenjahr_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbBasisjahr.SelectedIndexChanged
+    Private Sub cmbBasisjahr_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbBasisjahr.SelectedIndexChanged
         ' The year list is reloaded before the grid so that LoadDaten filters on the new year
         ' selection.
         LoadComboIndexValues()
@@ -282,7 +279,7 @@ Public Class FVerwaltungIndex
             Dim aktRow As Integer
             Dim xlRange As Object
             Dim arrValues As Array
-            Dim index As Integer
+            Dim jahrSpalte As Integer
 
             aktRow = 0
 
@@ -290,22 +287,22 @@ Public Class FVerwaltungIndex
             xlRange = xlSheet.UsedRange
 
             arrValues = xlRange.Value
-            For index = 2 To arrValues.GetUpperBound(1)
+            For jahrSpalte = 2 To arrValues.GetUpperBound(1)
 
-                If arrValues(3, index) = Nothing OrElse arrValues(3, index).ToString = "" Then
+                If arrValues(3, jahrSpalte) = Nothing OrElse arrValues(3, jahrSpalte).ToString = "" Then
                     Exit For
                 End If
-                For indexValue = 4 To 15
-                    If arrValues(indexValue, index) = Nothing OrElse arrValues(indexValue, index).ToString = String.Empty Then
+                For monatZeile = 4 To 15
+                    If arrValues(monatZeile, jahrSpalte) = Nothing OrElse arrValues(monatZeile, jahrSpalte).ToString = String.Empty Then
                         Exit For
                     End If
                     Dim insert As New InsertUpateManager(m_ds, "t_pm_doc_index_values")
                     insert.AddDataParameter("index_uid", VertragMain.VPI_UID.ToString)
                     insert.AddDataParameter("index_basisjahr", Jahr)
-                    insert.AddDataParameter("index_Jahr", arrValues(3, index))
+                    insert.AddDataParameter("index_Jahr", arrValues(3, jahrSpalte))
                     ' Row 4 gives month 1 and row 15 gives month 12.
-                    insert.AddDataParameter("index_Monat", indexValue - 3)
-                    insert.AddDataParameter("index_Value", arrValues(indexValue, index))
+                    insert.AddDataParameter("index_Monat", monatZeile - 3)
+                    insert.AddDataParameter("index_Value", arrValues(monatZeile, jahrSpalte))
                     insert.PerformInsert()
                 Next
 
@@ -362,7 +359,7 @@ Public Class FVerwaltungIndex
         cmsAdd.Show(sender, 10, 10)
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(sender As CheckBox, e As EventArgs) Handles chkIndexRemind.CheckedChanged
+    Private Sub chkIndexRemind_CheckedChanged(sender As CheckBox, e As EventArgs) Handles chkIndexRemind.CheckedChanged
         ' The date can be edited only while the reminder is on. This also runs when
         ' LoadIndexRemind sets Checked.
         dtpIndexRemind.Enabled = sender.Checked

@@ -414,8 +414,7 @@ Partial Public Class VertragMain
             Dv.RowFilter = FilterAll
             ' ToTable makes a new table from the filtered rows, so the grid is bound to a snapshot
             ' and not to the view over m_dt.
-            Dim dtfilter As DataTable = Dv.ToTable
-            DataGridViewServiceProvider.Fill(dgVertrag, dtfilter.DefaultView)
+            DataGridViewServiceProvider.Fill(dgVertrag, Dv.ToTable.DefaultView)
 
             ' The count and the order value total both come from the filtered view, not from the
             ' whole table.

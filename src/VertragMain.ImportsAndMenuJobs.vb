@@ -64,10 +64,10 @@ Partial Public Class VertragMain
                 Dim sKatastralgemeinde = CStr(row("kgname"))
                 Dim KGNR = CStr(row("kgnummer"))
                 ' Every parcel is given the same EZ number, 100.
-                Dim EZNR = CStr(100)
+                Dim EZNR = "100"
                 Dim GSTNR = CStr(row("grstnr"))
                 Dim GSTAdresse = CStr(row("name2"))
-                Dim Bentzungsart = CStr(row("artNutzung"))
+                Dim Benuetzungsart = CStr(row("artNutzung"))
                 Dim Nutzung = CStr(row("Nutzung"))
                 Dim Flaeche = CStr(row("nutzflaeche"))
 
@@ -99,13 +99,13 @@ Partial Public Class VertragMain
 
 
                 ' Benutzungsart
-                query = "select * from LDB_TBLBenuetzArt where BENUETZARTBEZ='" & Replace(Bentzungsart, "'", "''") & "'"
+                query = "select * from LDB_TBLBenuetzArt where BENUETZARTBEZ='" & Replace(Benuetzungsart, "'", "''") & "'"
                 Dim dt2 = ds.RunQuery(query)
-                ' If no entry matches, Bentzungsart keeps the description text instead of a
+                ' If no entry matches, Benuetzungsart keeps the description text instead of a
                 ' number. The second loop created an entry for each distinct artNutzung.
                 If dt2.Rows.Count = 0 Then
                 Else
-                    Bentzungsart = dt2.Rows(0)("BENUETZARTNR")
+                    Benuetzungsart = dt2.Rows(0)("BENUETZARTNR")
                 End If
                 ' Nutzungsbezeichnung
                 query = "select * from LDB_TBLNutzung where NUBEZ='" & Replace(Nutzung, "'", "''") & "'"
@@ -144,7 +144,7 @@ Partial Public Class VertragMain
 
                 ' Flaeche is passed to an Integer parameter. A non-numeric nutzflaeche throws here
                 ' and ends the run.
-                InsertGSTBenAbschn(ds, KGNR, GSTNR, EZNR, abschnNr, Nutzung, Bentzungsart, Flaeche, "", "", gb, row("Hauptwidmung").ToString, row("Unterwidmung").ToString)
+                InsertGSTBenAbschn(ds, KGNR, GSTNR, EZNR, abschnNr, Nutzung, Benuetzungsart, Flaeche, "", "", gb, row("Hauptwidmung").ToString, row("Unterwidmung").ToString)
 
                 ' Lieg zu neuer EZ
                 Dim q5 = "select * from T_LIEG_ZUW_GRST where kgnr='" & Replace(KGNR, "'", "''") & "' and eznr='" & Replace(EZNR, "'", "''") & "' and gstnr='" & Replace(GSTNR, "'", "''") & "' and liegid='" & Replace(GBNR, "'", "''") & "'"
@@ -441,7 +441,7 @@ Partial Public Class VertragMain
                     ' value throws, and the message below reports it.
                     Dim parms = e.NewValue.ToString.Split(";"c)
                     Dim filterId = parms(0)
-                    Dim bClickStatus As Boolean = False
+                    Dim bGefunden As Boolean = False
 
 
                     DataGridFilterBox1.SetFiltertext = ""
@@ -485,12 +485,12 @@ Partial Public Class VertragMain
                             dgVRow.Selected = True
                             ' Scrolls the selected row to the top of the visible area.
                             dgVertrag.FirstDisplayedScrollingRowIndex = dgVRow.Index
-                            bClickStatus = True
+                            bGefunden = True
                             Exit For
                         End If
                     Next
 
-                    If Not bClickStatus Then
+                    If Not bGefunden Then
                         sError = "Vertrag konnte nicht gefunden werden!"
                     End If
                 Catch ex As Exception

@@ -31,12 +31,12 @@ Partial Public Class VertragMain
 
             ' The checkbox positions 1 to 6 are fixed filter meanings. LoadView restores positions
             ' 1 to 5 by key, so both places must keep the same order. Position 6 is not restored.
-            Dim AlleVerträge As Boolean = DirectCast(cmbCheck.CheckBoxItems(1), CheckBoxComboBox.CheckBoxComboBoxItem).Checked
-            Dim Neu As Boolean = DirectCast(cmbCheck.CheckBoxItems(2), CheckBoxComboBox.CheckBoxComboBoxItem).Checked
-            Dim pNeu As Boolean = DirectCast(cmbCheck.CheckBoxItems(3), CheckBoxComboBox.CheckBoxComboBoxItem).Checked
-            Dim Abgelaufen As Boolean = DirectCast(cmbCheck.CheckBoxItems(4), CheckBoxComboBox.CheckBoxComboBoxItem).Checked
-            Dim Gueltig As Boolean = DirectCast(cmbCheck.CheckBoxItems(5), CheckBoxComboBox.CheckBoxComboBoxItem).Checked
-            Dim alleAussteller As Boolean = DirectCast(cmbCheck.CheckBoxItems(6), CheckBoxComboBox.CheckBoxComboBoxItem).Checked
+            Dim AlleVerträge As Boolean = cmbCheck.CheckBoxItems(1).Checked
+            Dim Neu As Boolean = cmbCheck.CheckBoxItems(2).Checked
+            Dim Bearbeitung As Boolean = cmbCheck.CheckBoxItems(3).Checked
+            Dim Abgelaufen As Boolean = cmbCheck.CheckBoxItems(4).Checked
+            Dim Gueltig As Boolean = cmbCheck.CheckBoxItems(5).Checked
+            Dim LaufzeitendeNichtBestaetigt As Boolean = cmbCheck.CheckBoxItems(6).Checked
 
             Dim Vertragstyp As String = cbTyp.Text
 
@@ -44,7 +44,7 @@ Partial Public Class VertragMain
                                                                 Vertragstyp,
                                                                 Gueltig,
                                                                 Abgelaufen,
-                                                                pNeu,
+                                                                Bearbeitung,
                                                                 Neu,
                                                                 False,
                                                                 FromWI,
@@ -56,7 +56,7 @@ Partial Public Class VertragMain
                                                                 m_PreisFrom,
                                                                 m_PreisTo,
                                                                 m_FilterPreisAktiv,
-                                                                alleAussteller,
+                                                                LaufzeitendeNichtBestaetigt,
                                                                 m_SecPolicyShowVersicherung.AllowWrite)
 
             ResultTable.Columns.Add("rowChecked", GetType(Boolean))
@@ -109,9 +109,9 @@ Partial Public Class VertragMain
                 ' adds A and B.
                 For Each parent As Secure.Interface.ISecurityPolicy In AvailablesecPolicies.Values
                     If parent.Group.Remark.StartsWith("???") Then
-                        Dim RigthsAll As String = parent.Group.Remark
-                        RigthsAll = RigthsAll.Replace("???", "")
-                        Dim Rights() As String = RigthsAll.Split(";"c)
+                        Dim RightsAll As String = parent.Group.Remark
+                        RightsAll = RightsAll.Replace("???", "")
+                        Dim Rights() As String = RightsAll.Split(";"c)
                         For Each Right As String In Rights
                             If Right <> "" Then
                                 FullAccess.Add(Right)
@@ -226,7 +226,7 @@ Partial Public Class VertragMain
             ' does not load each intermediate row. The handler is then called once below for the
             ' final selection.
             m_RejectEvents = True
-            FillList(DataGridFilterBox1.SetFiltertext.ToString, True)
+            FillList(DataGridFilterBox1.SetFiltertext, True)
             m_RejectEvents = False
 
             dgver_SelectionChanged(dgVertrag, EventArgs.Empty)
@@ -253,21 +253,21 @@ Partial Public Class VertragMain
                         If citem.Bearbeiter = s Then citem.IsSelected = True
                     Next
                 ElseIf row.Item("key") = "Alle" Then
-                    DirectCast(cmbCheck.CheckBoxItems(1), CheckBoxComboBox.CheckBoxComboBoxItem).Checked = row.Item("value")
+                    cmbCheck.CheckBoxItems(1).Checked = row.Item("value")
                 ElseIf row.Item("key") = "Neu" Then
-                    DirectCast(cmbCheck.CheckBoxItems(2), CheckBoxComboBox.CheckBoxComboBoxItem).Checked = row.Item("value")
+                    cmbCheck.CheckBoxItems(2).Checked = row.Item("value")
                 ElseIf row.Item("key") = "Bearbeitung" Then
-                    DirectCast(cmbCheck.CheckBoxItems(3), CheckBoxComboBox.CheckBoxComboBoxItem).Checked = row.Item("value")
+                    cmbCheck.CheckBoxItems(3).Checked = row.Item("value")
                 ElseIf row.Item("key") = "Abgelaufen" Then
-                    DirectCast(cmbCheck.CheckBoxItems(4), CheckBoxComboBox.CheckBoxComboBoxItem).Checked = row.Item("value")
+                    cmbCheck.CheckBoxItems(4).Checked = row.Item("value")
                 ElseIf row.Item("key") = "Gueltig" Then
-                    DirectCast(cmbCheck.CheckBoxItems(5), CheckBoxComboBox.CheckBoxComboBoxItem).Checked = row.Item("value")
+                    cmbCheck.CheckBoxItems(5).Checked = row.Item("value")
 
                 ElseIf row.Item("key") = "FiltertextBox" Then
                     ' An empty saved search text restores the prompt text instead of leaving the
                     ' box empty.
                     If row.Item("Value") = "" Then
-                        DataGridFilterBox1.SetFiltertext = "Suchtext hier eingeben..."
+                        DataGridFilterBox1.SetFiltertext = My.Resources.strFilterBox
                     Else
                         DataGridFilterBox1.SetFiltertext = row.Item("value")
                     End If
@@ -374,7 +374,7 @@ Partial Public Class VertragMain
             Dim Prompt = TORTERIO.BLL.LLMExtensions.GetDefaultDocumentAnalyzePrompt(m_datasource, DokumentenSchlagworter, DokumentenSchlagworter2)
             Prompt.Add("$DokumentKategorie$", TORTERIO.BLL.LLMExtensions.GetDocumentCategories(m_datasource)) 'zur Kategoriebestimmung nötig!
 
-            Dim ChatCompletionMessage1 As String
+            Dim ChatCompletionMessage As String
             Dim cts As New CancellationTokenSource
             ' start an asynchronous process
             Dim ShowWait As New TORTERIO.BLL.ucWait(cts, "Bitte warten Sie einen Moment")
@@ -420,15 +420,15 @@ Partial Public Class VertragMain
             Else
                 ' If the analysis threw, Result rethrows it wrapped, and the outer Catch handles
                 ' it.
-                ChatCompletionMessage1 = runningTaskProcess.Result
-                ChatCompletionMessage1.Trim("["c)
+                ChatCompletionMessage = runningTaskProcess.Result
+                ChatCompletionMessage.Trim("["c)
 
 
                 ' Any reply containing the quoted key "error" counts as a failed analysis and is
                 ' shown to the user.
-                If ChatCompletionMessage1.Contains("""error""") Then
+                If ChatCompletionMessage.Contains("""error""") Then
                     TORTERIO.LogHandler.ShowError(GetType(BLL.Documents.FDocAdd), "Die Analyze ist leider fehlgeschlagen" & vbCrLf &
-                                             ChatCompletionMessage1)
+                                             ChatCompletionMessage)
                     Return
 
                 End If
@@ -437,7 +437,7 @@ Partial Public Class VertragMain
 
             ' ClearOutput returns the parsed array and a success flag. Only the first array
             ' element is used below, and an empty array throws into the outer Catch.
-            Dim Response As ValueTuple(Of JArray, Boolean) = LLMConnector.GeneralUtils.ClearOutput(ChatCompletionMessage1)
+            Dim Response As ValueTuple(Of JArray, Boolean) = LLMConnector.GeneralUtils.ClearOutput(ChatCompletionMessage)
 
             'Antwort auswerten.
             If Response.Item2 = False Then
@@ -542,7 +542,7 @@ Partial Public Class VertragMain
                 importDoc.Bezeichnung = importDoc.Name
 
 
-                Dim result23 As Integer = BLL.Documents.DocumentHelper.AddDocument(importDoc, m_datasource, PlugInManager.Instance,
+                Dim neueDocID As Integer = BLL.Documents.DocumentHelper.AddDocument(importDoc, m_datasource, PlugInManager.Instance,
                                                                             PlugInManager.Instance.SecurityProvider.CurrentUser.ID)
 
                 ' The detail panel is reloaded so the attached document shows up. DoEvents lets

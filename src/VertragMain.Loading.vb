@@ -61,8 +61,7 @@ Partial Public Class VertragMain
     Private Sub LoadIndividuelleTexte()
         Try
 
-            Dim texte As New Dictionary(Of String, String)
-            texte = TORTERIO.BLL.FMCommon.GetIndividuelleModulText(m_datasource, "ProzessDokumente")
+            Dim texte As Dictionary(Of String, String) = TORTERIO.BLL.FMCommon.GetIndividuelleModulText(m_datasource, "ProzessDokumente")
 
 
             p_PlugInUeberschrift = texte("PlugInUeberschrift")

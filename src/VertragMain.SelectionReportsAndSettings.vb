@@ -160,8 +160,7 @@ Partial Public Class VertragMain
 
 
     Private Sub UpdateReportWindows()
-        Dim selIDs As String = TORTERIO.BLL.Common.ObjectKeyProvider.GetFloorIds_FromROOMs_SQLIn()
-        Dim IDs As String() = selIDs.Split(","c)
+        Dim IDs As String() = TORTERIO.BLL.Common.ObjectKeyProvider.GetFloorIds_FromROOMs_SQLIn().Split(","c)
 
         Dim selrkvIDs As String = TORTERIO.BLL.Common.ObjectKeyProvider.GetRKVIds_FromCurrentSel_SQLIn("NETTOFLAECHE")
         ' Every open report window receives the same floor IDs and the same current selection.
@@ -288,9 +287,9 @@ Partial Public Class VertragMain
         Try
             ' Width and display index are stored per column and per user, with the column name as
             ' the key.
-            For Each row As DataGridViewColumn In dgVertrag.Columns
-                TORTERIO.BLL.FMWPFLayer.SaveListenansicht(m_datasource, "ProzessDokumente", "Uebersicht", DRARALIOSecurityProvider.CurrentUser.ID, row.Name.ToString, "Width", row.Width)
-                TORTERIO.BLL.FMWPFLayer.SaveListenansicht(m_datasource, "ProzessDokumente", "Uebersicht", DRARALIOSecurityProvider.CurrentUser.ID, row.Name.ToString, "Index", row.DisplayIndex)
+            For Each col As DataGridViewColumn In dgVertrag.Columns
+                TORTERIO.BLL.FMWPFLayer.SaveListenansicht(m_datasource, "ProzessDokumente", "Uebersicht", DRARALIOSecurityProvider.CurrentUser.ID, col.Name, "Width", col.Width)
+                TORTERIO.BLL.FMWPFLayer.SaveListenansicht(m_datasource, "ProzessDokumente", "Uebersicht", DRARALIOSecurityProvider.CurrentUser.ID, col.Name, "Index", col.DisplayIndex)
             Next
             MsgBox("Speichern der Ansichtseinstellungen erfolgreich", MsgBoxStyle.Information)
         Catch ex As Exception
@@ -305,9 +304,9 @@ Partial Public Class VertragMain
 
             ' One entry is written for each selected editor. Editors that aren't selected leave no
             ' entry.
-            For Each row As ComboBearbeiterItem In cmbCheckBearbeiter.Items
-                If row.IsSelected = True Then
-                    TORTERIO.BLL.FMCommon.InsertFilterEinstellungen(m_datasource, "ProzessDokumente", "FilterEinstellung", "Bearbeiter", row.Bearbeiter, DRARALIOSecurityProvider.CurrentUser.ID)
+            For Each citem As ComboBearbeiterItem In cmbCheckBearbeiter.Items
+                If citem.IsSelected = True Then
+                    TORTERIO.BLL.FMCommon.InsertFilterEinstellungen(m_datasource, "ProzessDokumente", "FilterEinstellung", "Bearbeiter", citem.Bearbeiter, DRARALIOSecurityProvider.CurrentUser.ID)
                 End If
             Next
 
@@ -321,7 +320,7 @@ Partial Public Class VertragMain
 
             ' The placeholder text is saved as an empty string, so it is never restored as a real
             ' search text.
-            If DataGridFilterBox1.SetFiltertext <> "Suchtext hier eingeben..." Then
+            If DataGridFilterBox1.SetFiltertext <> My.Resources.strFilterBox Then
                 TORTERIO.BLL.FMCommon.InsertFilterEinstellungen(m_datasource, "ProzessDokumente", "FilterEinstellung", "FiltertextBox", DataGridFilterBox1.SetFiltertext, DRARALIOSecurityProvider.CurrentUser.ID)
             Else
                 TORTERIO.BLL.FMCommon.InsertFilterEinstellungen(m_datasource, "ProzessDokumente", "FilterEinstellung", "FiltertextBox", "", DRARALIOSecurityProvider.CurrentUser.ID)
@@ -339,8 +338,7 @@ Partial Public Class VertragMain
             ' stored anyway, and the success message still appears.
             FilterName = InputBox("Bitte geben Sie einen Filternamen ein: ", "Filtername")
             If FilterName <> "" Then
-                Dim DVFilter As String = dgVertrag.FilterString
-                Dblayer.InsertFilterIntoSchema(m_datasource, FilterName, DVFilter, DRARALIOSecurityProvider.CurrentUser.ID)
+                Dblayer.InsertFilterIntoSchema(m_datasource, FilterName, dgVertrag.FilterString, DRARALIOSecurityProvider.CurrentUser.ID)
             End If
 
             MsgBox("Speichern der Filtereinstellungen erfolgreich", MsgBoxStyle.Information)

@@ -125,8 +125,7 @@ Partial Public Class VertragMain
             ' DataSource must enumerate DataRowView items, and every row needs a non-null
             ' rowChecked value, because CBool throws on DBNull.
             For Each row As DataRowView In dgVertrag.DataSource
-                Dim checkedValue = row.Item("rowChecked")
-                If CBool(checkedValue) Then
+                If CBool(row.Item("rowChecked")) Then
                     ret.Add(row)
                 End If
             Next
@@ -243,8 +242,8 @@ Partial Public Class VertragMain
 
             LoadUCDetail()
             LoadDGstruktur()
-            ' Index 5 is the sixth entry, so LoadComboCheck must have added at least six items. It
-            ' is ticked before the first LoadDG call.
+            ' CheckBoxItems(5) is the fifth entry, "Gültig" (CheckBoxItems(0) is the control's own
+            ' blank entry). It is ticked before the first LoadDG call.
             cmbCheck.CheckBoxItems(5).Checked = True
             LoadDG(True)
 
