@@ -44,8 +44,7 @@ Public Class ucPreishistorie
             frm.StartPosition = FormStartPosition.CenterParent
             ' The values reload whatever the result, so the display matches the history after any
             ' change.
-            Dim DialogResult As DialogResult = frm.ShowDialog()
-            If DialogResult = System.Windows.Forms.DialogResult.OK Then
+            If frm.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 LoadValues()
             Else
                 LoadValues()

@@ -75,13 +75,13 @@ Partial Public Class ucVertragDetail
                     vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab
 
             ' The chosen row is identified by its Autoid column.
-            Dim ucAuswahl As New FAuswahl(m_ds, "Auswahl Auftraggeber", My.Resources.PlugInIcon, "Auftraggeber", strSQL, ColumnInfo, "Autoid")
+            Dim auswahl As New FAuswahl(m_ds, "Auswahl Auftraggeber", My.Resources.PlugInIcon, "Auftraggeber", strSQL, ColumnInfo, "Autoid")
 
-            ucAuswahl.StartPosition = FormStartPosition.CenterParent
+            auswahl.StartPosition = FormStartPosition.CenterParent
 
-            If ucAuswahl.ShowDialog = DialogResult.OK Then
+            If auswahl.ShowDialog = DialogResult.OK Then
                 ' An id of 0 selects the placeholder, which again runs the selection handler.
-                cbAuftraggeber.SelectedValue = If(ucAuswahl.AuswahlID = 0, -1, ucAuswahl.AuswahlID)
+                cbAuftraggeber.SelectedValue = If(auswahl.AuswahlID = 0, -1, auswahl.AuswahlID)
             End If
 
         Catch ex As Exception
@@ -94,26 +94,26 @@ Partial Public Class ucVertragDetail
 
 
             ' hier ein Fenster aufmachen
-            Dim Auswahl As New Windows.Forms.Form
+            Dim fAuftraggeber As New Windows.Forms.Form
             ' Add mode with id 0 creates a new firm.
             Dim uc As New ucFirmaAdd(m_ds, TORTERIO.BLL.EnumMode.Add, 0)
 
             ' The dialog is made a little larger than the control to leave room for the window
             ' frame.
-            Auswahl.Size = New System.Drawing.Size(uc.Width + 10, uc.Height + 20)
-            Auswahl.FormBorderStyle = FormBorderStyle.FixedDialog
+            fAuftraggeber.Size = New System.Drawing.Size(uc.Width + 10, uc.Height + 20)
+            fAuftraggeber.FormBorderStyle = FormBorderStyle.FixedDialog
             ' Escape closes the dialog through the control's cancel button.
-            Auswahl.CancelButton = uc.CancelButton
-            Auswahl.StartPosition = FormStartPosition.CenterParent
-            Auswahl.ControlBox = False
-            Auswahl.Controls.Add(uc)
-            Auswahl.ShowInTaskbar = False
+            fAuftraggeber.CancelButton = uc.CancelButton
+            fAuftraggeber.StartPosition = FormStartPosition.CenterParent
+            fAuftraggeber.ControlBox = False
+            fAuftraggeber.Controls.Add(uc)
+            fAuftraggeber.ShowInTaskbar = False
             ' Combos are reloaded only on OK, and the current selections are kept.
-            If Auswahl.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+            If fAuftraggeber.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                 ' alles machen
                 Me.LoadComboAuftragGeberNehmer(m_ds)
             End If
-            Auswahl.Dispose()
+            fAuftraggeber.Dispose()
         Catch ex As Exception
             LogHandler.ShowError(GetType(ucVertragDetail), "Fehler beim Hinzufügen eines Auftraggeber.  " & vbCrLf & ex.Message, ex)
         End Try
@@ -127,25 +127,25 @@ Partial Public Class ucVertragDetail
     ''' True makes the ordering-company fields editable and False locks them. The add-contact button
     ''' is touched only with write permission, and errors here are ignored.
     ''' </summary>
-    Private Sub AuftraggeberTextboxenSperren(TrueFalse As Boolean)
+    Private Sub AuftraggeberTextboxenSperren(bearbeitbar As Boolean)
         ' Funktion um die Textboxen im Tab Geber sperren! 
         Try
-            tbFirmaGeber.Enabled = TrueFalse
-            tbOrtGeber.Enabled = TrueFalse
-            tbPLZGeber.Enabled = TrueFalse
-            tbStrasseGeber.Enabled = TrueFalse
-            tbTelefonnrGeber.Enabled = TrueFalse
-            tbFaxnrGeber.Enabled = TrueFalse
-            tbEmailGeber.Enabled = TrueFalse
-            tbFirmenbuchnrGeber.Enabled = TrueFalse
-            tbUidnrGeber.Enabled = TrueFalse
-            tbAranrGeber.Enabled = TrueFalse
-            tbMobilGeber.Enabled = TrueFalse
-            tbReferenznrGeber.Enabled = TrueFalse
+            tbFirmaGeber.Enabled = bearbeitbar
+            tbOrtGeber.Enabled = bearbeitbar
+            tbPLZGeber.Enabled = bearbeitbar
+            tbStrasseGeber.Enabled = bearbeitbar
+            tbTelefonnrGeber.Enabled = bearbeitbar
+            tbFaxnrGeber.Enabled = bearbeitbar
+            tbEmailGeber.Enabled = bearbeitbar
+            tbFirmenbuchnrGeber.Enabled = bearbeitbar
+            tbUidnrGeber.Enabled = bearbeitbar
+            tbAranrGeber.Enabled = bearbeitbar
+            tbMobilGeber.Enabled = bearbeitbar
+            tbReferenznrGeber.Enabled = bearbeitbar
             If m_SecPolicy.AllowWrite Then
-                cmdAddAnsprechpartnerGeber.Enabled = TrueFalse
+                cmdAddAnsprechpartnerGeber.Enabled = bearbeitbar
 
-                cmdAddAnsprechpartnerGeber.Visible = TrueFalse
+                cmdAddAnsprechpartnerGeber.Visible = bearbeitbar
             End If
             ' The contact grid stays enabled in both states so contacts can still be mailed or
             ' deleted.
@@ -229,10 +229,8 @@ Partial Public Class ucVertragDetail
     Private Sub LoadDGAuftragGeber()
         Try
             ' The firm id comes from the combo, not m_AuftraggeberID. CInt of Nothing gives 0.
-            Dim dtZugewiesenePersonenGeber As DataTable = Dblayer.GetAnsprechpartner(m_ds, CInt(cbAuftraggeber.SelectedValue), m_VertragID)
-
             ' The table is kept so SaveAnsprechpartnerGeber can read each row's RowState.
-            m_dtAuftragGeber = dtZugewiesenePersonenGeber
+            m_dtAuftragGeber = Dblayer.GetAnsprechpartner(m_ds, CInt(cbAuftraggeber.SelectedValue), m_VertragID)
             dgAnsprechpartnerGeber.DataSource = m_dtAuftragGeber
         Catch ex As Exception
             LogHandler.ShowError(GetType(ucVertragDetail), "Fehler beim Laden der Ansprechpartner.  " & vbCrLf & ex.Message, ex)
@@ -259,15 +257,15 @@ Partial Public Class ucVertragDetail
             End If
 
             'combo mit daten fühlen
-            Dim oTmp As Object = cbAuftraggeber.SelectedValue
+            Dim vorherigerWert As Object = cbAuftraggeber.SelectedValue
             ' Events stay off while the combos are rebound, because setting DataSource raises
             ' SelectedIndexChanged, which would write a firm id into m_dr and reload the tab.
             m_EnableEvents = False
             cbAuftraggeber.DataSource = dtFirmenAuftraggeber
             cbAuftraggeberUebersicht.DataSource = dtFirmenAuftraggeber
-            If oTmp IsNot Nothing Then
-                cbAuftraggeber.SelectedValue = oTmp
-                cbAuftraggeberUebersicht.SelectedValue = oTmp
+            If vorherigerWert IsNot Nothing Then
+                cbAuftraggeber.SelectedValue = vorherigerWert
+                cbAuftraggeberUebersicht.SelectedValue = vorherigerWert
             End If
 
             ' combo auftragnehmer
@@ -280,16 +278,16 @@ Partial Public Class ucVertragDetail
             End If
 
             'combo mit daten fühlen
-            oTmp = cbAuftragnehmer.SelectedValue
+            vorherigerWert = cbAuftragnehmer.SelectedValue
             m_EnableEvents = False
             ' The contractor combos get a copy of the table so they keep their own selection;
             ' bound to the same table they would share one position with the ordering-company
             ' combos. The two contractor combos share this copy, so they move together.
             cbAuftragnehmer.DataSource = dtFirmenAuftraggeber.Copy()
             cbAuftragnehmerUebersicht.DataSource = cbAuftragnehmer.DataSource
-            If oTmp IsNot Nothing Then
-                cbAuftragnehmer.SelectedValue = oTmp
-                cbAuftragnehmerUebersicht.SelectedValue = oTmp
+            If vorherigerWert IsNot Nothing Then
+                cbAuftragnehmer.SelectedValue = vorherigerWert
+                cbAuftragnehmerUebersicht.SelectedValue = vorherigerWert
             End If
             m_EnableEvents = True
         Catch ex As Exception

@@ -71,7 +71,7 @@ Partial Public Class ucVertragDetail
 
     End Sub
 
-    Private Sub LoadJahrsvolumen()
+    Private Sub LoadJahresvolumen()
         Try
             Dim dtVertragsvolumen As DataTable = TORTERIO.BLL.FMCommon.GetDistinctWerteAusEinerSpalte(m_ds, "Jahresvolumen", "T_PM_vertrag", "")
             cbJahresvolumen.ValueMember = "Distinctwert"
@@ -309,8 +309,7 @@ Partial Public Class ucVertragDetail
 
         Try
 
-            Dim dt As DataTable = Dblayer.GetOptionen(m_ds, m_VertragID)
-            dgOption.DataSource = dt
+            dgOption.DataSource = Dblayer.GetOptionen(m_ds, m_VertragID)
         Catch ex As Exception
             LogHandler.ShowError(GetType(ucVertragDetail), "Fehler beim Laden der zugehörigen Optionen " & ex.Message, ex)
         End Try
@@ -369,19 +368,19 @@ Partial Public Class ucVertragDetail
 
 
                     ElseIf dgOption.Columns(e.ColumnIndex).Name = "colOption" Then
-                        ' Value holds the option's stored state, with DBNull counted as not
+                        ' gezogen holds the option's stored state, with DBNull counted as not
                         ' exercised. False leads to exercising the option and True to removing it,
-                        ' and the same Value is passed to UpdateOption in both branches.
-                        Dim Value As Boolean
+                        ' and the same gezogen is passed to UpdateOption in both branches.
+                        Dim gezogen As Boolean
                         If IsDBNull(gridrow.Cells("colOption").Value) Then
-                            Value = False
+                            gezogen = False
                         ElseIf CBool(gridrow.Cells("colOption").Value) Then
-                            Value = True
+                            gezogen = True
                         End If
 
-                        If Value = False Then
+                        If gezogen = False Then
                             If MsgBox("Wollen Sie wirklich diese Option ziehen? ", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
-                                Dblayer.UpdateOption(m_ds, id, m_VertragID, Value, CStr(gridrow.Cells("colOptionVon").Value), CStr(gridrow.Cells("colOptionBis").Value))
+                                Dblayer.UpdateOption(m_ds, id, m_VertragID, gezogen, CStr(gridrow.Cells("colOptionVon").Value), CStr(gridrow.Cells("colOptionBis").Value))
                                 If MsgBox("Wollen Sie das Datum der Neuausschreibung automatisch anpassen?" & vbNewLine & "Wenn Nein --> Geben Sie bitte manuell das Neuausschreibungsdatum ein", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                                     ' Year 1 is the default Date value, which means no re-tender
                                     ' date is set. An automatic recalculation needs that date as
@@ -406,7 +405,7 @@ Partial Public Class ucVertragDetail
                             ' Removing an exercised option also clears the re-tender reminder
                             ' date, so the user has to enter it again by hand.
                             If MsgBox("Wollen Sie die Option entfernen?" & vbNewLine & "Neuausschreibungsdatum muss neu gesetzt werden!", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
-                                Dblayer.UpdateOption(m_ds, id, m_VertragID, Value, CStr(gridrow.Cells("colOptionVon").Value), CStr(gridrow.Cells("colOptionBis").Value))
+                                Dblayer.UpdateOption(m_ds, id, m_VertragID, gezogen, CStr(gridrow.Cells("colOptionVon").Value), CStr(gridrow.Cells("colOptionBis").Value))
                                 Dblayer.UpdateOptionDatumNeuausErinnerungLoeschen(m_ds, m_VertragID)
                                 ButtonsAktivSchalten(True)
                             End If

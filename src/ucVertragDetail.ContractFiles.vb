@@ -7,7 +7,7 @@ Imports System.IO
 Partial Public Class ucVertragDetail
     Inherits System.Windows.Forms.UserControl
 
-    Private Sub LoadTreexx(Unterscheidung As EnumUnterscheidungSchlagwoerter)
+    Private Sub LoadTree(Unterscheidung As EnumUnterscheidungSchlagwoerter)
 
         Try
             trv.Nodes.Clear()
@@ -105,11 +105,10 @@ Partial Public Class ucVertragDetail
             ' Level 0 is the root, level 1 a keyword or the "keine Zuweisung" node, and level 2 a
             ' document node from LoadKnoten. Only level 2 carries a DataRow in Tag.
             If selNode IsNot Nothing AndAlso selNode.Level = 2 Then
-                Dim drView = CType(selNode.Tag, DataRow)
+                Dim dr = CType(selNode.Tag, DataRow)
 
 
-                Dim LegendetextID = drView.Item("docid")
-                TORTERIO.BLL.Documents.DocumentHelper.OpenDocument(LegendetextID, m_ds)
+                TORTERIO.BLL.Documents.DocumentHelper.OpenDocument(dr.Item("docid"), m_ds)
             End If
         Catch ex As Exception
             LogHandler.ShowError(GetType(ucVertragDetail), "Fehler " & vbNewLine & ex.Message, ex)
@@ -375,11 +374,11 @@ Partial Public Class ucVertragDetail
         End If
 
     End Sub
-    Private Sub LoadTreeVertragxxxx(Unterscheidung As EnumUnterscheidungSchlagwoerter)
+    Private Sub LoadTreeVertrag(Unterscheidung As EnumUnterscheidungSchlagwoerter)
 
         Try
             trvVertrag.Nodes.Clear()
-            ' Same layout as LoadTreexx, but it fills trvVertrag from the contract-file pair 1360
+            ' Same layout as LoadTree, but it fills trvVertrag from the contract-file pair 1360
             ' and 11.
             Dim dtRK = Dblayer.GetDistinctSchlagwoerter(m_ds, 1360, m_rkvid, 11, m_VertragID, Unterscheidung.ToString)
             If Unterscheidung = EnumUnterscheidungSchlagwoerter.Schlagwoerter Then

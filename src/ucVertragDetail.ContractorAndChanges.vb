@@ -249,10 +249,10 @@ dtpAbmeldung.ValueChanged, dtpAnmeldung.ValueChanged, dtpBankgarantieBis.ValueCh
             ' If no abbreviation matches, numeric text is treated as a person number, so "123;" is
             ' looked up as 123. Every failed lookup leaves the ident label empty.
             If IsNumeric(Me.cbBearbeiter.Text.TrimEnd(";")) Then
-                Dim drt As DataTable = FMPerson.GetPersonByPNR(m_ds, Me.cbBearbeiter.Text.TrimEnd(";"))
-                If Not drt Is Nothing Then
-                    If drt.Rows.Count > 0 Then
-                        Me.lbident.Text = drt.Rows(0)("ident").ToString.TrimEnd(" ")
+                Dim dtPerson As DataTable = FMPerson.GetPersonByPNR(m_ds, Me.cbBearbeiter.Text.TrimEnd(";"))
+                If Not dtPerson Is Nothing Then
+                    If dtPerson.Rows.Count > 0 Then
+                        Me.lbident.Text = dtPerson.Rows(0)("ident").ToString.TrimEnd(" ")
                     Else
                         Me.lbident.Text = ""
                     End If
@@ -284,10 +284,9 @@ chkLaufzeitEnde.CheckedChanged, chkSaleAndLeaseBack.CheckedChanged, chkUeberprue
 
 
     ''' <summary>
-    ''' This handler is wired to MouseDown, so clicking one of these pickers enables saving even
-    ''' before a value changes.
+    ''' Clicking one of these pickers enables saving even before a value changes.
     ''' </summary>
-    Private Sub dtp_MouseUp(sender As Object, e As MouseEventArgs) Handles dtpBaukostenzuschuss.MouseDown,
+    Private Sub dtp_MouseDown(sender As Object, e As MouseEventArgs) Handles dtpBaukostenzuschuss.MouseDown,
 dtpKuevVM.MouseDown, dtpKuevM.MouseDown,
 dtpAbmeldung.MouseDown, dtpAnmeldung.MouseDown, dtpBankgarantieBis.MouseDown, dtpBankgarantieVon.MouseDown, dtpBetriebskostenDatum.MouseDown, dtpErinnerung.MouseDown, dtpErstzulassung.MouseDown, dtpKuendigungAm.MouseDown, dtpKuendigungsdatum.MouseDown, dtpLaufzeitBis.MouseDown, dtpLaufzeitVon.MouseDown, dtpLiefertermin.MouseDown, dtpMindestlaufzeit.MouseDown, dtpNeuausschreibung.MouseDown, dtpPreisanpassung.MouseDown, dtpUmmeldung.MouseDown, dtpVertrag.MouseDown, dtpZuschlag.MouseDown
         Call ButtonsAktivSchalten(True)
@@ -360,31 +359,31 @@ dtpAbmeldung.MouseDown, dtpAnmeldung.MouseDown, dtpBankgarantieBis.MouseDown, dt
     ''' True enables the fields for editing and False locks them. The contacts grid is enabled in
     ''' both cases.
     ''' </summary>
-    Private Sub AuftragnehmerTextboxenSperren(TrueFalse As Boolean)
+    Private Sub AuftragnehmerTextboxenSperren(bearbeitbar As Boolean)
 
         Try
-            Me.tbFirma.Enabled = TrueFalse
-            Me.tbOrt.Enabled = TrueFalse
-            Me.tbPLZ.Enabled = TrueFalse
-            Me.tbStrasse.Enabled = TrueFalse
+            Me.tbFirma.Enabled = bearbeitbar
+            Me.tbOrt.Enabled = bearbeitbar
+            Me.tbPLZ.Enabled = bearbeitbar
+            Me.tbStrasse.Enabled = bearbeitbar
 
-            Me.tbTelefonnr.Enabled = TrueFalse
-            Me.tbFaxnr.Enabled = TrueFalse
-            Me.tbEmail.Enabled = TrueFalse
+            Me.tbTelefonnr.Enabled = bearbeitbar
+            Me.tbFaxnr.Enabled = bearbeitbar
+            Me.tbEmail.Enabled = bearbeitbar
 
-            Me.tbFirmenbuchnr.Enabled = TrueFalse
-            Me.tbUIDNr.Enabled = TrueFalse
+            Me.tbFirmenbuchnr.Enabled = bearbeitbar
+            Me.tbUIDNr.Enabled = bearbeitbar
 
-            Me.tbAranr.Enabled = TrueFalse
-            Me.tbMobil.Enabled = TrueFalse
+            Me.tbAranr.Enabled = bearbeitbar
+            Me.tbMobil.Enabled = bearbeitbar
 
-            Me.tbReferenznr.Enabled = TrueFalse
+            Me.tbReferenznr.Enabled = bearbeitbar
 
             ' The add-contact button is shown or hidden only for users with write permission. For
             ' others it keeps its current state.
             If m_SecPolicy.AllowWrite Then
-                Me.cmdAddAnsprchpartner.Enabled = TrueFalse
-                Me.cmdAddAnsprchpartner.Visible = TrueFalse
+                Me.cmdAddAnsprchpartner.Enabled = bearbeitbar
+                Me.cmdAddAnsprchpartner.Visible = bearbeitbar
             End If
             Me.dgAnsprechpartner.Enabled = True
 
@@ -470,8 +469,7 @@ dtpAbmeldung.MouseDown, dtpAnmeldung.MouseDown, dtpBankgarantieBis.MouseDown, dt
 
             ' Contacts come from the contractor currently selected in the combo, together with
             ' this contract's ID.
-            Dim dtAnsprechpartner As DataTable = Dblayer.GetAnsprechpartner(m_ds, CInt(Me.cbAuftragnehmer.SelectedValue), m_VertragID)
-            m_dtAuftragnehmer = dtAnsprechpartner
+            m_dtAuftragnehmer = Dblayer.GetAnsprechpartner(m_ds, CInt(Me.cbAuftragnehmer.SelectedValue), m_VertragID)
             dgAnsprechpartner.DataSource = m_dtAuftragnehmer
 
 
@@ -527,10 +525,10 @@ dtpAbmeldung.MouseDown, dtpAnmeldung.MouseDown, dtpBankgarantieBis.MouseDown, dt
                 dr = dgAnsprechpartner.Rows(e.RowIndex)
                 ' Deleting a contact requires write permission. Opening the mail link does not.
                 If m_SecPolicy.AllowWrite Then
-                    Dim m_autoId As Integer = dr.Cells("colAutoid").Value
+                    Dim iAutoid As Integer = dr.Cells("colAutoid").Value
                     If dgAnsprechpartner.Columns(e.ColumnIndex).Name = "colDelete" Then
                         If MsgBox("Wollen Sie den Ansprechpartner wirklich löschen? ", vbYesNo + vbQuestion) = vbYes Then
-                            Dblayer.DeleteAnsprechpartner(m_ds, m_autoId)
+                            Dblayer.DeleteAnsprechpartner(m_ds, iAutoid)
                             Call LoadDGAuftragnehmer()
                         End If
                     End If

@@ -24,7 +24,7 @@ Partial Public Class ucVertragDetail
                 Dim sVerfahrensart As String = TORTERIO.PropertyService.Get(Of String)("RKVView.ProzessDokumente.Verfahrensart", "")
                 Dim dtabelle As DataTable = New DataTable
                 dtabelle.Columns.Add("Distinctwert")
-                Dim teile As String() = sVerfahrensart.ToString().Split(New Char() {";"c})
+                Dim teile As String() = sVerfahrensart.Split(New Char() {";"c})
                 For Each teil As String In teile
                     Dim dRow As DataRow = dtabelle.NewRow()
                     dRow("Distinctwert") = teil
@@ -288,11 +288,11 @@ Partial Public Class ucVertragDetail
                 ' from the record, so setting it here is not treated as a user change.
                 m_BlockFachabteilungPersonChangeEvent = True
                 'Alle PNR Notieren
-                Dim sPNRQuotetList As String = "'" & sIPA.Replace("'", "''")
-                sPNRQuotetList = sPNRQuotetList.TrimEnd(CChar(";"))
-                sPNRQuotetList = sPNRQuotetList.Replace(";", "','")
-                sPNRQuotetList = sPNRQuotetList & "'"
-                Dim dtIdent As DataTable = TORTERIO.BLL.FMCommon.CheckZustaendigePersonIsPNR(m_ds, sPNRQuotetList)
+                Dim sPNRQuotedList As String = "'" & sIPA.Replace("'", "''")
+                sPNRQuotedList = sPNRQuotedList.TrimEnd(CChar(";"))
+                sPNRQuotedList = sPNRQuotedList.Replace(";", "','")
+                sPNRQuotedList = sPNRQuotedList & "'"
+                Dim dtIdent As DataTable = TORTERIO.BLL.FMCommon.CheckZustaendigePersonIsPNR(m_ds, sPNRQuotedList)
                 'Ermitteln Hauptidents zum Anzeigen
                 If Not dtIdent Is Nothing Then
                     If dtIdent.Rows.Count > 0 Then

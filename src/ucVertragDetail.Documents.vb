@@ -20,11 +20,9 @@ Partial Public Class ucVertragDetail
             If m_dtAuftragnehmer Is Nothing = False Then
 
                 For Each dr As DataRow In m_dtAuftragnehmer.Rows
-                    Dim RowState As DataRowState = dr.RowState
-                    Select Case RowState
+                    Select Case dr.RowState
                         Case DataRowState.Modified
-                            ' CInt of SelectedValue throws when no contractor is selected. The
-                            ' error is shown by the catch below.
+                            ' Without a selected contractor, CInt gives firm id 0.
                             Dblayer.UpdateAnsprechpartner(m_ds, dr, CInt(cbAuftragnehmer.SelectedValue), m_VertragID)
                     End Select
                 Next
@@ -56,10 +54,10 @@ Partial Public Class ucVertragDetail
         ' Trees are rebuilt only when their grouping view is active. The radio button chooses
         ' between keywords (Schlagwoerter) and document type (Schlagwoerter2).
         If Not radListenansicht.Checked Then
-            ShowDocumentsAsTree(trv, CType(dgDokumente.DataSource, DataTable), CType(If(radGrpSchlagwort.Checked = True, EnumUnterscheidungSchlagwoerter.Schlagwoerter, EnumUnterscheidungSchlagwoerter.Schlagwoerter2), EnumUnterscheidungSchlagwoerter))
+            ShowDocumentsAsTree(trv, CType(dgDokumente.DataSource, DataTable), If(radGrpSchlagwort.Checked = True, EnumUnterscheidungSchlagwoerter.Schlagwoerter, EnumUnterscheidungSchlagwoerter.Schlagwoerter2))
         End If
         If Not radListenansichtVertrag.Checked Then
-            ShowDocumentsAsTree(trvVertrag, CType(dgVertrag.DataSource, DataTable), CType(If(radGrpSchlagwoerterVertrag.Checked = True, EnumUnterscheidungSchlagwoerter.Schlagwoerter, EnumUnterscheidungSchlagwoerter.Schlagwoerter2), EnumUnterscheidungSchlagwoerter))
+            ShowDocumentsAsTree(trvVertrag, CType(dgVertrag.DataSource, DataTable), If(radGrpSchlagwoerterVertrag.Checked = True, EnumUnterscheidungSchlagwoerter.Schlagwoerter, EnumUnterscheidungSchlagwoerter.Schlagwoerter2))
         End If
     End Sub
 
@@ -77,13 +75,13 @@ Partial Public Class ucVertragDetail
             VertragMain.AddTextboxColumnToDG(dgDokumente, "colDatumEnde", "Datum Ende", "datum_ende", 80, 100, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.NotSet, Nothing)
             VertragMain.AddTextboxColumnToDG(dgDokumente, "colDatumErinnerung", "Datum Erinnerung", "datum_erinnerung", 80, 100, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.NotSet, Nothing)
 
-            Dim imgcolskip As New DataGridViewImageColumn
-            imgcolskip.Image = My.Resources.verschieben
-            imgcolskip.Name = "colVerschieben"
-            imgcolskip.Width = 40
-            imgcolskip.HeaderText = ""
-            imgcolskip.ToolTipText = "Verschieben des Dokumentes zu den Verträgen"
-            dgDokumente.Columns.Add(imgcolskip)
+            Dim colVerschieben As New DataGridViewImageColumn
+            colVerschieben.Image = My.Resources.verschieben
+            colVerschieben.Name = "colVerschieben"
+            colVerschieben.Width = 40
+            colVerschieben.HeaderText = ""
+            colVerschieben.ToolTipText = "Verschieben des Dokumentes zu den Verträgen"
+            dgDokumente.Columns.Add(colVerschieben)
 
             ' Hidden data columns. colDocID is read by the move handler, and colAutoId is bound to
             ' categoryid, not to an autoid field.
@@ -93,13 +91,13 @@ Partial Public Class ucVertragDetail
             VertragMain.AddTextboxColumnToDG(dgDokumente, "colName", "name", "name", 100, 10, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.NotSet, Nothing)
             VertragMain.AddTextboxColumnToDG(dgDokumente, "colDocID", "DocID", "docid", 100, 10, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.NotSet, Nothing)
 
-            Dim imgcol5 As New DataGridViewImageColumn
-            imgcol5.Image = My.Resources.Download
-            imgcol5.Name = "colDokDownload"
-            imgcol5.Width = 25
-            imgcol5.HeaderText = ""
-            imgcol5.ToolTipText = "Dokument auf dem Computer speichern"
-            dgDokumente.Columns.Add(imgcol5)
+            Dim colDokDownload As New DataGridViewImageColumn
+            colDokDownload.Image = My.Resources.Download
+            colDokDownload.Name = "colDokDownload"
+            colDokDownload.Width = 25
+            colDokDownload.HeaderText = ""
+            colDokDownload.ToolTipText = "Dokument auf dem Computer speichern"
+            dgDokumente.Columns.Add(colDokDownload)
 
             TORTERIO.BLL.FMCommon.AddImageColumnToDG(dgDokumente, "colDeleteZuw", My.Resources.i_del, 25, Nothing)
             dgDokumente.Columns("colDeleteZuw").ToolTipText = "Löschen von einem zugewiesenen Dokument" & vbNewLine & "Es wird nur die Zuweisung gelöscht"
@@ -114,19 +112,19 @@ Partial Public Class ucVertragDetail
         If m_rkvid <> String.Empty Then
             Dim sp As DRARALIO.DRARALIOSecurityPolicy
 
-            Dim sakg As DRARALIO.DRARALIOSecurityPolicy
+            Dim spAllgemein As DRARALIO.DRARALIOSecurityPolicy
 
             ' Policies opened from WI use the "_DOX" variants. Write access is granted if either
             ' the project-dependent or the general policy allows it.
             If m_FromWI = True Then
                 sp = DRARALIO.DRARALIOSecurityProvider.GetInheritedSecPolicyProjectDependend("ProzessDokumente_DOX", m_rkvid)
-                sakg = DRARALIO.DRARALIOSecurityProvider.GetInheritedSecPolicy("ProzessDokumente_DOX")
+                spAllgemein = DRARALIO.DRARALIOSecurityProvider.GetInheritedSecPolicy("ProzessDokumente_DOX")
             Else
                 sp = DRARALIO.DRARALIOSecurityProvider.GetInheritedSecPolicyProjectDependend("ProzessDokumente", m_rkvid)
-                sakg = DRARALIO.DRARALIOSecurityProvider.GetInheritedSecPolicy("ProzessDokumente")
+                spAllgemein = DRARALIO.DRARALIOSecurityProvider.GetInheritedSecPolicy("ProzessDokumente")
             End If
 
-            Dim frm As New FDoc(m_ds, m_PluginManager, 1350, 10, m_rkvid, sp.AllowWrite Or sakg.AllowWrite)
+            Dim frm As New FDoc(m_ds, m_PluginManager, 1350, 10, m_rkvid, sp.AllowWrite Or spAllgemein.AllowWrite)
 
             ' The defaults apply only when the key is absent from the configuration.
             frm.DocServerPath = PropertyService.Get(Of String)("RKVView.Documents.DocServerPath", "L:\RKVView_Dokumente")
@@ -282,14 +280,14 @@ Partial Public Class ucVertragDetail
 
     Private Sub dgDokumente_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgDokumente.ColumnHeaderMouseClick
         Try
-            Dim dvx As New DataView
+            Dim dv As New DataView
             ' The grid may be bound to a DataView or a DataTable. In both cases the sort goes on
             ' the view the grid shows.
             If dgDokumente.DataSource.GetType().ToString() = "System.Data.DataView" Then
-                dvx = CType(dgDokumente.DataSource, DataView)
+                dv = CType(dgDokumente.DataSource, DataView)
             Else
                 Dim dt As DataTable = CType(dgDokumente.DataSource, DataTable)
-                dvx = dt.DefaultView
+                dv = dt.DefaultView
             End If
             ' Date columns sort on companion columns (DTBeginnSort and the others), not on the
             ' displayed text. A text sort of dd.MM.yyyy would order by day first. A missing
@@ -297,35 +295,35 @@ Partial Public Class ucVertragDetail
             If dgDokumente.Columns(e.ColumnIndex).Name = "colDatumBeginn" Then
                 ' Each date column keeps its own direction flag. Flags start False, so the first
                 ' click sorts ascending. Clicking another column does not reset them.
-                If m_sorDTBeginnAsc = True Then
-                    dvx.Sort = "DTBeginnSort desc"
-                    m_sorDTBeginnAsc = False
+                If m_sortDTBeginnAsc = True Then
+                    dv.Sort = "DTBeginnSort desc"
+                    m_sortDTBeginnAsc = False
                 Else
-                    dvx.Sort = "DTBeginnSort asc"
-                    m_sorDTBeginnAsc = True
+                    dv.Sort = "DTBeginnSort asc"
+                    m_sortDTBeginnAsc = True
                 End If
             ElseIf dgDokumente.Columns(e.ColumnIndex).Name = "colDatumEnde" Then
-                If m_sorDTEndeAsc = True Then
-                    dvx.Sort = "DTEndeSort desc"
-                    m_sorDTEndeAsc = False
+                If m_sortDTEndeAsc = True Then
+                    dv.Sort = "DTEndeSort desc"
+                    m_sortDTEndeAsc = False
                 Else
-                    dvx.Sort = "DTEndeSort asc"
-                    m_sorDTEndeAsc = True
+                    dv.Sort = "DTEndeSort asc"
+                    m_sortDTEndeAsc = True
                 End If
             ElseIf dgDokumente.Columns(e.ColumnIndex).Name = "colDatumVertrag" Then
                 If m_sortDTVertragAsc = True Then
-                    dvx.Sort = "DTVertragSort desc"
+                    dv.Sort = "DTVertragSort desc"
                     m_sortDTVertragAsc = False
                 Else
-                    dvx.Sort = "DTVertragSort asc"
+                    dv.Sort = "DTVertragSort asc"
                     m_sortDTVertragAsc = True
                 End If
             ElseIf dgDokumente.Columns(e.ColumnIndex).Name = "colDatumErinnerung" Then
                 If m_sortDTErinnerungAsc = True Then
-                    dvx.Sort = "DTErinnerungSort desc"
+                    dv.Sort = "DTErinnerungSort desc"
                     m_sortDTErinnerungAsc = False
                 Else
-                    dvx.Sort = "DTErinnerungSort asc"
+                    dv.Sort = "DTErinnerungSort asc"
                     m_sortDTErinnerungAsc = True
                 End If
             End If
@@ -340,11 +338,11 @@ Partial Public Class ucVertragDetail
 
         ' Cleared first because this runs on every reload and would otherwise duplicate the nodes.
         treeView.Nodes.Clear()
-        Dim Node As TreeNode = Nothing
+        Dim rootNode As TreeNode = Nothing
         If byTag = EnumUnterscheidungSchlagwoerter.Schlagwoerter Then
-            Node = treeView.Nodes.Add("Schlagwörter")
+            rootNode = treeView.Nodes.Add("Schlagwörter")
         ElseIf byTag = EnumUnterscheidungSchlagwoerter.Schlagwoerter2 Then
-            Node = treeView.Nodes.Add("Dokumentenart")
+            rootNode = treeView.Nodes.Add("Dokumentenart")
         End If
         treeView.ImageIndex = 28
         treeView.SelectedImageIndex = 28
@@ -363,33 +361,33 @@ Partial Public Class ucVertragDetail
                 ' Tags are separated by ";", and empty pieces are dropped. A document with several
                 ' tags is added once under each tag node.
                 For Each key As String In tags.Split(";".ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
-                    Dim node2 As TreeNode
+                    Dim tagNode As TreeNode
                     ' Tag nodes are looked up by Name, which is set to the tag text below.
                     ' TreeNodeCollection key lookups ignore case, so "Miete" and "miete" share one
                     ' node.
-                    If Node.Nodes.ContainsKey(key) Then
-                        node2 = Node.Nodes(key)
+                    If rootNode.Nodes.ContainsKey(key) Then
+                        tagNode = rootNode.Nodes(key)
                     Else
-                        node2 = New TreeNode
-                        node2.Name = key
-                        node2.Text = key
-                        node2.ImageIndex = 28
-                        node2.SelectedImageIndex = 28
-                        Node.Nodes.Add(node2)
+                        tagNode = New TreeNode
+                        tagNode.Name = key
+                        tagNode.Text = key
+                        tagNode.ImageIndex = 28
+                        tagNode.SelectedImageIndex = 28
+                        rootNode.Nodes.Add(tagNode)
 
                     End If
 
-                    node2.Nodes.Add(CreateDocNodeFromRow(CType(o, DataRow)))
+                    tagNode.Nodes.Add(CreateDocNodeFromRow(CType(o, DataRow)))
                 Next
             End If
         Next
 
         ' The "keine Zuweisung" node is always added after all tag nodes, even when it has no
         ' children.
-        Node.Nodes.Add(nodeOhneZuweisung)
+        rootNode.Nodes.Add(nodeOhneZuweisung)
 
         ' Expands only the root, so the tag nodes stay collapsed.
-        Node.Expand()
+        rootNode.Expand()
     End Sub
 
     Private Function CreateDocNodeFromRow(ByVal dr As DataRow) As TreeNode

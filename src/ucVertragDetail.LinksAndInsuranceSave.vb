@@ -41,18 +41,18 @@ Partial Public Class ucVertragDetail
         Try
             ' Both document handlers are identical except for this category argument (1352 here,
             ' 1351 below). Change shared settings in both.
-            Dim m_DocManager As New TORTERIO.BLL.DRARALIO.FDoc(m_ds, Me.m_PluginManager, 1352, 1, CStr(m_VertragID), True)
-            m_DocManager.DocServerPath = TORTERIO.PropertyService.Get(Of String)("RKVView.Documents.DocServerPath", "L:\RKVView_Dokumente")
-            m_DocManager.DocServerVerifyPath = TORTERIO.PropertyService.Get(Of String)("RKVView.Documents.DocServerVerifyPath", "L:\RKVView_Dokumente\Verify")
-            m_DocManager.DocServerTimeOut = TORTERIO.PropertyService.Get(Of Integer)("RKVView.Documents.Timeout", 120)
-            m_DocManager.DocServerUse = TORTERIO.PropertyService.Get(Of Boolean)("RKVView.Documents.UseDocServer", True)
+            Dim docManager As New TORTERIO.BLL.DRARALIO.FDoc(m_ds, Me.m_PluginManager, 1352, 1, CStr(m_VertragID), True)
+            docManager.DocServerPath = TORTERIO.PropertyService.Get(Of String)("RKVView.Documents.DocServerPath", "L:\RKVView_Dokumente")
+            docManager.DocServerVerifyPath = TORTERIO.PropertyService.Get(Of String)("RKVView.Documents.DocServerVerifyPath", "L:\RKVView_Dokumente\Verify")
+            docManager.DocServerTimeOut = TORTERIO.PropertyService.Get(Of Integer)("RKVView.Documents.Timeout", 120)
+            docManager.DocServerUse = TORTERIO.PropertyService.Get(Of Boolean)("RKVView.Documents.UseDocServer", True)
 
-            m_DocManager.ShowAddLink = True
-            m_DocManager.ShowEntfernenColumn = True
-            Call m_DocManager.ShowDialog()
+            docManager.ShowAddLink = True
+            docManager.ShowEntfernenColumn = True
+            Call docManager.ShowDialog()
             ' A form shown with ShowDialog is not disposed when it closes, so it is disposed here.
-            m_DocManager.Dispose()
-            m_DocManager = Nothing
+            docManager.Dispose()
+            docManager = Nothing
         Catch ex As Exception
             LogHandler.ShowError(GetType(ucVertragDetail), " " & vbCrLf & ex.Message, ex)
         End Try
@@ -60,17 +60,17 @@ Partial Public Class ucVertragDetail
 
     Private Sub LinkLabel4_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel4.LinkClicked
         Try
-            Dim m_DocManager As New TORTERIO.BLL.DRARALIO.FDoc(m_ds, Me.m_PluginManager, 1351, 1, CStr(m_VertragID), True)
-            m_DocManager.DocServerPath = TORTERIO.PropertyService.Get(Of String)("RKVView.Documents.DocServerPath", "L:\RKVView_Dokumente")
-            m_DocManager.DocServerVerifyPath = TORTERIO.PropertyService.Get(Of String)("RKVView.Documents.DocServerVerifyPath", "L:\RKVView_Dokumente\Verify")
-            m_DocManager.DocServerTimeOut = TORTERIO.PropertyService.Get(Of Integer)("RKVView.Documents.Timeout", 120)
-            m_DocManager.DocServerUse = TORTERIO.PropertyService.Get(Of Boolean)("RKVView.Documents.UseDocServer", True)
+            Dim docManager As New TORTERIO.BLL.DRARALIO.FDoc(m_ds, Me.m_PluginManager, 1351, 1, CStr(m_VertragID), True)
+            docManager.DocServerPath = TORTERIO.PropertyService.Get(Of String)("RKVView.Documents.DocServerPath", "L:\RKVView_Dokumente")
+            docManager.DocServerVerifyPath = TORTERIO.PropertyService.Get(Of String)("RKVView.Documents.DocServerVerifyPath", "L:\RKVView_Dokumente\Verify")
+            docManager.DocServerTimeOut = TORTERIO.PropertyService.Get(Of Integer)("RKVView.Documents.Timeout", 120)
+            docManager.DocServerUse = TORTERIO.PropertyService.Get(Of Boolean)("RKVView.Documents.UseDocServer", True)
 
-            m_DocManager.ShowAddLink = True
-            m_DocManager.ShowEntfernenColumn = True
-            Call m_DocManager.ShowDialog()
-            m_DocManager.Dispose()
-            m_DocManager = Nothing
+            docManager.ShowAddLink = True
+            docManager.ShowEntfernenColumn = True
+            Call docManager.ShowDialog()
+            docManager.Dispose()
+            docManager = Nothing
         Catch ex As Exception
             LogHandler.ShowError(GetType(ucVertragDetail), " " & vbCrLf & ex.Message, ex)
         End Try
@@ -92,7 +92,7 @@ Partial Public Class ucVertragDetail
         Try
             ' Without write permission the click does nothing and shows no message.
             If m_SecPolicyTabVersicherungEditierbar.AllowWrite Then
-                Dblayer.UpdateVersicherung(Me.m_ds, Me.m_VertragID, tbVersicherungKategorie.Text.ToString, tbVersicherungArt.Text.ToString, tbVersicherungPolizze.Text.ToString)
+                Dblayer.UpdateVersicherung(Me.m_ds, Me.m_VertragID, tbVersicherungKategorie.Text, tbVersicherungArt.Text, tbVersicherungPolizze.Text)
                 ' The buttons are disabled and the event raised only after UpdateVersicherung
                 ' returns. If the update throws, the buttons stay enabled and listeners are not
                 ' notified.

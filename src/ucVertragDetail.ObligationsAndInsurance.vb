@@ -24,20 +24,18 @@ Partial Public Class ucVertragDetail
 
 
             ' Only rows whose type the user may see stay in m_dtAuftraege. A level of 500 or lower
-            ' grants a type. The literal types 1, 2 and 3 must match the EnumAuflagenType values
-            ' offered in LoadAuflagenCombo, or new obligations would be filtered out right after
-            ' being added.
+            ' grants a type.
             m_dtAuftraege = Dblayer.GetAuftraegeByVertragsId(m_ds, CInt(m_dr("autoid")))
             Dim AuftraegeTypen As New List(Of Integer)
 
             If m_SecPolicyAuflagenEinmalig.GroupLevel <= 500 Then
-                AuftraegeTypen.Add(1)
+                AuftraegeTypen.Add(EnumAuflagenType.Einmalig)
             End If
             If m_SecPolicyAuflagenWiederkehrend.GroupLevel <= 500 Then
-                AuftraegeTypen.Add(2)
+                AuftraegeTypen.Add(EnumAuflagenType.Wiederkehrend)
             End If
             If m_SecPolicyAuflagenVorschrift.GroupLevel <= 500 Then
-                AuftraegeTypen.Add(3)
+                AuftraegeTypen.Add(EnumAuflagenType.Vorschrift)
             End If
 
 
@@ -256,13 +254,12 @@ Partial Public Class ucVertragDetail
     Private Sub cmdAddAuflage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddAuflage.Click
         Try
             ' Empty text adds nothing.
-            If tbAddAuflage.Text.ToString = String.Empty Then
+            If tbAddAuflage.Text = String.Empty Then
                 Exit Sub
             End If
 
-            ' CInt fails when no type is selected. The Catch then reports the error, and nothing
-            ' is inserted.
-            Dim newAutoId As Integer = Dblayer.InsertAuftrag(m_ds, CInt(m_dr("autoid")), tbAddAuflage.Text.ToString, CInt(cbAuflagenTyp.SelectedValue))
+            ' Without a selected type, CInt gives type 0.
+            Dim newAutoId As Integer = Dblayer.InsertAuftrag(m_ds, CInt(m_dr("autoid")), tbAddAuflage.Text, CInt(cbAuflagenTyp.SelectedValue))
 
             ' Aborts the ProzessDokumente event for the Projektleiter role of this contract once
             ' an obligation is added.
@@ -304,7 +301,7 @@ Partial Public Class ucVertragDetail
                     Dim aktPNR As String = row.Cells("colpnr").Value.ToString
                     ' The current PNR is passed as a semicolon-terminated list. The semicolons are
                     ' stripped from the result to store a single PNR.
-                    Dim ps As TORTERIO.BLL.Persons.PersonSelector = New TORTERIO.BLL.Persons.PersonSelector(aktPNR & ";", 1, m_ds, TORTERIO.BLL.Persons.PersonSelector.FormContent.Standard, TORTERIO.BLL.Persons.PersonSelector.FormInitialState.alleAnzeigen, TORTERIO.BLL.Persons.PersonSelector.ExternalActions.hideNotInDB_EMail, Nothing)
+                    Dim ps As TORTERIO.BLL.Persons.PersonSelector = New TORTERIO.BLL.Persons.PersonSelector(aktPNR & ";", TORTERIO.BLL.Persons.RKVPartnerFunction.SACHBEARBEITER, m_ds, TORTERIO.BLL.Persons.PersonSelector.FormContent.Standard, TORTERIO.BLL.Persons.PersonSelector.FormInitialState.alleAnzeigen, TORTERIO.BLL.Persons.PersonSelector.ExternalActions.hideNotInDB_EMail, Nothing)
                     If ps.ShowSelector(Nothing) = DialogResult.OK Then
                         ' Setting these cells from code raises CellValueChanged, which enables the
                         ' save buttons.
@@ -332,8 +329,7 @@ Partial Public Class ucVertragDetail
             dt.Columns.Add("Bezeichnung")
             ' One row per EnumAuflagenType member, with no permission check. Nothing is returned
             ' on error.
-            Dim myEnumValues As Array = System.Enum.GetValues(GetType(EnumAuflagenType))
-            For Each enumvalue As Object In myEnumValues
+            For Each enumvalue As Object In System.Enum.GetValues(GetType(EnumAuflagenType))
                 dr = dt.NewRow
                 dr("TypID") = enumvalue
                 dr("Bezeichnung") = enumvalue.ToString
@@ -431,7 +427,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub LoadDGVersicherungstypenSturktur()
+    Private Sub LoadDGVersicherungstypenStruktur()
         FMCommon.AddTextboxColumnToDG(dgVertragsrisiko, "colKat", "Kategorie", "kategorie", 100, 100,
                                         DataGridViewAutoSizeColumnsMode.Fill, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
 
@@ -461,7 +457,7 @@ Partial Public Class ucVertragDetail
     Private Sub LookupBearbeiten(ctrl As ComboLookupValues, Bereich As String, Subbereich As String, Displayname As String)
         Try
             Dim flookup As New TORTERIO.BLL.FLookup(m_ds, Bereich, Subbereich, Displayname, DRARALIOSecurityProvider.CurrentUser.ID, "value_str")
-            CType(flookup, Form).StartPosition = FormStartPosition.CenterParent
+            flookup.StartPosition = FormStartPosition.CenterParent
             flookup.Icon = Drawing.Icon.FromHandle(My.Resources.PlugInIcon.GetHicon)
             flookup.ShowDialog()
 

@@ -108,20 +108,20 @@ Partial Class ucVertragDetail
             ' Each column keeps its own direction flag, so the first click on a column sorts
             ' ascending and later clicks alternate. Other columns' flags are untouched.
             If dgVertrag.Columns(e.ColumnIndex).Name = "colDatumBeginn" Then
-                If m_sorDTBeginnAscV = True Then
+                If m_sortDTBeginnAscV = True Then
                     dv.Sort = "DTBeginnSort desc"
-                    m_sorDTBeginnAscV = False
+                    m_sortDTBeginnAscV = False
                 Else
                     dv.Sort = "DTBeginnSort asc"
-                    m_sorDTBeginnAscV = True
+                    m_sortDTBeginnAscV = True
                 End If
             ElseIf dgVertrag.Columns(e.ColumnIndex).Name = "colDatumEnde" Then
-                If m_sorDTEndeAscV = True Then
+                If m_sortDTEndeAscV = True Then
                     dv.Sort = "DTEndeSort desc"
-                    m_sorDTEndeAscV = False
+                    m_sortDTEndeAscV = False
                 Else
                     dv.Sort = "DTEndeSort asc"
-                    m_sorDTEndeAscV = True
+                    m_sortDTEndeAscV = True
                 End If
             ElseIf dgVertrag.Columns(e.ColumnIndex).Name = "colDatumVertrag" Then
                 If m_sortDTVertragAscV = True Then

@@ -39,16 +39,16 @@ Partial Public Class ucVertragDetail
 
             ' Only the gross value is tested here. The net value goes straight to CDbl, so
             ' non-numeric net text raises an error that ends in the catch handler.
-            If IsNumeric(tbAuftragswert.Text) OrElse tbAuftragswert.Text.ToString = String.Empty Then
+            If IsNumeric(tbAuftragswert.Text) OrElse tbAuftragswert.Text = String.Empty Then
 
                 ' An empty box is stored as 0.
-                If tbAuftragswert.Text.ToString = String.Empty Then
+                If tbAuftragswert.Text = String.Empty Then
                     tempAuftragswert = 0
                 Else
                     tempAuftragswert = CDbl(tbAuftragswert.Text)
                 End If
 
-                If tbAuftragswertNetto.Text.ToString = String.Empty Then
+                If tbAuftragswertNetto.Text = String.Empty Then
                     tempAuftragswertNetto = 0
                 Else
                     tempAuftragswertNetto = CDbl(tbAuftragswertNetto.Text)
@@ -71,7 +71,7 @@ Partial Public Class ucVertragDetail
                 If cbFachabteilungPersonenauswahl.Checked = True Then
                     strZustaendigePerson = cbZustaendigePerson.Tag.ToString
                 Else
-                    strZustaendigePerson = cbZustaendigePerson.Text.ToString
+                    strZustaendigePerson = cbZustaendigePerson.Text
                 End If
 
                 ' Every date is passed even when its picker is unchecked. The matching Checked
@@ -96,7 +96,7 @@ Partial Public Class ucVertragDetail
                                         dtpErinnerung.Checked,
                                         dtpZuschlag.Checked,
                                         dtpLiefertermin.Checked, dtpNeuausschreibung.Checked,
-                                        chkSichtbarFuerAlle.Checked, cbLiefertermin.Text, cbLeistungsempfaenger.Text, CDate(dtpPreisanpassung.Value.ToString), dtpPreisanpassung.Checked, tbFirma.Text, m_FromWI, cbVertragsart.Text.ToString, cbVertragsbereich.Text.ToString, cbJahresvolumen.Text.ToString, cbWiederkehrendeZahlung.Text.ToString, strZustaendigePerson, tempAuftragswertNetto, tbProjektleiter.Tag, cbBeendigungsgrund.Text.ToString, tbAZ.Text, CDate(dtpVertrag.Value.ToString), dtpVertrag.Checked, tbZahlunsmodalitaet.Text.ToString, tbGekuendigtVon.Text, chkVertragGekuendigt.Checked, CDate(dtpKuendigungsdatum.Value.ToString), dtpKuendigungsdatum.Checked, chkLaufzeitEnde.Checked, NumUpDownLaufzeit.Value, cbLaufzeitText.Text, CDate(dtpMindestlaufzeit.Value.ToString), dtpMindestlaufzeit.Checked, tbNrExtern.Text, tbOrgeinheit.Text, NumUpdDownKuendigungWann.Value, cbKuendigungWannText.Text, cbgeKuendigtZum.Text, dtpKuendigungAm.Value, dtpKuendigungAm.Checked, chkBefristet.Checked, cbVertragsPruefKennzeichen.SelectedValue, cbKostenstelle.SelectedValue, tbUrl.Text, tbBetreibskostenAnmerkung.Text, dtpBetriebskostenDatum.Value, dtpBetriebskostenDatum.Checked, dtpBankgarantieBis.Value, dtpBankgarantieBis.Checked, dtpBankgarantieVon.Value, dtpBankgarantieVon.Checked, nudBankgarantieHoehe.Value, tbBankgarantieAnmerkung.Text)
+                                        chkSichtbarFuerAlle.Checked, cbLiefertermin.Text, cbLeistungsempfaenger.Text, CDate(dtpPreisanpassung.Value.ToString), dtpPreisanpassung.Checked, tbFirma.Text, m_FromWI, cbVertragsart.Text, cbVertragsbereich.Text, cbJahresvolumen.Text, cbWiederkehrendeZahlung.Text, strZustaendigePerson, tempAuftragswertNetto, tbProjektleiter.Tag, cbBeendigungsgrund.Text, tbAZ.Text, CDate(dtpVertrag.Value.ToString), dtpVertrag.Checked, tbZahlunsmodalitaet.Text, tbGekuendigtVon.Text, chkVertragGekuendigt.Checked, CDate(dtpKuendigungsdatum.Value.ToString), dtpKuendigungsdatum.Checked, chkLaufzeitEnde.Checked, NumUpDownLaufzeit.Value, cbLaufzeitText.Text, CDate(dtpMindestlaufzeit.Value.ToString), dtpMindestlaufzeit.Checked, tbNrExtern.Text, tbOrgeinheit.Text, NumUpdDownKuendigungWann.Value, cbKuendigungWannText.Text, cbgeKuendigtZum.Text, dtpKuendigungAm.Value, dtpKuendigungAm.Checked, chkBefristet.Checked, cbVertragsPruefKennzeichen.SelectedValue, cbKostenstelle.SelectedValue, tbUrl.Text, tbBetreibskostenAnmerkung.Text, dtpBetriebskostenDatum.Value, dtpBetriebskostenDatum.Checked, dtpBankgarantieBis.Value, dtpBankgarantieBis.Checked, dtpBankgarantieVon.Value, dtpBankgarantieVon.Checked, nudBankgarantieHoehe.Value, tbBankgarantieAnmerkung.Text)
 
                 Dim blnFirmadaten As Boolean = False
 
@@ -203,7 +203,7 @@ Partial Public Class ucVertragDetail
                             Dim tDone As New TORTERIO.BLL.PM.Parameters.Termin(String.Empty, "Vertragsmanagement", "ProzessDokumente", "Erledigt", CInt(drAuflagen("autoid")), String.Empty, FMCommon.ToX14Date(Now))
                             ' The department head is informed that the obligation is done.
                             tDone.Email1 = Dblayer.EMailAbteilungsleitung
-                            tDone.Beschreibung = cbBezeichnung.Text.ToString & " (" & CDate(dtpLaufzeitVon.Value.ToString).Date & " - " & CDate(dtpLaufzeitBis.Value.ToString).Date & ")"
+                            tDone.Beschreibung = cbBezeichnung.Text & " (" & CDate(dtpLaufzeitVon.Value.ToString).Date & " - " & CDate(dtpLaufzeitBis.Value.ToString).Date & ")"
                             FMTerminLayer.HandleTerminEvent(m_ds, tDone, DRARALIOSecurityProvider.CurrentUser.ID)
                             ' The reminder event keyed by the obligation's autoid is aborted so it
                             ' no longer fires.
@@ -220,7 +220,7 @@ Partial Public Class ucVertragDetail
                                 tNote.Email1 = CStr(drAuflagen("email"))
                             End If
                             tNote.Email2 = Dblayer.EMailAbteilungsleitung
-                            tNote.Beschreibung = cbBezeichnung.Text.ToString & " (" & CDate(dtpLaufzeitVon.Value.ToString).Date & " - " & CDate(dtpLaufzeitBis.Value.ToString).Date & ")"
+                            tNote.Beschreibung = cbBezeichnung.Text & " (" & CDate(dtpLaufzeitVon.Value.ToString).Date & " - " & CDate(dtpLaufzeitBis.Value.ToString).Date & ")"
                             FMTerminLayer.HandleTerminEvent(m_ds, tNote, DRARALIOSecurityProvider.CurrentUser.ID)
                         End If
                     End If
@@ -253,7 +253,7 @@ Partial Public Class ucVertragDetail
                     End If
                 Next
 
-                Dblayer.UpdateVersicherung(m_ds, m_VertragID, tbVersicherungKategorie.Text.ToString, tbVersicherungArt.Text.ToString, tbVersicherungPolizze.Text.ToString)
+                Dblayer.UpdateVersicherung(m_ds, m_VertragID, tbVersicherungKategorie.Text, tbVersicherungArt.Text, tbVersicherungPolizze.Text)
 
                 ButtonsAktivSchalten(False)
 
@@ -309,13 +309,13 @@ Partial Public Class ucVertragDetail
                 ' The keyword definition is written once, before the documents are tagged.
                 Dblayer.InsertSchlagwortDef(m_ds, "Vertragstyp:" & m_dr.Item("typ") & ";", "Schlagwort")
                 For Each dgvRow As DataGridViewRow In dgView.Rows
-                    Dim tmpDocId As String = CStr(dgvRow.Cells("colDocid").Value)
-                    Dim tmpDoc As Document = FMDocuments.SelectDocument(m_ds, tmpDocId)
+                    Dim docId As String = CStr(dgvRow.Cells("colDocid").Value)
+                    Dim doc As Document = FMDocuments.SelectDocument(m_ds, docId)
 
                     ' Any existing "Vertragstyp:" entry blocks the insert, even one for a
                     ' different type. A document thus never gets a second type keyword from here.
-                    If tmpDoc.Schlagwoerter.ToString.Contains("Vertragstyp:") = False Then
-                        Dblayer.UpdateDocSchlagwort(m_ds, tmpDoc, "Vertragstyp:" & m_dr.Item("typ") & ";", "Schlagwort", "schlagwoerter")
+                    If doc.Schlagwoerter.ToString.Contains("Vertragstyp:") = False Then
+                        Dblayer.UpdateDocSchlagwort(m_ds, doc, "Vertragstyp:" & m_dr.Item("typ") & ";", "Schlagwort", "schlagwoerter")
 
                     End If
 
@@ -348,17 +348,17 @@ Partial Public Class ucVertragDetail
 
 
                 For Each dgvRow As DataGridViewRow In dgView.Rows
-                    Dim tmpDocId As String = CStr(dgvRow.Cells("colDocid").Value)
-                    Dim tmpDoc As Document = FMDocuments.SelectDocument(m_ds, tmpDocId)
+                    Dim docId As String = CStr(dgvRow.Cells("colDocid").Value)
+                    Dim doc As Document = FMDocuments.SelectDocument(m_ds, docId)
 
                     ' The prefix test also matches documents tagged with another type. For those
                     ' the replace below finds nothing, and they stay unchanged.
-                    If tmpDoc.Schlagwoerter.ToString.Contains("Vertragstyp:") = True Then
+                    If doc.Schlagwoerter.ToString.Contains("Vertragstyp:") = True Then
                         ' Single quotes in the type are doubled to keep the SQL literal intact,
                         ' e.g. typ Miete gives replace(schlagwoerter,'Vertragstyp:Miete;','').
                         ' CInt on the ID keeps the where clause numeric, and a non-numeric ID
                         ' throws before any SQL runs.
-                        Dim update As String = "update t_doc_ext set schlagwoerter = replace(schlagwoerter,'Vertragstyp:" & m_dr.Item("typ").ToString.Replace("'", "''") & ";','') where docid=" & CInt(tmpDocId)
+                        Dim update As String = "update t_doc_ext set schlagwoerter = replace(schlagwoerter,'Vertragstyp:" & m_dr.Item("typ").ToString.Replace("'", "''") & ";','') where docid=" & CInt(docId)
                         m_ds.ExcecuteNonQuery(update)
                     End If
 

@@ -572,12 +572,12 @@ Partial Public Class ucVertragDetail
     ''' changes the other. All eight start as False until toggled.
     ''' </summary>
     Private m_sortDTVertragAsc As Boolean
-    Private m_sorDTBeginnAsc As Boolean
-    Private m_sorDTEndeAsc As Boolean
+    Private m_sortDTBeginnAsc As Boolean
+    Private m_sortDTEndeAsc As Boolean
     Private m_sortDTErinnerungAsc As Boolean
     Private m_sortDTVertragAscV As Boolean
-    Private m_sorDTBeginnAscV As Boolean
-    Private m_sorDTEndeAscV As Boolean
+    Private m_sortDTBeginnAscV As Boolean
+    Private m_sortDTEndeAscV As Boolean
     Private m_sortDTErinnerungAscV As Boolean
     ''' <summary>
     ''' This is Nothing until assigned, and Rows cannot be read before then.
@@ -650,7 +650,7 @@ Partial Public Class ucVertragDetail
             LoadDokumentStruktur()
             LoadVertragStruktur()
             LoadAuflageStruktur()
-            LoadDGVersicherungstypenSturktur()
+            LoadDGVersicherungstypenStruktur()
             LoadStrukturAnlagen()
             LoadStrukturZusLiegzuweisung()
             LoadComboStatus()
@@ -676,7 +676,7 @@ Partial Public Class ucVertragDetail
         LoadBezeichnung()
         LoadVertragsart()
         LoadVertragsbereich()
-        LoadJahrsvolumen()
+        LoadJahresvolumen()
         LoadWiederkehrende()
         LoadZustaendigePerson()
         LoadTypen()
