@@ -5,7 +5,7 @@ Partial Class ucVertragDetail
     'Das Bearbeiten ist mit dem Windows Form-Designer möglich.  
     'Das Bearbeiten mit dem Code-Editor ist nicht möglich.
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponentPart3()
+    Private Sub InitializeOverviewAndAdditionalTabs()
 
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ucVertragDetail))
         Me.cbLaufzeitText.Items.AddRange(New Object() {Me.constKeineAuswahl, "Unbefristet", "Befristet", "Befristet mit Verlängerung", "Befristet ohne Verlängerung"})

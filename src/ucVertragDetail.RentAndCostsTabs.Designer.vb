@@ -12,7 +12,7 @@ Partial Class ucVertragDetail
     'Das Bearbeiten ist mit dem Windows Form-Designer möglich.
     'Das Bearbeiten mit dem Code-Editor ist nicht möglich.
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponentPart5()
+    Private Sub InitializeRentAndCostsTabs()
 
         Me.TableLayoutPanel8.Controls.Add(Me.Label53, 3, 1)
         Me.TableLayoutPanel8.Controls.Add(Me.tbParkplatzkosten, 4, 1)

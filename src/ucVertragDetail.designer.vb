@@ -1003,11 +1003,11 @@ Partial Class ucVertragDetail
         Me.imgDataTree16.Images.SetKeyName(11, "dwf")
         Me.imgDataTree16.Images.SetKeyName(12, "mdb")
         Me.imgDataTree16.Images.SetKeyName(13, "zip")
-        InitializeComponentPart2()
-        InitializeComponentPart3()
-        InitializeComponentPart4()
-        InitializeComponentPart5()
-        InitializeComponentPart6()
+        InitializeDataAndContractorTabs()
+        InitializeOverviewAndAdditionalTabs()
+        InitializeClientOptionsObligationsTabs()
+        InitializeRentAndCostsTabs()
+        InitializeInsuranceAssetsPropertiesTabs()
     End Sub
 
 End Class
