@@ -119,7 +119,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub cmdFirmaEditGeber_Click(sender As System.Object, e As System.EventArgs) Handles cmdEditFirmaGeber.Click
+    Private Sub cmdEditFirmaGeber_Click(sender As System.Object, e As System.EventArgs) Handles cmdEditFirmaGeber.Click
         Call AuftraggeberTextboxenSperren(True)
     End Sub
 
@@ -408,7 +408,7 @@ Partial Public Class ucVertragDetail
 
     End Sub
 
-    Private Sub cmdAddAnsprchpartnerGeber_Click(sender As System.Object, e As System.EventArgs) Handles cmdAddAnsprechpartnerGeber.Click
+    Private Sub cmdAddAnsprechpartnerGeber_Click(sender As System.Object, e As System.EventArgs) Handles cmdAddAnsprechpartnerGeber.Click
         Try
             ' The selected firm id is passed as the owner of the new contact.
             Dim objFAddAnsprechpartner As New FAddAnsprechpartner(m_ds, cbAuftraggeber.SelectedValue)

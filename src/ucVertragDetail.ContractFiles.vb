@@ -115,7 +115,7 @@ Partial Public Class ucVertragDetail
         End Try
     End Sub
 
-    Private Sub radListenansciht_CheckedChanged(sender As Object, e As EventArgs) Handles radListenansicht.CheckedChanged
+    Private Sub radListenansicht_CheckedChanged(sender As Object, e As EventArgs) Handles radListenansicht.CheckedChanged
 
         ' Shows the grid panel and hides the tree panel.
         SplitContainer1.Panel1Collapsed = False
@@ -139,7 +139,7 @@ Partial Public Class ucVertragDetail
 
 
     End Sub
-    Private Sub radGrpSchlagwoerter2_CheckedChanged(sender As Object, e As EventArgs) Handles radGrpSchlagwort2.CheckedChanged
+    Private Sub radGrpSchlagwort2_CheckedChanged(sender As Object, e As EventArgs) Handles radGrpSchlagwort2.CheckedChanged
         If radGrpSchlagwort2.Checked Then
             SplitContainer1.Panel1Collapsed = True
             SplitContainer1.Panel2Collapsed = False

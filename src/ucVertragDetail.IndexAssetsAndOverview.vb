@@ -81,7 +81,7 @@ Partial Public Class ucVertragDetail
     Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
         Process.Start("http://www.statistik.at/Indexrechner/")
     End Sub
-    Private Sub cmdBerechnung_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBerechnung.Click
+    Private Sub cmdBerechnung_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBerechnung.Click
         IndexBerechnung()
     End Sub
     ''' <summary>
@@ -181,7 +181,7 @@ Partial Public Class ucVertragDetail
     ''' <summary>
     ''' Selects the right-clicked row so that the context menu acts on it.
     ''' </summary>
-    Private Sub dgInv_CellContextMenuStripNeeded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellContextMenuStripNeededEventArgs) Handles dgAnlagenzuw.CellContextMenuStripNeeded
+    Private Sub dgAnlagenzuw_CellContextMenuStripNeeded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellContextMenuStripNeededEventArgs) Handles dgAnlagenzuw.CellContextMenuStripNeeded
         Try
             dgAnlagenzuw.Rows(e.RowIndex).Selected = True
         Catch ex As Exception
